@@ -1,0 +1,252 @@
+Imports System.Xml
+Imports System.IO
+Imports jaltavan.SkinControls
+
+Public Class frmSubProject
+
+    Dim szProjectIDV As String
+    Dim szDataPathV As String
+    Public bReturn As Boolean = False
+    Public bLink As Boolean = False
+    Public szProjects() As String
+    Public nProjectSize As Integer
+
+
+    Private Sub SubProject_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        rbSummary.Checked = True
+    End Sub
+
+    Public Sub GetProjects(ByVal szProjectID As String, ByVal szDataPath As String, ByVal szMode As String, ByVal nSize As Integer, ByVal szSubProject() As String)
+        Dim nII As Integer
+        Dim bFound As Boolean
+        Dim dirDataPath As DirectoryInfo
+        Dim dirInfo() As DirectoryInfo
+        Dim subdirInfo As DirectoryInfo
+        Dim nPos As Integer
+        Try
+
+            Cursor = Cursors.WaitCursor
+            szProjectIDV = szProjectID
+            szDataPathV = szDataPath
+
+            ' Only "Offline" fills the lists; any other mode leaves both empty.
+            If szMode = "Offline" Then
+
+                With nSize
+                    ' szSubProject must hold at least nSize entries.
+                    For nII = 0 To CInt(nSize) - 1
+
+                        ListSelected.Items.Add(szSubProject(nII))
+
+                    Next
+                End With
+
+
+                ' Cut the project ID off the path to reach the folder holding all projects, e.g.
+                ' "C:\Data\P1\" with ID "P1" gives "C:\Data\". Skipped when the ID is empty or not
+                ' found.
+                nPos = szDataPath.LastIndexOf(szProjectID)
+                If nPos > 0 And szProjectID <> "" Then
+                    szDataPath = szDataPath.Substring(0, nPos)
+                End If
+
+                dirDataPath = New DirectoryInfo(szDataPath)
+                dirInfo = dirDataPath.GetDirectories
+                bFound = False
+                nII = 0
+
+                For Each subdirInfo In dirInfo
+
+
+                    bFound = False
+                    For nII = 0 To ListSelected.Items.Count - 1
+                        If ListSelected.Items(nII) = subdirInfo.ToString Then
+                            bFound = True
+                        End If
+                    Next
+
+                    ' A folder is offered only if it isn't already selected and isn't the current
+                    ' project itself.
+                    If bFound = False And subdirInfo.ToString <> szProjectID Then
+
+                        ListProjects.Items.Add(subdirInfo.ToString)
+
+                    End If
+
+                Next
+
+
+            End If
+
+        Catch ex As Exception
+            MessageBox.Show(g_res.GetString("UnableReadDirectory", g_culture1) & ex.ToString)
+        End Try
+
+        ' Placed after the Try so the cursor is reset even after an error.
+        Cursor = Cursors.Default
+
+    End Sub
+
+    Public Sub WriteSubProject(ByVal szProjectID As String, ByVal szDataPath As String)
+        Try
+
+            Dim XmlData1 As XmlDocument
+            XmlData1 = XmlHelper.CreateXmlDocument()
+            Dim XmlNodeName As XmlNode
+            Dim XmlRoot As XmlNode
+            Dim XmlNodeList As XmlNodeList
+            Dim szFilePath As String = szDataPath.Trim & "\" & szProjectID & "_summary.xml"
+            Dim nII As Integer
+
+            ' Nothing is written when the summary file does not exist yet.
+            If File.Exists(szFilePath) Then
+                nII = 0
+                XmlData1.Load(szFilePath)
+                XmlRoot = XmlData1.SelectSingleNode("/ProjectRoot")
+                XmlNodeList = XmlData1.SelectNodes("/ProjectRoot/SubProject")
+
+                If XmlNodeList.Count > 0 Then
+
+                    ' Existing SubProject entries are all dropped and rebuilt from ListSelected,
+                    ' so projects moved back out are removed from the file.
+                    For nII = 0 To XmlNodeList.Count - 1
+                        XmlData1.DocumentElement.RemoveChild(XmlNodeList.Item(nII))
+
+                    Next
+
+                End If
+
+                For nII = 0 To ListSelected.Items.Count - 1
+                    XmlNodeName = XmlData1.CreateElement("SubProject")
+                    XmlHelper.CreateAttribute(XmlNodeName, "Name", ListSelected.Items(nII))
+                    XmlRoot.AppendChild(XmlNodeName)
+
+                Next
+                XmlData1.Save(szFilePath)
+            End If
+
+        Catch ex As Exception
+
+            SendPCInfo(App.bConnected, ex.ToString)
+
+
+        End Try
+
+    End Sub
+
+    Private Sub btAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btAdd.Click
+        Dim nII As Integer
+        Dim nIIcount As Integer
+        Try
+
+            ' Copy into the other list before removing, since removal clears the selection being
+            ' read.
+            For nII = 0 To ListProjects.SelectedItems.Count - 1
+                ListSelected.Items.Add(ListProjects.SelectedItems(nII))
+            Next
+
+            nIIcount = ListProjects.SelectedItems.Count - 1
+            For nII = 0 To nIIcount
+                ' Each removal drops the item from SelectedItems, so index 0 is always the next
+                ' one; the count is taken beforehand because SelectedItems shrinks.
+                ListProjects.Items.Remove(ListProjects.SelectedItems(0))
+            Next
+        Catch ex As Exception
+            SendPCInfo(App.bConnected, ex.ToString)
+
+        End Try
+
+    End Sub
+
+    Private Sub btRemove_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btRemove.Click
+        Dim nII As Integer
+        Dim nIIcount As Integer
+        Try
+
+            For nII = 0 To ListSelected.SelectedItems.Count - 1
+                ListProjects.Items.Add(ListSelected.SelectedItems(nII))
+            Next
+
+            nIIcount = ListSelected.SelectedIndices.Count - 1
+            For nII = 0 To nIIcount
+                ' Same pattern as in btAdd_Click: take item 0 until the pre-counted number of
+                ' selected items is removed.
+                ListSelected.Items.Remove(ListSelected.SelectedItems(0))
+            Next
+
+
+        Catch ex As Exception
+            SendPCInfo(App.bConnected, ex.ToString)
+
+        End Try
+
+    End Sub
+
+    Private Sub btClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btClose.Click
+        Dim nII As Integer
+        Try
+
+
+            WriteSubProject(szProjectIDV, szDataPathV)
+            ' This gives Count + 1 slots with the last one left Nothing; callers should use
+            ' nProjectSize, not the array length.
+            ReDim szProjects(ListSelected.Items.Count)
+
+            For nII = 0 To ListSelected.Items.Count - 1
+                szProjects(nII) = ListSelected.Items(nII).ToString
+            Next
+
+            nProjectSize = ListSelected.Items.Count
+            ' True means details, False means summary.
+            bReturn = rbDetails.Checked
+            bLink = ckLinkProject.Checked
+
+            Me.Close()
+        Catch ex As Exception
+            SendPCInfo(App.bConnected, ex.ToString)
+
+        End Try
+    End Sub
+
+    Private Sub btCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btCancel.Click
+        Me.Close()
+    End Sub
+
+    Public Function GetSubProjects(ByVal szProjectID As String, ByVal szDataPath As String, ByRef szSubProjects() As String) As Integer
+        Try
+            Dim XmlData As XmlDocument
+            Dim nPos As Integer
+            Dim XmlNodeList As XmlNodeList = Nothing
+            Dim szFilePath As String
+            nPos = szDataPath.LastIndexOf(szProjectID)
+
+            If nPos > 0 And szProjectID <> "" Then
+                szDataPath = szDataPath.Substring(0, nPos)
+            End If
+
+            XmlData = XmlHelper.CreateXmlDocument()
+
+            ' e.g. "C:\Data\" and "P1" give "C:\Data\P1\P1_Summary.xml".
+            szFilePath = szDataPath & szProjectID & "\" & szProjectID & "_Summary.xml"
+            If File.Exists(szFilePath) Then
+                XmlData.Load(szFilePath)
+                XmlNodeList = XmlData.SelectNodes("/ProjectRoot/SubProject")
+
+                If XmlNodeList.Count > 0 Then
+                    ' szSubProjects is left unchanged when the file has no SubProject entries.
+                    szSubProjects = XmlHelper.GetAttributeArray(XmlNodeList, "Name")
+                End If
+
+            End If
+
+            Return XmlNodeList.Count()
+
+        Catch ex As Exception
+            SendPCInfo(App.bConnected, ex.ToString)
+            Return 0
+        End Try
+
+
+    End Function
+
+End Class
