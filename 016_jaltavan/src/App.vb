@@ -10,5 +10,5 @@ Module App
     ''' </summary>
     Public gtxt_CurrentMode As String = "Offline"
     Public bConnected As Boolean = False
-    Public frmMain As New frmMainForm
+    Public frmMain As frmMainForm
 End Module

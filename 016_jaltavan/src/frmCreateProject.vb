@@ -155,7 +155,7 @@ Public Class frmCreateProject
         displayHelp(txtProjectID, g_res.GetString("Project_ID", g_culture1), g_res.GetString("Project_IDDesc", g_culture1))
     End Sub
 
-    Private Sub displayHelp(ByVal ctl As Control, ByVal szCaption As String, ByVal szContent As String)
+    Private Sub displayHelp(ByVal ctl As System.Windows.Forms.Control, ByVal szCaption As String, ByVal szContent As String)
         ' Each call starts from a fresh balloon.
         RecreateBalloon(Me, EventArgs.Empty)
         balloonHelp.ShowCloseButton = True

@@ -30,6 +30,7 @@ Partial Public Class frmMainForm
     'Required by the Windows Form Designer
 
     Public Sub New()
+        App.frmMain = Me
         Me.InitializeComponent()
         Me.taskbarNotifier3 = New TaskBarNotifier()
         ' Bitmap(Type, String) loads an embedded resource scoped to this type's namespace, so the

@@ -426,7 +426,7 @@ Partial Public Class frmMainForm
         End If
     End Sub
 
-    Private Sub displayHelp(ByVal ctl As Control, ByVal szCaption As String, ByVal szContent As String)
+    Private Sub displayHelp(ByVal ctl As System.Windows.Forms.Control, ByVal szCaption As String, ByVal szContent As String)
         ' The balloon is rebuilt on every call, so the settings below have to be applied each
         ' time.
         Me.RecreateBalloon(Me, EventArgs.Empty)

@@ -199,7 +199,7 @@ Partial Public Class frmMainForm
 
     End Sub
 
-    Private Sub BuyLanleRen2007ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BuyLanleRen2007ToolStripMenuItem.Click
+    Private Sub BuyLanleRen2007ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BuyRealProject2007ToolStripMenuItem.Click
         System.Diagnostics.Process.Start("www.vendor.example/Order.html")
 
     End Sub

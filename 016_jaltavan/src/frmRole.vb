@@ -165,7 +165,7 @@ Public Class frmRole
     Private Sub txtRole_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtRole.Click
         displayHelp(txtRole, kpmslib.g_res.GetString("Role", kpmslib.g_culture1), kpmslib.g_res.GetString("RoleDesc", kpmslib.g_culture1))
     End Sub
-    Private Sub displayHelp(ByVal ctl As Control, ByVal szCaption As String, ByVal szContent As String)
+    Private Sub displayHelp(ByVal ctl As System.Windows.Forms.Control, ByVal szCaption As String, ByVal szContent As String)
         ' A new balloon on every call keeps old settings from carrying over.
         RecreateBalloon(Me, EventArgs.Empty)
 

@@ -114,7 +114,7 @@ Public Class frmUser
         End Try
 
     End Sub
-    Private Sub displayHelp(ByVal ctl As Control, ByVal szCaption As String, ByVal szContent As String)
+    Private Sub displayHelp(ByVal ctl As System.Windows.Forms.Control, ByVal szCaption As String, ByVal szContent As String)
 
         RecreateBalloon(Me, EventArgs.Empty)
         balloonHelp.ShowCloseButton = True
