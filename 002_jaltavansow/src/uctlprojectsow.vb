@@ -99,7 +99,7 @@ Public Class uctlprojectsow
         ' The column is inserted before the name is asked for. A blank name removes it again, so
         ' the grid is left unchanged.
         gridSOW.Selection.InsertCols()
-        Dim frm As New sow.frmAddColumnName
+        Dim frm As New jaltavan.control.frmAddColumnName
         frm.ShowDialog()
         If frm.szColumnName <> "" Then
             gridSOW.Cell(0, gridSOW.Selection.LastCol).Text = frm.szColumnName

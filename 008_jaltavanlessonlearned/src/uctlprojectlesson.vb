@@ -645,7 +645,7 @@ Public Class uctlprojectlesson
 
             Cursor.Current = Cursors.WaitCursor
             mydoc = New PdfSharp.Pdf.PdfDocument
-            myfont = New PdfSharp.Drawing.XFont("Times", 10, PdfSharp.Drawing.XFontStyle.Bold)
+            myfont = New PdfSharp.Drawing.XFont("Times", 10, PdfSharp.Drawing.XFontStyleEx.Bold)
             mypage = mydoc.AddPage
             mygraph = PdfSharp.Drawing.XGraphics.FromPdfPage(mypage)
 
@@ -659,7 +659,7 @@ Public Class uctlprojectlesson
             mystring = "Reasons for Closing: " & vbNewLine & txtReason.Text
             ' The bold font is used only for the header. Every box on every page uses this regular
             ' font.
-            myfont = New PdfSharp.Drawing.XFont("Times", 10, PdfSharp.Drawing.XFontStyle.Regular)
+            myfont = New PdfSharp.Drawing.XFont("Times", 10, PdfSharp.Drawing.XFontStyleEx.Regular)
             ' Boxes are 250 by 220 points. They are placed at x 20 and 300, y 100 and 400, which
             ' gives two columns and two rows per page.
             myrect = New PdfSharp.Drawing.XRect(20, 100, 250, 220)

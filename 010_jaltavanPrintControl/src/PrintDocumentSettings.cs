@@ -729,8 +729,8 @@ namespace jaltavan.PrintControl
                     // Enum.Parse throws ArgumentException for a name that is not a PaperKind
                     // member. A null value leaves both the field and PageSettings untouched.
                     _paperKind = (PaperKind)Enum.Parse(typeof(PaperKind), value.ToString());
-                    // When the printer has no size of this kind, SetPaperSize returns a new
-                    // PaperSize, and that is what PageSettings receives.
+                    // When the printer has no size of this kind, SetPaperSize returns the
+                    // printer's default size, and that is what PageSettings receives.
                     _pageSettings.PaperSize = SetPaperSize(_paperKind);
                 }
             }
@@ -784,7 +784,7 @@ namespace jaltavan.PrintControl
                 if (value != null)
                 {
                     // This follows the same pattern as PaperKind: an unknown name throws, null is
-                    // ignored, and a resolution the printer lacks becomes a new PrinterResolution.
+                    // ignored, and a resolution the printer lacks becomes its default resolution.
                     _printerResolutionKind =
                         (PrinterResolutionKind)
                         Enum.Parse(typeof(PrinterResolutionKind), value.ToString());
@@ -813,7 +813,7 @@ namespace jaltavan.PrintControl
                     return paperSize;
                 }
             }
-            return new PaperSize();
+            return _printerSettings.DefaultPageSettings.PaperSize;
         }
 
         /// <summary>
@@ -887,7 +887,7 @@ namespace jaltavan.PrintControl
                     return printerResolution;
                 }
             }
-            return new PrinterResolution();
+            return _printerSettings.DefaultPageSettings.PrinterResolution;
         }
 
         /// <summary>
@@ -1319,6 +1319,131 @@ namespace jaltavan.PrintControl
                     if (printresolution.Kind != PrinterResolutionKind.Custom)
                     {
                         items.Add(printresolution.Kind);
+                    }
+                }
+            }
+            return new StandardValuesCollection(items);
+        }
+    }
+
+    /// <summary>
+    /// Duplex selection converter.
+    /// </summary>
+    public class DuplexKindSelectionConverter : StringConverter
+    {
+        /// <summary>
+        /// Returns whether this object supports a standard set of values that can be picked from a list.
+        /// </summary>
+        public override bool GetStandardValuesSupported(ITypeDescriptorContext context)
+        {
+            return true;
+        }
+
+        /// <summary>
+        /// Returns whether the collection of standard values is an exclusive list.
+        /// </summary>
+        public override bool GetStandardValuesExclusive(ITypeDescriptorContext context)
+        {
+            return true;
+        }
+
+        /// <summary>
+        /// Returns the duplex options of the selected printer: Simplex, and the two-sided
+        /// options only when the printer can print double-sided.
+        /// </summary>
+        public override StandardValuesCollection GetStandardValues(ITypeDescriptorContext context)
+        {
+            var items = new Collection<Duplex>();
+            items.Add(Duplex.Simplex);
+            var printDocumentSettings = context.Instance as PrintDocumentSettings;
+            if (printDocumentSettings != null && printDocumentSettings.PrinterSettings.CanDuplex)
+            {
+                items.Add(Duplex.Vertical);
+                items.Add(Duplex.Horizontal);
+            }
+            return new StandardValuesCollection(items);
+        }
+    }
+
+    /// <summary>
+    /// Paper size kind selection converter.
+    /// </summary>
+    public class PaperKindSelectionConverter : StringConverter
+    {
+        /// <summary>
+        /// Returns whether this object supports a standard set of values that can be picked from a list.
+        /// </summary>
+        public override bool GetStandardValuesSupported(ITypeDescriptorContext context)
+        {
+            return true;
+        }
+
+        /// <summary>
+        /// Returns whether the collection of standard values is an exclusive list.
+        /// </summary>
+        public override bool GetStandardValuesExclusive(ITypeDescriptorContext context)
+        {
+            return true;
+        }
+
+        /// <summary>
+        /// Returns a collection of paper size kinds for the selected printer.
+        /// </summary>
+        public override StandardValuesCollection GetStandardValues(ITypeDescriptorContext context)
+        {
+            var items = new Collection<PaperKind>();
+            var printDocumentSettings = context.Instance as PrintDocumentSettings;
+            if (printDocumentSettings != null)
+            {
+                foreach (PaperSize paperSize in printDocumentSettings.PrinterSettings.PaperSizes)
+                {
+                    // Custom sizes share one kind name, so they are left out like custom
+                    // resolutions.
+                    if (paperSize.Kind != PaperKind.Custom && !items.Contains(paperSize.Kind))
+                    {
+                        items.Add(paperSize.Kind);
+                    }
+                }
+            }
+            return new StandardValuesCollection(items);
+        }
+    }
+
+    /// <summary>
+    /// Paper source selection converter.
+    /// </summary>
+    public class PaperSourceKindSelectionConverter : StringConverter
+    {
+        /// <summary>
+        /// Returns whether this object supports a standard set of values that can be picked from a list.
+        /// </summary>
+        public override bool GetStandardValuesSupported(ITypeDescriptorContext context)
+        {
+            return true;
+        }
+
+        /// <summary>
+        /// Returns whether the collection of standard values is an exclusive list.
+        /// </summary>
+        public override bool GetStandardValuesExclusive(ITypeDescriptorContext context)
+        {
+            return true;
+        }
+
+        /// <summary>
+        /// Returns a collection of paper source trays for the selected printer.
+        /// </summary>
+        public override StandardValuesCollection GetStandardValues(ITypeDescriptorContext context)
+        {
+            var items = new Collection<PaperSourceKind>();
+            var printDocumentSettings = context.Instance as PrintDocumentSettings;
+            if (printDocumentSettings != null)
+            {
+                foreach (PaperSource paperSource in printDocumentSettings.PrinterSettings.PaperSources)
+                {
+                    if (!items.Contains(paperSource.Kind))
+                    {
+                        items.Add(paperSource.Kind);
                     }
                 }
             }

@@ -428,7 +428,7 @@ Public Class uctlprojectcharter
             Dim szOutput As String
             Dim i As Integer
             Dim outputDoc As New PdfSharp.Pdf.PdfDocument
-            Dim font As New PdfSharp.Drawing.XFont("Times", 10, PdfSharp.Drawing.XFontStyle.Bold)
+            Dim font As New PdfSharp.Drawing.XFont("Times", 10, PdfSharp.Drawing.XFontStyleEx.Bold)
             Dim page As PdfSharp.Pdf.PdfPage = outputDoc.AddPage()
             Dim gfx As PdfSharp.Drawing.XGraphics = PdfSharp.Drawing.XGraphics.FromPdfPage(page)
             Dim tf As PdfSharp.Drawing.Layout.XTextFormatter = New PdfSharp.Drawing.Layout.XTextFormatter(gfx)
@@ -438,7 +438,7 @@ Public Class uctlprojectcharter
             gfx.DrawString("Date : " & Now.ToShortDateString, font, XBrushes.Black, New XRect(0, 0, page.Width, page.Height), XStringFormats.TopLeft)
             szOutput = "Project Title: " & vbNewLine & txtProjectTitle.Text
             ' Every box after the title uses this regular font.
-            font = New XFont("Times", 10, XFontStyle.Regular)
+            font = New XFont("Times", 10, XFontStyleEx.Regular)
             ' Units are points. Boxes are 250 wide at x=20 and x=300, leaving a 30-point gap and
             ' ending at x=550. Rows run from y=100 to 320 and from 400 to 620.
             Dim r As New XRect(20, 100, 250, 220)

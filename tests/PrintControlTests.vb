@@ -1,0 +1,121 @@
+Imports System.Drawing.Printing
+Imports jaltavan.PrintControl
+Imports Xunit
+
+' Part 010: previewing a control larger than one page through PrintDocumentForm and its
+' PrintDocumentComponent. Needs a default printer (CUPS) and an X display.
+Public Class PrintControlTests
+
+    ' Page images are 1/100 inch per pixel: margins of 100 leave the header and footer in the
+    ' top and bottom 100 pixels, where the control itself is never drawn.
+    Private Const Band As Integer = 100
+
+    Private Class Preview
+        Public Host As Form
+        Public Form As PrintDocumentForm
+        Public Settings As PrintDocumentSettings
+        Public Document As PrintDocument
+    End Class
+
+    ' A panel showing 400 x 300 of a 400 x 3000 label, opened in the print preview form.
+    Private Shared Function OpenPreview() As Preview
+        Dim p As New Preview
+        p.Host = New Form With {.Size = New Size(500, 400)}
+        Dim panel As New Panel With {.Size = New Size(400, 300), .BackColor = Color.White}
+        panel.Controls.Add(New Label With {.AutoSize = False, .Bounds = New Rectangle(0, 0, 400, 3000), .Text = "Team"})
+        p.Host.Controls.Add(panel)
+        p.Host.Show()
+        p.Form = New PrintDocumentForm(panel)
+        For Each c As Control In p.Form.Controls
+            If TypeOf c Is PropertyGrid Then p.Settings = CType(CType(c, PropertyGrid).SelectedObject, PrintDocumentSettings)
+            If TypeOf c Is PrintPreviewControl Then p.Document = CType(c, PrintPreviewControl).Document
+        Next
+        p.Settings.HeaderText = "Project team"
+        p.Settings.HeaderColor = Color.Red
+        p.Settings.FooterText = "Confidential"
+        p.Settings.FooterColor = Color.Lime
+        p.Settings.PageNumberColor = Color.Blue
+        p.Settings.DatePlacement = TextPlacement.None
+        Return p
+    End Function
+
+    Private Shared Sub Close(p As Preview)
+        p.Form.Close()
+        p.Form.Dispose()
+        p.Host.Close()
+        p.Host.Dispose()
+    End Sub
+
+    Private Shared Function RenderPages(doc As PrintDocument) As Bitmap()
+        Dim controller As New PreviewPrintController()
+        doc.PrintController = controller
+        doc.Print()
+        Return controller.GetPreviewPageInfo().Select(Function(i) New Bitmap(i.Image)).ToArray()
+    End Function
+
+    ' Positions of the pixels of one pure colour inside the given rows and columns.
+    Private Shared Function Pixels(page As Bitmap, colour As Color, top As Integer, bottom As Integer, left As Integer, right As Integer) As List(Of Point)
+        Dim found As New List(Of Point)
+        For y = top To bottom - 1
+            For x = left To right - 1
+                Dim c = page.GetPixel(x, y)
+                If Math.Abs(CInt(c.R) - colour.R) + Math.Abs(CInt(c.G) - colour.G) + Math.Abs(CInt(c.B) - colour.B) < 90 Then found.Add(New Point(x, y))
+            Next
+        Next
+        Return found
+    End Function
+
+    <Fact>
+    Public Sub PreviewPagesATallControlWithHeaderFooterAndPageNumbers()
+        Dim p = OpenPreview()
+        Try
+            ' 3000 pixels on pages of 969 (A4) or 900 (Letter), each next page 10 back.
+            Dim pages = RenderPages(p.Document)
+            Assert.Equal(4, pages.Length)
+            Dim numbers As New List(Of String)
+            For Each page In pages
+                Dim w = page.Width, h = page.Height
+                Assert.NotEmpty(Pixels(page, Color.Red, 0, Band, 0, w))
+                Assert.NotEmpty(Pixels(page, Color.Lime, h - Band, h, 0, w))
+                Assert.Empty(Pixels(page, Color.Blue, 0, Band, 0, w))
+                Dim number = Pixels(page, Color.Blue, h - Band, h, w * 3 \ 4, w)
+                Assert.NotEmpty(number)
+                numbers.Add(String.Join(";", number))
+            Next
+            ' "Page 1" ... "Page 4" each look different.
+            Assert.Equal(4, numbers.Distinct().Count())
+
+            ' Shown, the form previews the same pages and hands their count to the page range.
+            p.Settings.TotalPages = 1
+            p.Form.Show()
+            Dim deadline = DateTime.Now.AddSeconds(20)
+            While p.Settings.TotalPages < 4 AndAlso DateTime.Now < deadline
+                Application.DoEvents()
+            End While
+            Assert.Equal(4, p.Settings.ToPage)
+        Finally
+            Close(p)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub StretchToFitPrintsOnePageWithThePageNumberInTheHeader()
+        Dim p = OpenPreview()
+        Try
+            p.Settings.StretchToFit = True
+            p.Settings.HeaderText = ""
+            p.Settings.PageNumberPlacement = TextPlacement.Header
+            p.Settings.PageNumberAlignment = TextAlignment.Left
+
+            Dim pages = RenderPages(p.Document)
+            Assert.Single(pages)
+            Dim page = pages(0), w = page.Width, h = page.Height
+            Assert.Empty(Pixels(page, Color.Red, 0, Band, 0, w))
+            Assert.NotEmpty(Pixels(page, Color.Blue, 0, Band, 0, w \ 4))
+            Assert.Empty(Pixels(page, Color.Blue, h - Band, h, 0, w))
+            Assert.NotEmpty(Pixels(page, Color.Lime, h - Band, h, 0, w))
+        Finally
+            Close(p)
+        End Try
+    End Sub
+End Class
