@@ -338,6 +338,7 @@ Public Class PERT
             For nItemCount = 0 To nSizeX - 1
                 ' The numeric activity Id minus 1 is used as the zero-based task index.
                 nTmpX = szTmp(nItemCount) - 1
+                If nTmpX < 0 Then Continue For
                 m_CurrentForeColor = Color.Red
                 If Project1.Tasks.Item(nTmpX).Name.Length > nStringLength Then
                     DrawCharts(nStartX + (nDistance * nTmpLoc(nTmpX).nX), nStartY + (nYDistance * nTmpLoc(nTmpX).nY), nWidth, nHeight, Project1.Tasks.Item(nTmpX).WbsCode & vbNewLine & Project1.Tasks.Item(nTmpX).Name.Substring(0, nStringLength) & vbNewLine & "S: " & Project1.Tasks.Item(nTmpX).StartString & vbNewLine & "F: " & Project1.Tasks.Item(nTmpX).FinishString)

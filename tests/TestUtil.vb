@@ -1,0 +1,180 @@
+Imports System.IO
+Imports System.Net
+Imports System.Net.Sockets
+Imports System.Reflection
+Imports Microsoft.Win32
+Imports Xunit
+
+' The forms share one display and the registry: the tests run one at a time.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' What the job tests share: a temp data folder behind the registry's DataPath, the project
+''' server stand-in, and answering the dialogs and message boxes that a job opens.
+''' </summary>
+Public Module TestUtil
+
+    ''' <summary>A new empty data folder, set as HKLM\SOFTWARE\RealProject DataPath.</summary>
+    Public Function NewDataDir() As String
+        Dim dir As String = Path.Combine(Path.GetTempPath(), "jt" & Guid.NewGuid().ToString("N").Substring(0, 10))
+        Directory.CreateDirectory(dir)
+        SetSetting("SOFTWARE\RealProject", "DataPath", dir)
+        Return dir
+    End Function
+
+    Public Sub SetSetting(key As String, name As String, value As String)
+        Using k As RegistryKey = Registry.LocalMachine.CreateSubKey(key)
+            k.SetValue(name, value)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' From a timer, acts on the first shown form that matches: a modal dialog opened later by
+    ''' the code under test is answered from inside its own message loop.
+    ''' </summary>
+    Public Sub WhenShown(match As Func(Of Form, Boolean), act As Action(Of Form), Optional timeoutMs As Integer = 20000)
+        Dim t As New Timer With {.Interval = 100}
+        Dim started As DateTime = DateTime.Now
+        AddHandler t.Tick,
+            Sub()
+                For Each f As Form In Application.OpenForms
+                    If f.Visible AndAlso match(f) Then
+                        t.Stop()
+                        t.Dispose()
+                        act(f)
+                        Return
+                    End If
+                Next
+                If (DateTime.Now - started).TotalMilliseconds > timeoutMs Then t.Stop() : t.Dispose()
+            End Sub
+        t.Start()
+    End Sub
+
+    Public Sub WhenShown(Of T As Form)(act As Action(Of T))
+        WhenShown(Function(f) TypeOf f Is T, Sub(f) act(CType(f, T)))
+    End Sub
+
+    Private Function IsMessageBox(f As Form) As Boolean
+        Return f.GetType().FullName.EndsWith("MessageBoxForm")
+    End Function
+
+    ''' <summary>The text of a message box form.</summary>
+    Public Function MessageText(f As Form) As String
+        Return CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f))
+    End Function
+
+    ''' <summary>
+    ''' Runs body and returns the text of every message box it showed; each box is answered
+    ''' with the given result (OK, Yes, No ...).
+    ''' </summary>
+    Public Function Messages(body As Action, Optional answer As DialogResult = DialogResult.OK) As List(Of String)
+        Dim texts As New List(Of String)
+        Dim t As New Timer With {.Interval = 100}
+        AddHandler t.Tick,
+            Sub()
+                For Each f As Form In Application.OpenForms
+                    If f.Visible AndAlso IsMessageBox(f) Then
+                        texts.Add(MessageText(f))
+                        f.DialogResult = answer
+                        Exit For
+                    End If
+                Next
+            End Sub
+        t.Start()
+        Try
+            body()
+            Pump(Function() False, 300)
+        Finally
+            t.Stop()
+            t.Dispose()
+        End Try
+        Return texts
+    End Function
+
+    ''' <summary>Runs the message loop until the condition holds or the time is up.</summary>
+    Public Function Pump(condition As Func(Of Boolean), Optional timeoutMs As Integer = 20000) As Boolean
+        Dim started As DateTime = DateTime.Now
+        Do
+            Application.DoEvents()
+            If condition() Then Return True
+            Threading.Thread.Sleep(20)
+        Loop While (DateTime.Now - started).TotalMilliseconds < timeoutMs
+        Return False
+    End Function
+
+End Module
+
+''' <summary>
+''' The project server stand-in (stubs/server) on a free port of 127.0.0.1 with its own data
+''' folder and a first user admin/pw whose role has every right.
+''' </summary>
+Public Class ServerStandIn
+    Implements IDisposable
+
+    Public ReadOnly Url As String
+    Public ReadOnly DataDir As String
+    Private ReadOnly proc As Process
+
+    Public Sub New(Optional firstUser As String = "--user admin --password pw --role Admin")
+        Dim l As New TcpListener(IPAddress.Loopback, 0)
+        l.Start()
+        Dim port As Integer = CType(l.LocalEndpoint, IPEndPoint).Port
+        l.Stop()
+        DataDir = Path.Combine(Path.GetTempPath(), "js" & Guid.NewGuid().ToString("N").Substring(0, 10))
+        Directory.CreateDirectory(DataDir)
+        Dim exe As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "server.exe")
+        Dim psi As New ProcessStartInfo("mono", String.Format("""{0}"" {1} ""{2}"" {3}", exe, port, DataDir, firstUser))
+        psi.UseShellExecute = False
+        psi.RedirectStandardOutput = True
+        proc = Process.Start(psi)
+        Dim line As String = proc.StandardOutput.ReadLine()
+        If line Is Nothing OrElse Not line.StartsWith("Listening") Then Throw New Exception("server stand-in did not start: " & line)
+        Url = String.Format("http://127.0.0.1:{0}/", port)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        If Not proc.HasExited Then proc.Kill()
+        proc.WaitForExit(5000)
+    End Sub
+End Class
+
+''' <summary>
+''' The main form as the program builds it, taken up behind the licence check: constructed (its
+''' Load, which holds the check, is not run), with the language and resources that Load sets
+''' after the check, offline, and no project open.
+''' </summary>
+Public Module MainFormUtil
+
+    Public Function NewMainForm() As jaltavan.frmMainForm
+        jaltavan.App.gtxt_CurrentMode = "Offline"
+        jaltavan.App.bConnected = False
+        jaltavan.App.gtxt_ProjectPath = Nothing
+        jaltavan.App.gtxt_ProjectRole = Nothing
+        kpmslib.gtxt_ProjectID = ""
+        kpmslib.gtxt_userid = ""
+        kpmslib.gtxt_httpsite = ""
+        kpmslib.g_culture1 = Globalization.CultureInfo.CurrentCulture
+        Dim f As New jaltavan.frmMainForm
+        CallPrivate(f, "AdjustCulture", "English")
+        Return f
+    End Function
+
+    ''' <summary>Calls a private member of the program's own code, as its handlers do.</summary>
+    Public Function CallPrivate(o As Object, name As String, ParamArray args() As Object) As Object
+        Return o.GetType().GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).Invoke(o, args)
+    End Function
+
+    ''' <summary>Project > Create Project, answering frmCreateProject; returns the project folder.</summary>
+    Public Function CreateProject(f As jaltavan.frmMainForm, id As String, start As Date, finish As Date) As String
+        WhenShown(Of jaltavan.frmCreateProject)(
+            Sub(d)
+                d.txtProjectID.Text = id
+                d.DPStartDate.Value = start
+                d.DPCompletionDate.Value = finish
+                d.btConfirm.PerformClick()
+            End Sub)
+        f.mnuCreateProject.PerformClick()
+        Return jaltavan.App.gtxt_ProjectPath
+    End Function
+
+End Module
