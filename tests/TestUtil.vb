@@ -177,4 +177,38 @@ Public Module MainFormUtil
         Return jaltavan.App.gtxt_ProjectPath
     End Function
 
+    ''' <summary>Project > Open Project, picking the project with this ID in frmSelectProject.</summary>
+    Public Sub OpenProject(f As jaltavan.frmMainForm, id As String)
+        WhenShown(Of jaltavan.frmSelectProject)(
+            Sub(d)
+                For Each item As ListViewItem In d.lvProject.Items
+                    item.Selected = (item.Text = id)
+                Next
+                d.btSelect.PerformClick()
+            End Sub)
+        f.mnuOpenProject.PerformClick()
+    End Sub
+
+    ''' <summary>
+    ''' Toolbar Online: logs on through frmLogonForm to the server stand-in, as a user types it.
+    ''' </summary>
+    Public Sub Logon(f As jaltavan.frmMainForm, server As ServerStandIn, Optional user As String = "admin", Optional password As String = "pw")
+        WhenShown(Of jaltavan.frmLogonForm)(
+            Sub(d)
+                d.txtServer.Text = server.Url
+                d.txtUserID.Text = user
+                d.txtPassword.Text = password
+                d.blRemote.PerformClick()
+            End Sub)
+        ClickToolbar(f, f.tsOnline)
+    End Sub
+
+    ''' <summary>
+    ''' A click on a tsMain button. Mono's PerformClick raises only the item's Click, not the
+    ''' strip's ItemClicked that the main form handles, so the handler gets the click here.
+    ''' </summary>
+    Public Sub ClickToolbar(f As jaltavan.frmMainForm, item As ToolStripItem)
+        CallPrivate(f, "tsMain_ItemClicked", f.tsMain, New ToolStripItemClickedEventArgs(item))
+    End Sub
+
 End Module
