@@ -29,13 +29,14 @@ Public Module TreeViewDataAccess
     End Sub
 
     ''' <summary>
-    ''' Adds the file's nodes to the tree, after any nodes it already has.
+    ''' Replaces the tree's nodes with the file's.
     ''' </summary>
     Public Sub LoadTreeViewData(ByVal treeView As TreeView, ByVal szPath As String)
         Dim doc As New XmlDocument
         doc.Load(szPath)
         treeView.BeginUpdate()
         Try
+            treeView.Nodes.Clear()
             LoadNodes(doc.SelectSingleNode("/TreeViewData/Nodes"), treeView.Nodes)
         Finally
             treeView.EndUpdate()

@@ -134,9 +134,8 @@ Public Class uctlprojectcontrol
     End Sub
 
     Private Sub DeleteColumnToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DeleteColumnToolStripMenuItem.Click
-        ' Selections that start at column 1 are deleted only when the last selected column is
-        ' headed "Status".
-        If Not (gridControl.Selection.FirstCol = 1) Or gridControl.Cell(0, gridControl.Selection.LastCol).Text = "Status" Then
+        ' Selections that start at column 1 or end on the column headed "Status" are kept.
+        If Not (gridControl.Selection.FirstCol = 1 Or gridControl.Cell(0, gridControl.Selection.LastCol).Text = "Status") Then
             gridControl.Selection.DeleteByCol()
         End If
     End Sub

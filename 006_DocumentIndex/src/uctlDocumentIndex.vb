@@ -28,11 +28,66 @@ Partial Public Class uctlDocumentIndex
     End Sub
 
     ''' <summary>
-    ''' Shows the current szCategory each time the control is shown, in case it was set after Load.
+    ''' Shows the current szCategory, and online its documents, each time the control is shown, in
+    ''' case it was set after Load.
     ''' </summary>
     Private Sub uctlDocumentIndex_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.VisibleChanged
         txtCategory.Text = szCategory
+        If szCurrentMode = "Online" Then ListDocuments()
     End Sub
+
+    ''' <summary>
+    ''' Lists the project's documents of the category from the server ("Document" Action 4).
+    ''' </summary>
+    Private Sub ListDocuments()
+        Try
+            Dim szReply As String = ""
+            Dim web1 As New System.Net.WebClient
+            lvDocumentList.Items.Clear()
+            web1.QueryString.Add("Action", "4")
+            web1.QueryString.Add("pid", szProjectID)
+            web1.QueryString.Add("login", szLoginID)
+            web1.QueryString.Add("category", szCategory)
+            If Not kpmslib.FireHTTP(web1, szHttpPath, "Document", szReply) Then
+                kpmslib.SendPCInfo(bConnected, szReply)
+                Exit Sub
+            End If
+            Dim xmlDoc As System.Xml.XmlDocument = XmlHelper.CreateXmlDocument()
+            xmlDoc.LoadXml(szReply)
+            ' One row per document, in the order of the list's columns.
+            For Each node As System.Xml.XmlElement In xmlDoc.SelectNodes("/documentRoot/documentTable")
+                Dim item As ListViewItem = lvDocumentList.Items.Add(node.GetAttribute("name"))
+                For Each szField As String In New String() {"category", "created", "login", "modifiedby", "shared", "version", "filename", "status"}
+                    item.SubItems.Add(node.GetAttribute(szField))
+                Next
+            Next
+        Catch ex As Exception
+            kpmslib.SendPCInfo(bConnected, ex.ToString)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Fetches the file of the selected document from the project's folder on the server into the
+    ''' project folder here, the way the panels download theirs. Returns its path, or "".
+    ''' </summary>
+    Private Function DownloadDocument() As String
+        If lvDocumentList.SelectedItems.Count = 0 Then Return ""
+        Dim szFile As String = lvDocumentList.SelectedItems(0).SubItems(7).Text
+        Dim szStaged As String = ""
+        Try
+            If Not kpmslib.CopyFileToFolder(szHttpPath, 4, szProjectID & "_" & szFile, szStaged) Then
+                MessageBox.Show(szStaged)
+                Return ""
+            End If
+            Dim web1 As New System.Net.WebClient
+            web1.DownloadFile(szHttpPath & "Uploads/" & szStaged, szDocPath & "\" & szFile)
+            kpmslib.CopyFileToFolder(szHttpPath, 5, szStaged, szStaged)
+            Return szDocPath & "\" & szFile
+        Catch ex As Exception
+            kpmslib.SendPCInfo(bConnected, ex.ToString)
+            Return ""
+        End Try
+    End Function
 
     Private Sub btBrowse_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btBrowse.Click
         If OpenFileDialog1.ShowDialog = DialogResult.OK Then
@@ -240,7 +295,7 @@ Partial Public Class uctlDocumentIndex
     End Sub
 
     Private Sub CheckOutM_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckOutM.Click
-
+        DownloadDocument()
     End Sub
 
     Private Sub VersionHistoryM_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles VersionHistoryM.Click
@@ -248,7 +303,13 @@ Partial Public Class uctlDocumentIndex
     End Sub
 
     Private Sub PreviewM_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PreviewM.Click
-
+        Dim szFile As String = DownloadDocument()
+        Try
+            ' Opens the file with the program the system keeps for its kind.
+            If szFile <> "" Then Process.Start(szFile)
+        Catch ex As Exception
+            kpmslib.SendPCInfo(bConnected, ex.ToString)
+        End Try
     End Sub
 
     Private Sub ForwardM_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ForwardM.Click
@@ -302,12 +363,13 @@ Partial Public Class uctlDocumentIndex
             End Try
             Cursor.Current = Cursors.Default
             'unlock current record
-            a = kpmslib.LockRecord("charter", "1", szHttpPath, szProjectID, szDocID)
+            a = kpmslib.LockRecord("document", "0", szHttpPath, szProjectID, szDocID)
             ' The Success or Failure result is shown only when LockRecord returns True. Otherwise
             ' the user sees nothing.
             If a Then
                 MessageBox.Show(IIf(ws.State = UploadState.Complete, "Success", "Failure"))
             End If
+            ListDocuments()
         End If
     End Sub
 

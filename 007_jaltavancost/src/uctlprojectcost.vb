@@ -218,7 +218,9 @@ Public Class uctlprojectcost
                             ' There are at least five month columns, and so at least five
                             ' gridCost rows, even for shorter projects.
                             If iTotalMonth < 5 Then iTotalMonth = 5
-                            .Range(1, 1, .Rows - 1, .Cols - 1).ClearAll()
+                            ' An earlier project's rows and columns go with their labels and locks.
+                            .Rows = 1
+                            .Cols = 1
                             ' Column 0 holds the category, column 1 the item, columns 2 to
                             ' iTotalMonth + 1 the months, and the last column is a locked
                             ' spare that Add Column inserts before. Example: 12 months give 15
@@ -470,8 +472,8 @@ Public Class uctlprojectcost
                         Try
                             dblVar = Convert.ToDouble(gridRunningCost.Cell(1, 5).Text) - Convert.ToDouble(gridRunningCost.Cell(6, 2).Text)
                             txtProjectVariance.Text = dblVar.ToString
-                            If Convert.ToDouble(gridRunningCost.Cell(6, 2).Text) > 0 Then
-                                dblPercentage = (dblVar / Convert.ToDouble(gridRunningCost.Cell(6, 2).Text)) * 100
+                            If Convert.ToDouble(gridRunningCost.Cell(1, 5).Text) > 0 Then
+                                dblPercentage = (dblVar / Convert.ToDouble(gridRunningCost.Cell(1, 5).Text)) * 100
                                 txtProjectBudgetPercentage.Text = String.Format("{0:f}", dblPercentage) + "%"
                             Else
                                 txtProjectBudgetPercentage.Text = "0.00%"
@@ -574,7 +576,8 @@ Public Class uctlprojectcost
 
                         With gridRunningCost
                             If iTotalMonth < 5 Then iTotalMonth = 5
-                            .Range(1, 1, .Rows - 1, .Cols - 1).ClearAll()
+                            .Rows = 1
+                            .Cols = 1
                             .Cols = iTotalMonth + 3
                             .Rows = 30
 
@@ -783,8 +786,8 @@ Public Class uctlprojectcost
                         Try
                             dblVar = Convert.ToDouble(gridRunningCost.Cell(1, 5).Text) - Convert.ToDouble(gridRunningCost.Cell(6, 2).Text)
                             txtProjectVariance.Text = dblVar.ToString
-                            If Convert.ToDouble(gridRunningCost.Cell(6, 2).Text) > 0 Then
-                                dblPercentage = (dblVar / Convert.ToDouble(gridRunningCost.Cell(6, 2).Text)) * 100
+                            If Convert.ToDouble(gridRunningCost.Cell(1, 5).Text) > 0 Then
+                                dblPercentage = (dblVar / Convert.ToDouble(gridRunningCost.Cell(1, 5).Text)) * 100
                                 txtProjectBudgetPercentage.Text = String.Format("{0:f}", dblPercentage) + "%"
                             Else
                                 txtProjectBudgetPercentage.Text = "0.00%"
@@ -833,7 +836,7 @@ Public Class uctlprojectcost
             gridRunningCost.Selection.InsertRows()
             Dim addfrm As New frmAddCostItem()
             addfrm.ShowDialog()
-            If addfrm.szCostItemName.Trim <> "" Then
+            If Trim(addfrm.szCostItemName) <> "" Then
                 ' The name goes in column 1, which is locked against typing.
                 gridRunningCost.Cell(gridRunningCost.Selection.LastRow, 1).Text = addfrm.szCostItemName
                 ' The new row shifts the Subtotal rows that follow, so they are found again.
@@ -919,12 +922,12 @@ Public Class uctlprojectcost
 
 
                 ' Project variance is Budget At Completion (1, 5) minus Total Project Cost (6,
-                ' 2), and the percentage is taken against Total Project Cost. Example: 50000 -
-                ' 40000 = 10000, and 10000 / 40000 * 100 gives 25.00%.
+                ' 2), and the percentage is taken against Budget At Completion. Example: 50000 -
+                ' 40000 = 10000, and 10000 / 50000 * 100 gives 20.00%.
                 dblVar = Convert.ToDouble(gridRunningCost.Cell(1, 5).Text) - Convert.ToDouble(gridRunningCost.Cell(6, 2).Text)
                 txtProjectVariance.Text = dblVar.ToString
-                If Convert.ToDouble(gridRunningCost.Cell(6, 2).Text) > 0 Then
-                    dblPercentage = (dblVar / Convert.ToDouble(gridRunningCost.Cell(6, 2).Text)) * 100
+                If Convert.ToDouble(gridRunningCost.Cell(1, 5).Text) > 0 Then
+                    dblPercentage = (dblVar / Convert.ToDouble(gridRunningCost.Cell(1, 5).Text)) * 100
                     txtProjectBudgetPercentage.Text = String.Format("{0:f}", dblPercentage) + "%"
                 Else
                     txtProjectBudgetPercentage.Text = "0.00%"
@@ -1173,6 +1176,7 @@ Public Class uctlprojectcost
                         gridCost.LoadFromXML(szFileName)
                         gridRunningCost.LoadFromXML(szFileName2)
                         gridAssetCost.LoadFromXML(szFileName3)
+                        GetSubTotalRow(nTop1, nIndex1, nTop2, nIndex2, nTop3, nIndex3)
                     Else
                         System.Windows.Forms.MessageBox.Show(res.GetString("CostFileNotExist", culture1))
                     End If
@@ -1218,6 +1222,7 @@ Public Class uctlprojectcost
                     gridCost.LoadFromXML(szFileName)
                     gridRunningCost.LoadFromXML(szFileName2)
                     gridAssetCost.LoadFromXML(szFileName3)
+                    GetSubTotalRow(nTop1, nIndex1, nTop2, nIndex2, nTop3, nIndex3)
                 Else
                     System.Windows.Forms.MessageBox.Show(res.GetString("CostFileNotExist", culture1))
                 End If

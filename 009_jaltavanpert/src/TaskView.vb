@@ -65,14 +65,14 @@ Public Class TaskView
             If txtWork.Text <> "" Then
                 TmpTask.WorkString = txtWork.Text
             End If
-            ' The spinner holds 0 to 100 and the task holds a fraction, so 40 becomes 0.4.
-            TmpTask.PercentCompleted = nuCompleted.Value / 100
+            ' The spinner and the task both hold 0 to 100.
+            TmpTask.PercentCompleted = nuCompleted.Value
             ' Status is derived from percent here, which overrides the combo. The actual start is
             ' stamped only the first time progress is above zero. Setting progress back to 0
             ' clears both stamps.
             If TmpTask.PercentCompleted = 0 Then
                 cboStatus.Text = "Not Started" : szActualStart = "" : szActualFinish = ""
-            ElseIf TmpTask.PercentCompleted > 0 And TmpTask.PercentCompleted < 1 Then
+            ElseIf TmpTask.PercentCompleted > 0 And TmpTask.PercentCompleted < 100 Then
                 cboStatus.Text = "In Progress"
                 If szActualStart = "" Then szActualStart = Now.ToString
             Else
@@ -187,7 +187,7 @@ Public Class TaskView
                 dtFinishConstraint.Enabled = chkFinishConstraint.Checked
             End If
             chkMilestone.Checked = TmpTask.Milestone
-            nuCompleted.Value = TmpTask.PercentCompleted * 100
+            nuCompleted.Value = TmpTask.PercentCompleted
             ' Setting the percent above already set the status text through ValueChanged. This
             ' line replaces it with the stored status.
             cboStatus.Text = TmpTask.StatusString

@@ -534,7 +534,7 @@ Partial Public Class uctlprojectrc
                     kpmslib.SendPCInfo(bConnected, exp.ToString)
                 End Try
                 ' This check runs even when the download failed, so a local file left from before
-                ' is loaded instead. Unlike Retrieve, the tree is not cleared before loading.
+                ' is loaded instead.
                 If System.IO.File.Exists(szFile) Then
                     TreeViewDataAccess.LoadTreeViewData(tvProjectTeam, szFile)
                 Else

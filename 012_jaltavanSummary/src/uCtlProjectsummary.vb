@@ -139,7 +139,7 @@ Public Class uCtlProjectsummary
             txtEstimatedDelay.Text = szEstimatedDelay
             txtRemainingWork.Text = szRemainingWork
             txtActualStartDate.Text = szActualStart
-            If szBudget Is Nothing Then
+            If szBudget Is Nothing Or szBudget = "" Then
                 szBudget = "0"
             End If
             ' This check runs after the strip above, so an empty field reaches the earned-value

@@ -41,8 +41,8 @@ Public Class frmPERTChart
     Public szODuration(nTotal) As String
     Public szTaskNo(nTotal) As String
 
-    Dim culture1 As CultureInfo
-    Dim res As ResourceManager
+    Public culture1 As CultureInfo
+    Public res As ResourceManager
 
     Public Sub New()
         MyBase.New()
@@ -155,9 +155,8 @@ Public Class frmPERTChart
                 tempStr1 = tempStr1.Substring(nPlace + 5)
                 nDot = tempStr1.IndexOf("</Data>")
                 garray2(i - 1) = kpmslib.RetrieveXMLString("TaskNo", tempStr1, "[", "]")
-                ' Each entry starts with its task number so that garray1, garray2 and Str3
-                ' sort into the same task order. The sort compares text, so "1.10" comes
-                ' before "1.2".
+                ' Each entry starts with its task number. The sort compares text, so "1.10"
+                ' comes before "1.2".
                 garray1(i - 1) = garray2(i - 1) + "                " + tempStr1.Substring(0, nDot)
 
                 nPlace = tempStr1.IndexOf("Expanded")
@@ -165,9 +164,10 @@ Public Class frmPERTChart
                 nDot = tempStr1.IndexOf("</Data>")
                 Str3(i - 1) = garray2(i - 1) + "-" + Str3(i - 1)
             Next
-            Array.Sort(garray1)
+            ' garray1 and Str3 are sorted by the task numbers, so all three stay aligned.
+            Array.Sort(CType(garray2.Clone(), String()), garray1)
+            Array.Sort(CType(garray2.Clone(), String()), Str3)
             Array.Sort(garray2)
-            Array.Sort(Str3)
 
             For i = 1 To nodeList1.Count - 1
                 Task1(i - 1) = New Task(RetrieveXMLString("TaskDescription", garray1(i), "[", "]"))
@@ -275,12 +275,12 @@ Public Class frmPERTChart
 
                     For m = 1 To nodeList1.Count - 1
 
-                        If garray2(m) = szStartDate And m > 1 Then
+                        If garray2(m) = szStartDate Then
 
                             ' Strips the "<task number>-" prefix. A dependency is added only
                             ' when the remaining value is "False".
-                            Str3(m - 1) = Str3(m - 1).Substring(Str3(m - 1).IndexOf("-") + 1)
-                            If Str3(m - 1) = "False" Then
+                            Str3(m) = Str3(m).Substring(Str3(m).IndexOf("-") + 1)
+                            If Str3(m) = "False" Then
                                 Task1(i - 1).Dependencies.Add(New Dependency(Task1(m - 1)))
                             End If
                         End If

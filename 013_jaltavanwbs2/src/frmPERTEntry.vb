@@ -26,9 +26,9 @@ Public Class frmPERTEntry
     Public res As Resources.ResourceManager
     Public szProjectID As String
     Public szDocPath As String
-    Private szOptimistic As String = "0"
-    Private szExpected As String = "0"
-    Private szPessimistic As String = "0"
+    Private szOptimistic As String = "1"
+    Private szExpected As String = "4"
+    Private szPessimistic As String = "1"
     Private blInitial As Boolean = False
 
 
@@ -176,7 +176,7 @@ Public Class frmPERTEntry
     End Sub
     ''' <summary>
     ''' Only the first WeightTable node is used. If there is none, the weights keep their earlier
-    ''' values, which start at "0".
+    ''' values, which start at the usual PERT weights 1, 4 and 1.
     ''' </summary>
     Private Sub getWeight()
         Try
@@ -222,6 +222,8 @@ Public Class frmPERTEntry
                 frmNew.numOptimistic.Text = szOptimistic
                 frmNew.szDocPath = szDocPath
                 frmNew.szProjectID = szProjectID
+                frmNew.res = res
+                frmNew.culture1 = culture1
 
                 frmNew.ShowDialog()
                 ' New weights apply only to rows edited afterwards. Existing averages are not
@@ -238,6 +240,8 @@ Public Class frmPERTEntry
                 frmNew.bConnected = bConnected
                 frmNew.szDocPath = szDocPath
                 frmNew.szProjectID = szProjectID
+                frmNew.res = res
+                frmNew.culture1 = culture1
                 ' nTotal + 1 elements are allocated and filled from index 0. This differs from the
                 ' 1-based arrays this form receives.
                 frmNew.nTotal = gdPERT.Rows - 1

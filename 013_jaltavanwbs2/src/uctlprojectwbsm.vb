@@ -114,7 +114,9 @@ Public Class uctlprojectwbsm
         ' it.
         j = wbscontrol.Shapes.Item(wbscontrol.Shapes.Count - 1).Level
 
-        If blUpdate = False Then
+        ' A child of the root has no numbered parent, so it is always numbered here, also after a
+        ' Retrieve.
+        If blUpdate = False Or j = 1 Then
             ' For a shape at Level 3, the loop runs twice and leaves szparentno as the parent's
             ' braced number plus ".", for example "2.".
             j = j - 1
@@ -163,8 +165,8 @@ Public Class uctlprojectwbsm
 
             End If
         Else
-            ' After a file is retrieved, numbering always starts from the parent's braced number.
-            ' A fourth child under "{1.2}" becomes "{1.2.4}".
+            ' After a file is retrieved, a deeper child is numbered from its parent's braced
+            ' number. A fourth child under "{1.2}" becomes "{1.2.4}".
             If wbscontrol.Shapes.Item(wbscontrol.Shapes.Count - 1).IsRoot = True Then  'this shape is the root of tree
                 j = 0
                 Exit Sub
@@ -543,6 +545,7 @@ Public Class uctlprojectwbsm
         Dim xmlNodes As XmlNodeList
         Dim szWBSFile, szRCFile As String
         Try
+            szTmpFile = ""   'the Chart panel falls back to this project's own WBS file
             resetinput()
             txtTaskNo.Enabled = True
             btUserList.Enabled = IIf(szCurrentMode = "Online", True, False)
@@ -782,6 +785,8 @@ Public Class uctlprojectwbsm
                 frmPERT.szPDuration = szPDuration
                 frmPERT.szTaskDesc = szTask
                 frmPERT.szTaskNo = szTaskNo
+                frmPERT.res = res
+                frmPERT.culture1 = culture1
 
                 frmPERT.ShowDialog()
 

@@ -48,7 +48,7 @@ Public Class Baseline
         Try
             ' When the data path ends in the project ID, trim it back to the parent folder so the
             ' ID isn't doubled below; "C:\Data\P1\" with ID "P1" becomes "C:\Data\" and then
-            ' "C:\Data\P1\P1_Summary.xml".
+            ' "C:\Data\P1\P1_summary.xml".
             Dim nLastIndex As Integer = szDataPath.LastIndexOf(szProjectID)
             If nLastIndex > 0 And szProjectID <> "" Then
                 szDataPath = szDataPath.Substring(0, nLastIndex)
@@ -67,7 +67,7 @@ Public Class Baseline
             Dim rootNode As XmlNode
             Dim attrValues3() As String
 
-            Dim szSummaryFile As String = szDataPath + szProjectID + "\" + szProjectID + "_Summary.xml"
+            Dim szSummaryFile As String = szDataPath + szProjectID + "\" + szProjectID + "_summary.xml"
 
 
             If (System.IO.File.Exists(szSummaryFile)) Then

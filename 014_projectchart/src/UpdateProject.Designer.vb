@@ -147,7 +147,7 @@ Partial Class UpdateProject
         '
         Me.nuComplete.DecimalPlaces = 2
         Me.nuComplete.Location = New System.Drawing.Point(409, 4)
-        Me.nuComplete.Maximum = New Decimal(New Integer() {1, 0, 0, 0})
+        Me.nuComplete.Maximum = New Decimal(New Integer() {100, 0, 0, 0})
         Me.nuComplete.Name = "nuComplete"
         Me.nuComplete.Size = New System.Drawing.Size(54, 20)
         Me.nuComplete.TabIndex = 3

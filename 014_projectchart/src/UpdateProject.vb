@@ -11,12 +11,13 @@ Public Class UpdateProject
     Private Sub btSend_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btSend.Click
         dUpdate = True
         dIsProject = rbUpdateProject.Checked
-        If dIsProject Then
-            dtCompletionDate = dpReschedule.Value
-        Else
+        ' The one date serves both choices: the restart of uncompleted work, or the date work is
+        ' complete through.
+        dtCompletionDate = dpReschedule.Value
+        If Not dIsProject Then
             dEntireProject = rbProject.Checked
         End If
-        ' A fraction from 0 to 1, not 0 to 100: 0.75 means 75%.
+        ' From 0 to 100: 75 means 75%.
         dPercentage = nuComplete.Value
         Me.Close()
     End Sub

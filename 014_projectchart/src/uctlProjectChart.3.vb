@@ -200,13 +200,12 @@ Partial Public Class uctlProjectChart
                 ' sorts with the other arrays, and the flag can be split off after the first "-".
                 arrTaskNo(i - 1) = arrFromTaskNo(i - 1) & "-" & arrTaskNo(i - 1)
             Next
-            ' All three arrays start with the task number, so sorting them separately keeps each
-            ' task at the same index in all three. The spare last slot is Nothing and sorts first,
-            ' so sorted entry i belongs to sTasks(i - 1). Task numbers sort as strings, so "1.10"
-            ' comes before "1.2".
-            Array.Sort(arrFrom)
+            ' The three arrays are sorted by task number together, so each task stays at the same
+            ' index in all three. The spare last slot is Nothing and sorts first, so sorted entry i
+            ' belongs to sTasks(i - 1). Task numbers sort as strings, so "1.10" comes before "1.2".
+            Array.Sort(CType(arrFromTaskNo.Clone(), String()), arrFrom)
+            Array.Sort(CType(arrFromTaskNo.Clone(), String()), arrTaskNo)
             Array.Sort(arrFromTaskNo)
-            Array.Sort(arrTaskNo)
             i = 1
             haveTaskDue = False
             For i = 1 To nl.Count - 1
@@ -217,7 +216,7 @@ Partial Public Class uctlProjectChart
                 bFound = False
                 If bGenerate And nValue <= 3 Then
                     For lsaos = 0 To lefound - 1
-                        If arrFromTaskNo(i - 1) = arrToTaskNo(lsaos) And Not arrFromTaskNo(i - 1) Is Nothing And arrFromTaskNo(i - 1) <> "" Then
+                        If arrFromTaskNo(i) = arrToTaskNo(lsaos) And Not arrFromTaskNo(i) Is Nothing And arrFromTaskNo(i) <> "" Then
                             szDue = arrTo(lsaos)
                             bFound = True
                             Exit For
@@ -585,6 +584,7 @@ Partial Public Class uctlProjectChart
                             If File.Exists(szIssueFile) Then
                                 Project1.FileName = szIssueFile
                                 Project1.Open(szIssueFile)
+                                LoadFixedCost(Project1.Project)
                             Else
                                 MessageBox.Show(res.GetString("ChartFileNotExist", culture1))
                             End If

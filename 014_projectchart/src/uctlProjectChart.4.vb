@@ -131,6 +131,7 @@ Partial Public Class uctlProjectChart
                 ' the matching access right.
                 If System.IO.File.Exists(szChartPath) = True Then
                     bIssue = gridIssue.ExportToXML(szChartPath)
+                    WriteFixedCost(Project1.Project)
                     bIssue = Project1.Save(szIssuePath)
                     Try
                         Dim CompressionHelper As CompressionHelper

@@ -361,7 +361,6 @@ Partial Public Class uctlProjectChart
                                 End Select
                             End If
                         Next
-                        Exit For
                     End If
                 Next
             End If

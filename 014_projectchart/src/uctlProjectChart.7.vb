@@ -35,15 +35,15 @@ Partial Public Class uctlProjectChart
             Dim nJCost As Double = 0
 
             ' Trims the path back to the folder that holds the project's own folder, so the file
-            ' is always base\ID\ID_Summary.xml. For example, "C:\Docs\P1\plan.mpx" with ID "P1"
-            ' becomes "C:\Docs\" and then "C:\Docs\P1\P1_Summary.xml". A match at position 0
+            ' is always base\ID\ID_summary.xml. For example, "C:\Docs\P1\plan.mpx" with ID "P1"
+            ' becomes "C:\Docs\" and then "C:\Docs\P1\P1_summary.xml". A match at position 0
             ' leaves the path unchanged.
             nLastIndex = szDataPath.LastIndexOf(szProjectID)
             If nLastIndex > 0 And szProjectID <> "" Then
                 szDataPath = szDataPath.Substring(0, nLastIndex)
             End If
             xmlDoc = XmlHelper.CreateXmlDocument()
-            szFileName = szDataPath & szProjectID & "\" & szProjectID & "_Summary.xml"
+            szFileName = szDataPath & szProjectID & "\" & szProjectID & "_summary.xml"
             ' Summaries are only appended to an existing file; when the file is missing, nothing
             ' is written.
             If File.Exists(szFileName) = True Then
@@ -246,7 +246,7 @@ Partial Public Class uctlProjectChart
                 szDataPath = szDataPath.Substring(0, nLastIndex)
             End If
             xmlDoc = XmlHelper.CreateXmlDocument()
-            szFileName = szDataPath & szProjectID & "\" & szProjectID & "_Summary.xml"
+            szFileName = szDataPath & szProjectID & "\" & szProjectID & "_summary.xml"
             If File.Exists(szFileName) = True Then
                 xmlDoc.Load(szFileName)
                 xmlJALTAVANNode = xmlDoc.SelectSingleNode("/ProjectRoot")
@@ -312,7 +312,7 @@ Partial Public Class uctlProjectChart
                 szDataPath = szDataPath.Substring(0, nLastIndex)
             End If
             xmlDoc = XmlHelper.CreateXmlDocument()
-            szFileName = szDataPath & szProjectID & "\" & szProjectID & "_Summary.xml"
+            szFileName = szDataPath & szProjectID & "\" & szProjectID & "_summary.xml"
             If File.Exists(szFileName) = True Then
                 xmlDoc.Load(szFileName)
                 xmlJALTAVANNode = xmlDoc.SelectSingleNode("/ProjectRoot")
@@ -325,14 +325,10 @@ Partial Public Class uctlProjectChart
                         ' The match compares the stored BaseLineDate text exactly, which is the
                         ' name, a space and the timestamp written by WriteSummary.
                         If szTmp(nLastIndex) = szBaseline Then
-                            xmlBaseList.Item(nLastIndex).RemoveAll()
+                            xmlJALTAVANNode.RemoveChild(xmlBaseList.Item(nLastIndex))
                             Exit For
                         End If
                     Next
-                    ' After the matched entry is emptied, the first BaselineSummary element in
-                    ' document order is detached from the root, and then the file is saved.
-                    xmlBaseNode = xmlJALTAVANNode.SelectSingleNode("/ProjectRoot/BaselineSummary")
-                    xmlJALTAVANNode.RemoveChild(xmlBaseNode)
                 End If
                 xmlDoc.Save(szFileName)
             End If

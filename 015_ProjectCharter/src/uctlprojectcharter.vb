@@ -148,7 +148,7 @@ Public Class uctlprojectcharter
                 kpmslib.SendPCInfo(bConnected, ex.ToString)
             End Try
             Cursor.Current = Cursors.Default
-            Dim blResult As Boolean = kpmslib.LockRecord("charter", "1", szHttpPath, szProjectID, szOutput2)
+            Dim blResult As Boolean = kpmslib.LockRecord("charter", "0", szHttpPath, szProjectID, szOutput2)
             ' Neither Success nor Failure is shown when LockRecord returns False.
             If blResult Then
                 MessageBox.Show(IIf(ws.State = UploadState.Complete, "Success", "Failure"))

@@ -11,11 +11,13 @@ Public Class CurrentResourcesReport
 
     ''' <summary>
     ''' Each entry is used as both the project folder name and the file name prefix under
-    ''' App.gtxt_ProjectPath. It must hold at least nReport entries.
+    ''' the data folder. It must hold at least nReport entries.
     ''' </summary>
     Public szReport() As String
     Public nReport As Integer
     Public szReportType As String
+    ' The data folder that the project picker leaves in App.gtxt_ProjectPath, taken at Load.
+    Private szDataPath As String
 
     Private Sub initReport()
         Try
@@ -196,6 +198,7 @@ Public Class CurrentResourcesReport
 
     Private Sub CurrentResourcesReport_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
+        szDataPath = App.gtxt_ProjectPath
         ' Must run before filling, because it sets the column count and headers that the fill
         ' methods write into.
         initReport()
@@ -306,12 +309,12 @@ Public Class CurrentResourcesReport
         For ndx = 0 To nReport - 1
             Dim szChartPath As String
 
-            ' Path layout is <ProjectPath>\remote or \local\<name>\<name>_summary.xml, depending
+            ' Path layout is <DataPath>\remote or \local\<name>\<name>_summary.xml, depending
             ' on App.gtxt_CurrentMode.
             If App.gtxt_CurrentMode = "Online" Then
-                szChartPath = App.gtxt_ProjectPath + "\remote\" + szReport(ndx) + "\" + szReport(ndx) + "_summary.xml"
+                szChartPath = szDataPath + "\remote\" + szReport(ndx) + "\" + szReport(ndx) + "_summary.xml"
             Else
-                szChartPath = App.gtxt_ProjectPath + "\local\" + szReport(ndx) + "\" + szReport(ndx) + "_summary.xml"
+                szChartPath = szDataPath + "\local\" + szReport(ndx) + "\" + szReport(ndx) + "_summary.xml"
             End If
 
             If IO.File.Exists(szChartPath) Then
@@ -416,12 +419,12 @@ Public Class CurrentResourcesReport
 
                     coTotalCost = Convert.ToDouble(szButget(0))
                     ' Planned value is the budget prorated by elapsed days. For example, a budget
-                    ' of 1000, 10 days elapsed and a 40-day plan give 250. This needs nDayDiff to
-                    ' be non-zero, because the quotient is stored in a Long.
-                    coPlannedWorkAtDate = (nTimeGap * coTotalCost) / nDayDiff
-                    ' This is the budget multiplied by the stripped percentage figure. For
-                    ' example, 1000 and "40" give 40000, and an empty percentage gives 0.
-                    coDouble = coTotalCost * IIf(szPercentCompleted(0) <> "", szPercentCompleted(0), 0)
+                    ' of 1000, 10 days elapsed and a 40-day plan give 250. A plan of zero days
+                    ' counts as one day.
+                    coPlannedWorkAtDate = (nTimeGap * coTotalCost) / Math.Max(nDayDiff, 1)
+                    ' This is the budget times the stripped percentage figure over 100. For
+                    ' example, 1000 and "40" give 400, and an empty percentage gives 0.
+                    coDouble = coTotalCost * IIf(szPercentCompleted(0) <> "", szPercentCompleted(0), 0) / 100
                     coActualCost = Convert.ToDouble(szActualCost(0))
                     gdCurrentReport.Cell(ndx + 1, 12).Text = String.Format("{0:f}", coDouble - coActualCost)
                     gdCurrentReport.Cell(ndx + 1, 13).Text = String.Format("{0:f}", coDouble - coPlannedWorkAtDate)
@@ -442,14 +445,14 @@ Public Class CurrentResourcesReport
                             gdCurrentReport.Cell(ndx + 1, 14).Text = "NIL"
                         Else
                             ' The ratio is earned value over actual cost. For example, a budget of
-                            ' 1000, earned value 500 and actual cost 400 give 1.25. Column 16 then
+                            ' 1000, earned value 500 and actual cost 400 give 1.25. Column 14 then
                             ' gets 1000 / 1.25 = 800, column 15 gets 800 - 400 = 400, and column
-                            ' 14 gets 1000 - 800 = 200.
+                            ' 16 gets 1000 - 800 = 200.
                             gdCurrentReport.Cell(ndx + 1, 10).Text = String.Format("{0:f}", coDouble / coActualCost)
 
-                            gdCurrentReport.Cell(ndx + 1, 16).Text = String.Format("{0:f}", coTotalCost / (coDouble / coActualCost))
+                            gdCurrentReport.Cell(ndx + 1, 14).Text = String.Format("{0:f}", coTotalCost / (coDouble / coActualCost))
                             gdCurrentReport.Cell(ndx + 1, 15).Text = String.Format("{0:f}", (coTotalCost / (coDouble / coActualCost)) - coActualCost)
-                            gdCurrentReport.Cell(ndx + 1, 14).Text = String.Format("{0:f}", coTotalCost - (coTotalCost / (coDouble / coActualCost)))
+                            gdCurrentReport.Cell(ndx + 1, 16).Text = String.Format("{0:f}", coTotalCost - (coTotalCost / (coDouble / coActualCost)))
 
 
                         End If
@@ -490,10 +493,10 @@ Public Class CurrentResourcesReport
             ridx1 = 1
             For ridx = 0 To nReport - 1
                 If App.gtxt_CurrentMode = "Online" Then
-                    ' Path layout is <ProjectPath>\remote or \local\<name>\<name>_chart.xml.
-                    szChartPath = App.gtxt_ProjectPath + "\remote\" + szReport(ridx) + "\" + szReport(ridx) + "_chart.xml"
+                    ' Path layout is <DataPath>\remote or \local\<name>\<name>_chart.xml.
+                    szChartPath = szDataPath + "\remote\" + szReport(ridx) + "\" + szReport(ridx) + "_chart.xml"
                 Else
-                    szChartPath = App.gtxt_ProjectPath + "\local\" + szReport(ridx) + "\" + szReport(ridx) + "_chart.xml"
+                    szChartPath = szDataPath + "\local\" + szReport(ridx) + "\" + szReport(ridx) + "_chart.xml"
                 End If
 
                 If IO.File.Exists(szChartPath) Then

@@ -10,6 +10,8 @@ Public Class MergeCharts
     ''' </summary>
     Public szProject(nProject) As String
     Private bDone As Boolean = False
+    ' The data folder that the project picker leaves in App.gtxt_ProjectPath, taken at Load.
+    Private szDataPath As String
 
     'Generate the charts
     '**************************************************************
@@ -165,6 +167,7 @@ Public Class MergeCharts
         ProjectView1.FindToolStripButtonVisible = True
         ProjectView1.PrintToolStripButtonVisible = False
 
+        szDataPath = App.gtxt_ProjectPath
         Timer1.Interval = 1000
         Timer1.Enabled = True
         Timer1.Start()
@@ -178,9 +181,9 @@ Public Class MergeCharts
         If bDone = False Then
             Dim i As Integer
             For i = 0 To nProject - 1 Step 1
-                ' For a project "A" this reads App.gtxt_ProjectPath\local\A\A_chart.xml, the same
+                ' For a project "A" this reads <DataPath>\local\A\A_chart.xml, the same
                 ' naming the Open dialog filter expects.
-                Dim FileName As String = App.gtxt_ProjectPath + "\local\" + szProject(i) + "\" + szProject(i) + "_chart.xml"
+                Dim FileName As String = szDataPath + "\local\" + szProject(i) + "\" + szProject(i) + "_chart.xml"
 
                 Me.GenerateCharts(FileName)
 

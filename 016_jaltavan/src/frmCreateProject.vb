@@ -56,13 +56,13 @@ Public Class frmCreateProject
                 CreateDirectory(szProjectBasePath)
             End If
 
-            App.gtxt_ProjectPath = szProjectBasePath & "\" & txtProjectID.Text
             ' An existing folder means the ID is already taken, so this check must run before the
-            ' folder is created.
-            If CheckDirectory(App.gtxt_ProjectPath) Then
+            ' folder is created, and before the open project's path is changed.
+            If CheckDirectory(szProjectBasePath & "\" & txtProjectID.Text) Then
                 MessageBox.Show(g_res.GetString("ProjectIDExist", g_culture1))
                 Exit Sub
             End If
+            App.gtxt_ProjectPath = szProjectBasePath & "\" & txtProjectID.Text
 
             ' Later failure paths clear only gtxt_ProjectID; the folder and the tree node text set
             ' here stay.
@@ -71,7 +71,8 @@ Public Class frmCreateProject
             App.frmMain.XpPanel1.Enabled = True
             App.frmMain.tvProject1.Nodes(0).Nodes(0).Text = txtProjectID.Text
 
-            If App.gtxt_CurrentMode = "Offline" Then
+            ' Both modes keep the summary in the project folder; online the server also records
+            ' the project.
                 Dim szXMLFileName As String = szProjectBasePath & "\" & txtProjectID.Text.Trim & "\" & _
                                                 txtProjectID.Text & szExtension
 
@@ -103,7 +104,7 @@ Public Class frmCreateProject
                     gtxt_ProjectID = ""
                     SendPCInfo(App.bConnected, ex.ToString)
                 End Try
-            Else
+            If App.gtxt_CurrentMode <> "Offline" Then
                 Dim Form_data As New System.Net.WebClient
                 With Form_data.QueryString
                     .Add("pid", txtProjectID.Text)

@@ -33,7 +33,7 @@ Public Class frmDataDirectory
                         Exit Sub
                     End If
 
-                    If CheckDirectory(szDataDir) = True Then
+                    If CheckDirectory(txtDataDirectory.Text) = True Then
                         ' Exit Select leaves only the Select, so the form still closes after a
                         ' failed write.
                         If WriteToRegistry(Microsoft.Win32.RegistryHive.LocalMachine, "SOFTWARE\RealProject\", "DataPath", txtDataDirectory.Text) = False Then
@@ -59,10 +59,10 @@ Public Class frmDataDirectory
 
                 ' The project name is the last path segment, e.g. "C:\Data\local\Alpha" gives
                 ' "Alpha".
-                pos = txtDataDirectory.Text.LastIndexOf("\")
+                pos = txtDataDirectory.Text.LastIndexOfAny("\/".ToCharArray())
                 szProjectName = txtDataDirectory.Text.Substring(pos + 1, txtDataDirectory.Text.Length - pos - 1)
-                ' A folder counts as a project only if it holds <name>_Summary.xml.
-                If File.Exists(txtDataDirectory.Text + "\" + szProjectName + "_Summary.xml") = False Then
+                ' A folder counts as a project only if it holds <name>_summary.xml.
+                If File.Exists(txtDataDirectory.Text + "\" + szProjectName + "_summary.xml") = False Then
                     MessageBox.Show(g_res.GetString("NotProjectDirectory", g_culture1))
                     Exit Sub
                 End If
@@ -98,7 +98,7 @@ Public Class frmDataDirectory
 
                 ' This strips the folder and extension, e.g. "D:\Backup\Alpha.zip" gives "Alpha".
                 ' A name with no dot makes Substring throw.
-                pos = txtDataDirectory.Text.LastIndexOf("\")
+                pos = txtDataDirectory.Text.LastIndexOfAny("\/".ToCharArray())
                 szProjectName = txtDataDirectory.Text.Substring(pos + 1, txtDataDirectory.Text.Length - pos - 1)
                 pos = szProjectName.LastIndexOf(".")
                 szProjectName = szProjectName.Substring(0, pos)

@@ -185,6 +185,7 @@ Public Class frmLogonForm
                     result(0) = result(0).Trim
                     If result(0).CompareTo(Me.txtUserID.Text) = 0 Then
                         If str_role(0).CompareTo("1") <> 0 Then
+                            szRole = XmlHelper.QueryField(xmlRet, "/userRoot/userTable", "role")(0)
                         Else
                             Return 2
                         End If

@@ -61,6 +61,17 @@ Partial Public Class frmMainForm
         AddHandler balloonHelp.Disposed, AddressOf Me.RecreateBalloon
     End Sub
 
+    ''' <summary>
+    ''' Load may end the program (Application.Exit), which under Mono disposes this form before
+    ''' showing it has finished: the disposed form is then left unshown.
+    ''' </summary>
+    Protected Overrides Sub SetVisibleCore(ByVal value As Boolean)
+        Try
+            MyBase.SetVisibleCore(value)
+        Catch ex As ObjectDisposedException When IsDisposed
+        End Try
+    End Sub
+
     'Form overrides dispose to clean up the component list.
     Protected Overloads Overrides Sub Dispose(ByVal disposing As Boolean)
         ' Managed components are released only on an explicit Dispose, not from the finalizer.

@@ -463,6 +463,10 @@ Partial Public Class frmMainForm
 
     End Sub
 
+    Private Sub mnuSaveProject_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSaveProject.Click
+        SaveProject()
+    End Sub
+
     Private Sub CreateProject()
         Dim frmCreateProject As New frmCreateProject
 
@@ -551,7 +555,8 @@ Partial Public Class frmMainForm
 
             ' Every property is assigned before init(), which reads them.
             Me.UctlDocumentIndex1.szProjectID = gtxt_ProjectID.Trim
-            Me.tvDocument.Nodes(0).Nodes(0).Text = Me.UctlDocumentIndex1.szProjectID
+            Me.tvDocument.Nodes(0).Text = Me.UctlDocumentIndex1.szProjectID
+            UctlDocumentIndex1.szDocPath = gtxt_ProjectPath
             UctlDocumentIndex1.szLoginID = gtxt_userid
             UctlDocumentIndex1.szCurrentMode = gtxt_CurrentMode
             UctlDocumentIndex1.szHttpPath = gtxt_httpsite
@@ -592,6 +597,16 @@ Partial Public Class frmMainForm
     Private Sub InitalControl()
 
         Cursor.Current = Cursors.WaitCursor
+
+        ' Each panel also gets its row of the rights (as SelectedKnowledgeArea gives it), which
+        ' its online save checks even when the panel has not been shown.
+        Dim panels() As Object = {Uctlprojectcharter2, Uctlprojectsow2, Uctlprojectwbsm1, UctlProjectChart1, Uctlprojectcost2, UCtlProjectRisk2, Uctlprojectcontrol2, Uctlprojectrc2, Ctlprojectcp1, Uctlprojectlesson2}
+        For i As Integer = 0 To panels.Length - 1
+            Dim szRights() As String = panels(i).szAccessRights
+            For j As Integer = 0 To 3
+                szRights(j) = szAccessRights(i + 2, j + 1)
+            Next
+        Next
 
         Ctlprojectcp1.szProjectID = gtxt_ProjectID.Trim
         Ctlprojectcp1.szDocPath = gtxt_ProjectPath.Trim
@@ -832,6 +847,14 @@ Partial Public Class frmMainForm
                         Else
                             Me.llTimesheet.Enabled = False
                         End If
+                        mnuUUser.Enabled = True
+                        mnuURole.Enabled = True
+                        AddUserToolStripMenuItem.Enabled = True
+                        AddRoleToolStripMenuItem.Enabled = True
+                        UpdateUserToolStripMenuItem.Enabled = True
+                        UpdateRoleToolStripMenuItem.Enabled = True
+                        DeleteUserToolStripMenuItem.Enabled = True
+                        DeleteRoleToolStripMenuItem.Enabled = True
                         ' Access rights are fetched only when the logon produced a role.
                         If Not gtxt_ProjectRole Is Nothing Then
                             GetAccessRight()

@@ -216,6 +216,7 @@ Partial Public Class frmMainForm
 
     Private Sub ProjectStatusReportsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ProjectStatusReportsToolStripMenuItem.Click
         Dim frm1 As New frmSelectProject
+        Dim szProjectPath As String = App.gtxt_ProjectPath
         frm1.blReport = True
         frm1.ShowDialog()
 
@@ -228,11 +229,14 @@ Partial Public Class frmMainForm
             frm.szReportType = "S"
             frm.Show()
         End If
+        ' The picker left the data folder in the path, which the report took at Load.
+        App.gtxt_ProjectPath = szProjectPath
 
     End Sub
 
     Private Sub ResourcesManagementReportsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ResourcesManagementReportsToolStripMenuItem.Click
         Dim frm1 As New frmSelectProject
+        Dim szProjectPath As String = App.gtxt_ProjectPath
         frm1.blReport = True
         frm1.ShowDialog()
 
@@ -245,6 +249,8 @@ Partial Public Class frmMainForm
             frm.szReportType = "R"
             frm.Show()
         End If
+        ' The picker left the data folder in the path, which the report took at Load.
+        App.gtxt_ProjectPath = szProjectPath
 
     End Sub
 
@@ -272,6 +278,7 @@ Partial Public Class frmMainForm
 
     Private Sub MerageChartsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MerageChartsToolStripMenuItem.Click
         Dim frm1 As New frmSelectProject
+        Dim szProjectPath As String = App.gtxt_ProjectPath
         frm1.blReport = True
         frm1.ShowDialog()
 
@@ -283,6 +290,8 @@ Partial Public Class frmMainForm
 
             frm.Show()
         End If
+        ' The picker left the data folder in the path, which the merge took at Load.
+        App.gtxt_ProjectPath = szProjectPath
 
 
     End Sub
@@ -300,7 +309,7 @@ Partial Public Class frmMainForm
                 SkinEngine1.SkinAllForm = True
                 SkinEngine1.Active = True
 
-                If Not WriteToRegistry(Microsoft.Win32.RegistryHive.LocalMachine, "SOFTWARE\LanleRen\", "Skin", skn) Then
+                If Not WriteToRegistry(Microsoft.Win32.RegistryHive.LocalMachine, "SOFTWARE\RealProject\", "Skin", skn) Then
                     MessageBox.Show(g_res.GetString("UnableToUpdateSkin", g_culture1))
                 End If
             End If

@@ -107,7 +107,7 @@ Public Class frmSelectProject
             lstItem1 = New ListViewItem
             i = 0
             For Each dirChild In dirArray
-                lstItem1 = lvProject.Items.Add(dirChild.ToString, i)
+                lstItem1 = lvProject.Items.Add(dirChild.Name, i)
                 lstItem1.SubItems.Add(dirChild.CreationTime)
                 lstItem1.SubItems.Add(dirChild.LastAccessTime)
                 i = i + 1
@@ -303,6 +303,16 @@ Public Class frmSelectProject
 
                 If CheckDirectory(gtxt_ProjectPath) = False Then
                     CreateDirectory(gtxt_ProjectPath)
+                End If
+                ' A server project not made here gets its summary from its row, as
+                ' frmCreateProject writes it.
+                If gtxt_CurrentMode = "Online" AndAlso Not File.Exists(gtxt_ProjectPath & "\" & gtxt_ProjectID & "_summary.xml") Then
+                    Dim xmlSummary As XmlDocument = XmlHelper.CreateXmlDocument()
+                    Dim nodeProject As XmlNode = xmlSummary.AppendChild(xmlSummary.CreateElement("ProjectRoot")).AppendChild(xmlSummary.CreateElement("ProjectTable"))
+                    XmlHelper.CreateAttribute(nodeProject, "ProjectID", gtxt_ProjectID)
+                    XmlHelper.CreateAttribute(nodeProject, "ExpectedStartDate", szTemp)
+                    XmlHelper.CreateAttribute(nodeProject, "ExpectedCompletionDate", lvProject.SelectedItems(0).SubItems(2).Text)
+                    xmlSummary.Save(gtxt_ProjectPath & "\" & gtxt_ProjectID & "_summary.xml")
                 End If
 
                 szDataDirectory = gtxt_ProjectPath

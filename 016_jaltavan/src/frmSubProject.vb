@@ -60,16 +60,16 @@ Public Class frmSubProject
 
                     bFound = False
                     For nII = 0 To ListSelected.Items.Count - 1
-                        If ListSelected.Items(nII) = subdirInfo.ToString Then
+                        If ListSelected.Items(nII) = subdirInfo.Name Then
                             bFound = True
                         End If
                     Next
 
                     ' A folder is offered only if it isn't already selected and isn't the current
                     ' project itself.
-                    If bFound = False And subdirInfo.ToString <> szProjectID Then
+                    If bFound = False And subdirInfo.Name <> szProjectID Then
 
-                        ListProjects.Items.Add(subdirInfo.ToString)
+                        ListProjects.Items.Add(subdirInfo.Name)
 
                     End If
 
@@ -226,8 +226,8 @@ Public Class frmSubProject
 
             XmlData = XmlHelper.CreateXmlDocument()
 
-            ' e.g. "C:\Data\" and "P1" give "C:\Data\P1\P1_Summary.xml".
-            szFilePath = szDataPath & szProjectID & "\" & szProjectID & "_Summary.xml"
+            ' e.g. "C:\Data\" and "P1" give "C:\Data\P1\P1_summary.xml".
+            szFilePath = szDataPath & szProjectID & "\" & szProjectID & "_summary.xml"
             If File.Exists(szFilePath) Then
                 XmlData.Load(szFilePath)
                 XmlNodeList = XmlData.SelectNodes("/ProjectRoot/SubProject")

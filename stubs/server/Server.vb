@@ -5,7 +5,8 @@
 ' data.xml (users, roles, projects, locks, documents), projects\<pid>\ (each project's files)
 ' and Uploads\ (uploaded and staged files).
 ' Start: mono server.exe <port> <datafolder> [--user ID --password PW --role NAME [--acl 0101...]]
-' A data.xml already in the folder is kept; the options add a first user and role if missing.
+' A data.xml already in the folder is kept; the options add a first user and role if missing (a
+' role given without --acl is the administrator's, with every right).
 Imports System.IO
 Imports System.IO.Compression
 Imports System.Net
@@ -246,8 +247,19 @@ Module Server
         Return "OK"
     End Function
 
-    ''' <summary>Action 5 records a document of a project and answers its new ID.</summary>
+    ''' <summary>
+    ''' Action 5 records a document of a project and answers its new ID; Action 4 lists the
+    ''' project's documents, of the category when one is sent.
+    ''' </summary>
     Private Function DocumentScript(ByVal q As Specialized.NameValueCollection) As String
+        If q("Action") = "4" Then
+            Dim xmlReply As New XmlDocument
+            xmlReply.LoadXml(Rows("document", "pid", Nothing, q("pid")))
+            For Each doc As XmlElement In xmlReply.SelectNodes("/documentRoot/documentTable").Cast(Of XmlElement).ToList()
+                If Not String.IsNullOrEmpty(q("category")) AndAlso doc.GetAttribute("category") <> q("category") Then doc.ParentNode.RemoveChild(doc)
+            Next
+            Return xmlReply.OuterXml
+        End If
         If q("Action") <> "5" Then Throw New Exception("Unknown action " & q("Action"))
         If FindRow("summary", "pid", q("pid")) Is Nothing Then Throw New Exception("Project " & q("pid") & " not found")
         Dim nID As Integer = xmlData.DocumentElement.SelectSingleNode("documentRoot").ChildNodes.Count + 1
@@ -258,6 +270,7 @@ Module Server
         row.SetAttribute("documentid", CStr(nID))
         row.SetAttribute("pid", q("pid"))
         row.SetAttribute("login", q("login"))
+        row.SetAttribute("created", DateTime.Now.ToString("yyyy-MM-dd HH:mm"))
         SetFields(row, q, True)
         Return CStr(nID)
     End Function

@@ -1,0 +1,382 @@
+Imports System.IO
+Imports System.Reflection
+Imports System.Xml
+Imports DlhSoft.ProjectManagement.Framework
+Imports jaltavan.pert
+Imports projectchart
+Imports Xunit
+
+''' <summary>
+''' The chart panel (014) as the main form hosts it: the Gantt chart generated from a WBS file and
+''' the PERT table, task and progress updates, baselines, the resource sheet and its costs, the
+''' chart and issue register saved and opened again, and sub-projects.
+''' </summary>
+Public Class ProjectChartTests
+
+    Private Shared Function Node(expanded As Boolean, parent As Integer, note As String) As String
+        Return String.Format("<Node><Data key=""Expanded"">{0}</Data><Data key=""Note"">{1}</Data><Data key=""Text"">t</Data><Data key=""Parent"">{2}</Data></Node>", expanded, note, parent)
+    End Function
+
+    ''' <summary>A WBS task's Note as the WBS panel writes it.</summary>
+    Private Shared Function Wbs(no As String, desc As String, duration As String, Optional after As String = "", Optional person As String = "", Optional cost As String = "") As String
+        Dim pairs() As String = {"TaskNo", no, "PersonAssigned", person, "TaskDescription", desc, "Cost", cost, "Duration", duration,
+                                 "AfterTask", after, "CostType", If(cost = "", "W", "F")}
+        Dim note As String = ""
+        For i As Integer = 0 To pairs.Length - 1 Step 2
+            note &= kpmslib.GenXMLString(pairs(i), pairs(i + 1), "[", "]")
+        Next
+        Return note
+    End Function
+
+    ''' <summary>
+    ''' Project P1 from 1 Jan 2024 (a Monday) with a WBS: Design (1) holds Sketch (1.1, Ann) and
+    ''' Review (1.2 after 1.1, Ann and Bob); Build (2 after 1.2, Bob, fixed cost 500); Ship (3 after
+    ''' the summary task 1). The PERT table gives expected durations for 1.1, 1.2 and 2. The chart is
+    ''' generated with the expected durations.
+    ''' </summary>
+    Private Shared Function GeneratedChart(f As jaltavan.frmMainForm, Optional id As String = "P1") As uctlProjectChart
+        If id = "P1" Then NewDataDir() Else id = "P1"
+        Dim dir As String = CreateProject(f, id, #1/1/2024#, #6/30/2024#)
+        Dim summary As New XmlDocument
+        summary.Load(Path.Combine(dir, id & "_summary.xml"))
+        For Each p In {"1.1 3 4", "1.2 2 1", "2 6 5"}
+            Dim e As XmlElement = summary.CreateElement("PERTTable")
+            e.SetAttribute("TaskNo", p.Split(" "c)(0))
+            e.SetAttribute("Duration", p.Split(" "c)(1))
+            e.SetAttribute("EDuration", p.Split(" "c)(2))
+            summary.DocumentElement.AppendChild(e)
+        Next
+        summary.Save(Path.Combine(dir, id & "_summary.xml"))
+        File.WriteAllText(Path.Combine(dir, id & "_wbs.xml"), "<NetronLightGraph>" & Node(True, -1, "Project - " & id) &
+            Node(True, 0, Wbs("1", "Design", "2")) & Node(False, 1, Wbs("1.1", "Sketch", "3", "", "Ann")) &
+            Node(False, 1, Wbs("1.2", "Review", "2", "1.1", "Ann,Bob")) & Node(False, 0, Wbs("2", "Build", "4", "1.2", "Bob", "500")) &
+            Node(False, 0, Wbs("3", "Ship", "1", "1")) & "</NetronLightGraph>")
+        CallPrivate(f, "SelectedKnowledgeArea", "Chart", 0)
+        Dim c As uctlProjectChart = f.UctlProjectChart1
+        WhenShown(Of frmGenerateChart)(Sub(d)
+                                           d.chkPERT.Checked = True
+                                           d.rbExpected.Checked = True
+                                           d.btGenerate.PerformClick()
+                                       End Sub)
+        Click(c, c.tsGenerate)
+        Return c
+    End Function
+
+    ''' <summary>A tsChart button: the panel handles the strip's ItemClicked.</summary>
+    Private Shared Sub Click(c As uctlProjectChart, item As ToolStripItem)
+        CallPrivate(c, "tsChart_ItemClicked", c.tsChart, New ToolStripItemClickedEventArgs(item))
+    End Sub
+
+    Private Shared Sub ShowTab(c As uctlProjectChart, index As Integer)
+        c.JaltavanTabControl1.SelectTab(index)
+        CallPrivate(c, "JaltavanTabControl1_Selected", c.JaltavanTabControl1, New TabControlEventArgs(c.JaltavanTabControl1.TabPages(index), index, TabControlAction.Selected))
+    End Sub
+
+    Private Shared Function Tasks(c As uctlProjectChart) As Task()
+        Return c.Project1.Project.Tasks.ToArray()
+    End Function
+
+    Private Shared Function Field(tag As Object, name As String) As String
+        Return kpmslib.RetrieveXMLString(name, CStr(tag), "[", "]")
+    End Function
+
+    Private Shared Function Rows(g As FlexCell.Grid, Optional fromCol As Integer = 1) As String()
+        Return Enumerable.Range(1, g.Rows - 1).Select(Function(r) String.Join("|", Enumerable.Range(fromCol, g.Cols - fromCol).Select(Function(col) g.Cell(r, col).Text))).ToArray()
+    End Function
+
+    ''' <summary>The resources panel (toolbar Resources): Ann 10 and 15 an hour, Bob 20 and 30.</summary>
+    Private Shared Sub SetRates(c As uctlProjectChart)
+        WhenShown(Function(frm) frm.Text = "Resources",
+                  Sub(frm)
+                      Dim g = CType(frm.Controls.Find("gridResources", True)(0), DataGridView)
+                      g.Rows(0).SetValues("Ann", "10", "15")
+                      g.Rows(1).SetValues("Bob", "20", "30")
+                      CType(frm.Controls.Find("btnOK", True)(0), Button).PerformClick()
+                  End Sub)
+        Click(c, c.tsResource)
+    End Sub
+
+    ''' <summary>Clicks a row of the resource sheet, then types hours into the daily grid.</summary>
+    Private Shared Sub TypeHours(c As uctlProjectChart, sheetRow As Integer, ParamArray cells() As String)
+        c.gdResourceSheet.SelectBlock(sheetRow, 2, sheetRow, 2)
+        CallPrivate(c, "gdResourceSheet_Click", c.gdResourceSheet, EventArgs.Empty)
+        For Each cell In cells
+            Dim p() As String = cell.Split(","c)
+            c.gdTaskDetails.Cell(CInt(p(0)), CInt(p(1))).Text = p(2)
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub GenerateBuildsTheGanttChartFromWbsAndPertDurations()
+        Dim c = GeneratedChart(NewMainForm())
+        Dim shown = Tasks(c).Select(Function(t) String.Format("{0} {1} {2} {3:MM-dd}..{4:MM-dd} <{5}> {6}", t.WbsCode, t.Name, t.DurationString,
+                                                              t.Start, t.Finish, String.Join(",", t.Dependencies.Select(Function(d) d.DependentOfTask.Name)), t.AssignmentsString))
+        ' Sketch, Review and Build take their own expected PERT durations; a link to the summary
+        ' task Design is not made.
+        Assert.Equal({"1 Design 5d? 01-01..01-05 <> ", "1.1 Sketch 4d? 01-01..01-04 <> Ann", "1.2 Review 1d? 01-05..01-05 <Sketch> Ann, Bob",
+                      "2 Build 5d? 01-08..01-12 <Review> Bob", "3 Ship 1d? 01-01..01-01 <> "}, shown)
+        Assert.Equal("500", Field(Tasks(c)(3).Tag, "cost"))
+        Assert.Equal(2, c.Project1.Project.Resources.Count)
+    End Sub
+
+    <Fact>
+    Public Sub UpdateTaskRecordsProgressFixedCostAndActualDates()
+        Dim c = GeneratedChart(NewMainForm())
+        Dim sketch As Task = Tasks(c)(1)
+        c.Project1.SelectedTask = sketch
+        WhenShown(Of TaskView)(Sub(d)
+                                   d.nuCompleted.Value = 40
+                                   d.rbFixed.Checked = True
+                                   d.txtCost.Text = "250"
+                                   d.btOK.PerformClick()
+                               End Sub)
+        c.UpdateTaskToolStripMenuItem.PerformClick()
+        Assert.Equal(40.0, sketch.PercentCompleted)
+        Assert.Equal("In Progress", sketch.StatusString)
+        Assert.Equal("250", Field(sketch.Tag, "cost"))
+        Assert.NotEqual("", Field(sketch.Tag, "actualstart"))
+        Assert.Equal("", Field(sketch.Tag, "actualfinish"))
+
+        ' Opened again the dialog shows the 40 % it wrote; finishing stamps the actual finish.
+        Dim shown As Decimal = -1
+        WhenShown(Of TaskView)(Sub(d)
+                                   shown = d.nuCompleted.Value
+                                   d.nuCompleted.Value = 100
+                                   d.btOK.PerformClick()
+                               End Sub)
+        c.UpdateTaskToolStripMenuItem.PerformClick()
+        Assert.Equal(40D, shown)
+        Assert.Equal("Completed", sketch.StatusString)
+        Assert.NotEqual("", Field(sketch.Tag, "actualfinish"))
+    End Sub
+
+    <Fact>
+    Public Sub UpdateProjectMarksAllWorkCompleteThroughTheDate()
+        Dim c = GeneratedChart(NewMainForm())
+        WhenShown(Of UpdateProject)(Sub(d)
+                                        d.rbUpdateProject2.Checked = True
+                                        d.rbProject.Checked = True
+                                        d.nuComplete.Value = 100
+                                        d.dpReschedule.Value = #1/10/2024 5:00:00 PM#
+                                        d.btSend.PerformClick()
+                                    End Sub)
+        c.TaskInformationToolStripMenuItem.PerformClick()
+        Assert.Equal(#1/10/2024 5:00:00 PM#, Tasks(c)(1).Finish)
+        Assert.Equal("100%", c.Project1.Project.PercentCompletedString)
+        Dim unstarted, started, completed As Integer
+        c.GetTaskInfo(unstarted, started, completed)
+        Assert.Equal({0, 0, 4}, {unstarted, started, completed})
+    End Sub
+
+    <Fact>
+    Public Sub RescheduleMovesUncompletedWorkAfterTheDate()
+        Dim c = GeneratedChart(NewMainForm())
+        Dim sketch As Task = Tasks(c)(1)
+        c.Project1.SelectedTask = sketch
+        WhenShown(Of UpdateProject)(Sub(d)
+                                        d.rbUpdateProject2.Checked = True
+                                        d.rbProject2.Checked = True
+                                        d.nuComplete.Value = 50
+                                        d.btSend.PerformClick()
+                                    End Sub)
+        c.TaskInformationToolStripMenuItem.PerformClick()
+        Assert.Equal(50.0, sketch.PercentCompleted)
+        WhenShown(Of UpdateProject)(Sub(d)
+                                        d.rbUpdateProject.Checked = True
+                                        d.dpReschedule.Value = #1/15/2024#
+                                        d.btSend.PerformClick()
+                                    End Sub)
+        c.TaskInformationToolStripMenuItem.PerformClick()
+        ' Sketch's two remaining days and the tasks after it move past 15 Jan.
+        Assert.Equal({"01-01..01-16", "01-17..01-17", "01-18..01-24"},
+                     Tasks(c).Skip(1).Take(3).Select(Function(t) String.Format("{0:MM-dd}..{1:MM-dd}", t.Start, t.Finish)).ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub BaselinesAreSavedAndTheChosenOneCleared()
+        Dim c = GeneratedChart(NewMainForm())
+        For Each name In {"A", "B", "C"}
+            WhenShown(Of Baseline)(Sub(d)
+                                       d.txtBaseline.Text = name
+                                       d.rbEntire.Checked = (name = "B")
+                                       d.btSave.PerformClick()
+                                   End Sub)
+            c.SaveBaselineToolStripMenuItem.PerformClick()
+        Next
+        Dim file As String = Path.Combine(c.szDocPath, "P1_summary.xml")
+        Dim doc As New XmlDocument
+        doc.Load(file)
+        Assert.Equal({0, 5, 0}, doc.SelectNodes("//BaselineSummary").Cast(Of XmlNode).Select(Function(n) n.SelectNodes("TaskDetails").Count).ToArray())
+        WhenShown(Of Baseline)(Sub(d)
+                                   d.txtBaseline.Text = CStr(d.cbBaseline.Items(1))
+                                   d.btClear.PerformClick()
+                               End Sub)
+        c.ClearBaselineToolStripMenuItem.PerformClick()
+        doc.Load(file)
+        Assert.Equal({"A", "C"}, doc.SelectNodes("//BaselineSummary/@BaseLineDate").Cast(Of XmlNode).Select(Function(n) n.Value.Split(" "c)(0)).ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub ResourceSheetCostsWorkFromRatesAndDailyHours()
+        Dim c = GeneratedChart(NewMainForm())
+        SetRates(c)
+        ShowTab(c, 1)
+        ' Work costs hours at the rate, shared by the task's assignments; Build has a fixed cost.
+        Assert.Equal({"Ann|||||", "|Sketch|10|15|320|Work", "|Review|10|15|40|Work", "Bob|||||", "|Review|20|30|80|Work", "|Build|20|30|500|Fixed"}, Rows(c.gdResourceSheet))
+        Assert.Equal("940", CStr(c.Project1.Project.Tag))
+
+        ' Sketch's four days, 4 + 4 hours each; 2 hours overtime on the first day cost 15 each.
+        TypeHours(c, 2, "3,3,2")
+        Assert.Equal({"Sketch|Normal hours - Morning|4|4|4|4", "|Normal hours - Afternoon|4|4|4|4", "|Overtime hours|2|0|0|0"}, Rows(c.gdTaskDetails))
+        Assert.Equal("01-01-24", c.gdTaskDetails.Cell(0, 3).Text)
+        Assert.Equal("350", c.gdResourceSheet.Cell(2, 5).Text)
+    End Sub
+
+    <Fact>
+    Public Sub RetrievedChartKeepsItsFixedCostsAndOvertime()
+        Dim f = NewMainForm()
+        Dim c = GeneratedChart(f)
+        SetRates(c)
+        ShowTab(c, 1)
+        TypeHours(c, 2, "3,3,2", "3,4,3")
+        ShowTab(c, 0)
+        Assert.Empty(Messages(Sub() ClickToolbar(f, f.tsSaveAll)))
+        Dim chartFile As String = Path.Combine(c.szDocPath, "P1_chart.xml")
+        Dim notes As New XmlDocument
+        notes.LoadXml(XDocument.Load(chartFile).Root.Attribute("Notes").Value)
+        Assert.Equal("[cost]500[/cost]", notes.SelectSingleNode("//Value[@TaskName='Build']/@Cost").Value)
+        Assert.Equal({"2", "3", "0", "0"}, notes.SelectNodes("//WorkTime[@TaskName='Sketch']/@OverTime").Cast(Of XmlNode).Select(Function(n) n.Value).ToArray())
+
+        ' A new chart from the WBS, then Retrieve of the saved one.
+        WhenShown(Of frmGenerateChart)(Sub(d) d.btGenerate.PerformClick())
+        Click(c, c.tsGenerate)
+        WhenShown(Function(frm) frm.GetType().Name = "DialogForm",
+                  Sub(frm)
+                      Dim fd = GetType(FileDialog)
+                      CType(fd.GetField("fileNameComboBox", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(c.OpenFileDialog1), ComboBox).Text = chartFile
+                      CType(fd.GetField("openSaveButton", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(c.OpenFileDialog1), Button).PerformClick()
+                  End Sub)
+        Click(c, c.tsRetrieve)
+        ShowTab(c, 1)
+        Assert.Equal({"Ann|||||", "|Sketch|10|15|395|Work", "|Review|10|15|40|Work", "Bob|||||", "|Review|20|30|80|Work", "|Build|20|30|500|Fixed"}, Rows(c.gdResourceSheet))
+    End Sub
+
+    <Fact>
+    Public Sub IssueRegisterIsEditedSavedReopenedAndCounted()
+        NewDataDir()
+        Dim f = NewMainForm()
+        CreateProject(f, "P1", #1/1/2024#, #6/30/2024#)
+        Dim c As uctlProjectChart = f.UctlProjectChart1
+        Dim g As FlexCell.Grid = c.gridIssue
+        Dim actions() As String = {"Approve", "Defer", "Need Additional Informaiton", "Approve", "Escalate", "", "Disapprove"}
+        For i As Integer = 0 To actions.Length - 1
+            g.Cell(2 + i, 1).Text = (i + 1).ToString()
+            g.Cell(2 + i, 14).Text = actions(i)
+        Next
+        ' Rows: one more before issue 2, then issue 7 deleted. Columns: "Owner" before column 5;
+        ' "Issue No." can't be deleted.
+        g.SelectBlock(3, 1, 3, 1)
+        c.AddRowToolStripMenuItem.PerformClick()
+        g.SelectBlock(9, 1, 9, 1)
+        c.DToolStripMenuItem.PerformClick()
+        g.SelectBlock(2, 5, 2, 5)
+        WhenShown(Of jaltavan.control.frmAddColumnName)(Sub(d)
+                                           d.txtColumnName.Text = "Owner"
+                                           d.rbText.Checked = True
+                                           d.btSave.PerformClick()
+                                       End Sub)
+        c.AddColumnToolStripMenuItem.PerformClick()
+        g.SelectBlock(2, 1, 2, 1)
+        c.DeleteColumnToolStripMenuItem.PerformClick()
+        Assert.Equal({"Issue No.", "Owner", "Management Action"}, {g.Cell(0, 1).Text, g.Cell(0, 5).Text, g.Cell(0, 15).Text})
+        Assert.Empty(Messages(Sub() ClickToolbar(f, f.tsSaveAll)))
+
+        OpenProject(f, "P1")
+        Assert.Equal({"", "Owner", "6"}, {c.gridIssue.Cell(3, 1).Text, c.gridIssue.Cell(0, 5).Text, c.gridIssue.Cell(8, 1).Text})
+        Dim approve, disapprove, defer, info, other As Integer
+        c.GetIssues(approve, disapprove, defer, info, other)
+        Assert.Equal({2, 0, 1, 1, 1}, {approve, disapprove, defer, info, other})
+    End Sub
+
+    <Fact>
+    Public Sub SummaryGetsTheChartsFigures()
+        Dim f = NewMainForm()
+        Dim c = GeneratedChart(f)
+        SetRates(c)
+        ShowTab(c, 1)
+        c.Project1.SelectedTask = Tasks(c)(1)
+        WhenShown(Of TaskView)(Sub(d)
+                                   d.nuCompleted.Value = 100
+                                   d.btOK.PerformClick()
+                               End Sub)
+        c.UpdateTaskToolStripMenuItem.PerformClick()
+        WhenShown(Of Baseline)(Sub(d) d.btSave.PerformClick())
+        c.SaveBaselineToolStripMenuItem.PerformClick()
+        c.gridIssue.Cell(2, 1).Text = "1"
+        c.gridIssue.Cell(2, 14).Text = "Defer"
+
+        CallPrivate(f, "SelectedKnowledgeArea", "Summary", 0)
+        Dim s = f.UCtlProjectsummary2
+        Assert.Equal({"940", "940", "In Progress", "01/12/2024?"}, {s.szTotalCost, s.szBudget, s.szStatus, s.szFinish})
+        Assert.NotEqual("", s.szActualFinish)
+        Assert.Equal({3, 0, 1, 1}, {s.nUnstartedTask, s.nStartedTask, s.nCompletedTask, s.nIssueDefer})
+    End Sub
+
+    <Fact>
+    Public Sub SubProjectIsAddedOnceWithItsTasks()
+        Dim f = NewMainForm()
+        Dim c = GeneratedChart(f)
+        Assert.Empty(Messages(Sub() ClickToolbar(f, f.tsSaveAll)))
+        CreateProject(f, "P2", #2/1/2024#, #6/30/2024#)
+        WhenShown(Of jaltavan.frmSubProject)(Sub(d)
+                                                 d.ListProjects.SelectedIndex = 0
+                                                 d.btAdd.PerformClick()
+                                                 d.rbDetails.Checked = True
+                                                 d.btClose.PerformClick()
+                                             End Sub)
+        f.CreateToolStripMenuItem.PerformClick()
+        Dim outline = Tasks(c).Select(Function(t) t.WbsCode & " " & t.Name & " " & t.Start.ToString("MM-dd")).ToArray()
+        Assert.Equal({"1 P1 01-01", "1.1 Design 01-01", "1.1.1 Sketch 01-01", "1.1.2 Review 01-05", "1.2 Build 01-08", "1.3 Ship 01-01"}, outline)
+
+        ' Offered again, P1 is listed as chosen already and is not added twice.
+        Dim chosen As String = ""
+        WhenShown(Of jaltavan.frmSubProject)(Sub(d)
+                                                 chosen = String.Join(",", d.ListSelected.Items.Cast(Of String))
+                                                 d.btClose.PerformClick()
+                                             End Sub)
+        f.CreateToolStripMenuItem.PerformClick()
+        Assert.Equal("P1", chosen)
+        Assert.Equal(6, Tasks(c).Length)
+    End Sub
+
+    <Fact>
+    Public Sub OnlineSaveUploadsChartAndIssuesAndDownloadBringsThemBack()
+        Using server As New ServerStandIn()
+            Dim f = NewMainForm()
+            Dim c As uctlProjectChart = Nothing
+            Messages(Sub()
+                         NewDataDir()
+                         Logon(f, server)
+                         c = GeneratedChart(f, "P1 online")
+                         Pump(Function() Not c.Timer1.Enabled)
+                     End Sub)
+            c.gridIssue.Cell(2, 1).Text = "1"
+            c.gridIssue.Cell(2, 14).Text = "Defer"
+            Dim msgs = Messages(Sub()
+                                    ClickToolbar(f, f.tsSaveAll)
+                                    Pump(Function() Not c.Timer1.Enabled)
+                                End Sub)
+            Assert.Equal(Enumerable.Repeat("Success", 10), msgs)
+            ' The zip brought the chart, with Build's fixed cost in its Notes, and the issues.
+            Dim onServer As String = Path.Combine(server.DataDir, "projects", "P1", "P1_")
+            Assert.Contains("[cost]500[/cost]", XDocument.Load(onServer & "chart.xml").Root.Attribute("Notes").Value)
+            Assert.Contains("Defer", File.ReadAllText(onServer & "issue.xml"))
+            Assert.Null(XDocument.Load(Path.Combine(server.DataDir, "data.xml")).Descendants("lockTable").FirstOrDefault(Function(x) CStr(x.@table) = "issue"))
+
+            File.Delete(Path.Combine(c.szDocPath, "P1_issue.xml"))
+            c.gridIssue.Cell(2, 14).Text = ""
+            Assert.Empty(Messages(Sub() Click(c, c.tsDownload)))
+            Assert.Equal("Defer", c.gridIssue.Cell(2, 14).Text)
+        End Using
+    End Sub
+End Class

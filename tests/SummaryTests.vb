@@ -1,0 +1,177 @@
+Imports System.IO
+Imports jaltavan.PrintControl
+Imports projectchart
+Imports Xunit
+
+''' <summary>
+''' Issue 19: the summary panel (012) as the main form shows it: the counts it pulls from the other
+''' panels, the plan's dates and the earned-value figures, on every visit; and its print preview.
+''' </summary>
+Public Class SummaryTests
+
+    Private Shared Function Node(parent As Integer, note As String) As String
+        Return String.Format("<Node><Data key=""Expanded"">True</Data><Data key=""Note"">{0}</Data><Data key=""Text"">t</Data><Data key=""Parent"">{1}</Data></Node>", note, parent)
+    End Function
+
+    ''' <summary>A WBS task's Note as the WBS panel writes it; a task with a fixed cost is Ann's.</summary>
+    Private Shared Function Wbs(no As String, desc As String, duration As String, after As String, cost As String) As String
+        Dim pairs() As String = {"TaskNo", no, "PersonAssigned", If(cost = "", "", "Ann"), "TaskDescription", desc, "Cost", cost,
+                                 "Duration", duration, "AfterTask", after, "CostType", "F"}
+        Dim note As String = ""
+        For i As Integer = 0 To pairs.Length - 1 Step 2
+            note &= kpmslib.GenXMLString(pairs(i), pairs(i + 1), "[", "]")
+        Next
+        Return note
+    End Function
+
+    ''' <summary>
+    ''' Project S1 from the Monday at least 14 days back, its chart generated from a WBS of five
+    ''' working days: Design (2 days, fixed 600), Build (2 days after Design, fixed 400), Ship (1 day).
+    ''' </summary>
+    Private Shared Function Plan(f As jaltavan.frmMainForm, ByRef start As Date) As uctlProjectChart
+        NewDataDir()
+        start = Today.AddDays(-14)
+        While start.DayOfWeek <> DayOfWeek.Monday
+            start = start.AddDays(-1)
+        End While
+        Dim dir As String = Nothing, s = start
+        Messages(Sub() dir = CreateProject(f, "S1", s, s.AddDays(60)))
+        File.WriteAllText(Path.Combine(dir, "S1_wbs.xml"), "<NetronLightGraph>" & Node(-1, "Project - S1") & Node(0, Wbs("1", "Design", "2", "", "600")) &
+                          Node(0, Wbs("2", "Build", "2", "1", "400")) & Node(0, Wbs("3", "Ship", "1", "2", "")) & "</NetronLightGraph>")
+        CallPrivate(f, "SelectedKnowledgeArea", "Chart", 0)
+        Dim c As uctlProjectChart = f.UctlProjectChart1
+        WhenShown(Of frmGenerateChart)(Sub(d) d.btGenerate.PerformClick())
+        CallPrivate(c, "tsChart_ItemClicked", c.tsChart, New ToolStripItemClickedEventArgs(c.tsGenerate))
+        Return c
+    End Function
+
+    Private Shared Sub SaveBaseline(c As uctlProjectChart)
+        WhenShown(Of Baseline)(Sub(d)
+                                   d.txtBaseline.Text = "B"
+                                   d.btSave.PerformClick()
+                               End Sub)
+        c.SaveBaselineToolStripMenuItem.PerformClick()
+    End Sub
+
+    ''' <summary>Shows Summary as the user does and returns its status list, one "name=value" a row.</summary>
+    Private Shared Function Visit(f As jaltavan.frmMainForm) As String()
+        CallPrivate(f, "SelectedKnowledgeArea", "Summary", 0)
+        Return f.UCtlProjectsummary2.lvProjectStatus.Items.Cast(Of ListViewItem).Select(Function(i) i.Text & "=" & i.SubItems(1).Text).ToArray()
+    End Function
+
+    <Fact>
+    Public Sub SummaryShowsTheCurrentCountsDatesAndEarnedValueOnEveryVisit()
+        Dim f = NewMainForm(), start As Date
+        Dim c = Plan(f, start)
+        ' Registers: change requests by status, issues by management action, requirements,
+        ' risks, stakeholders and team members under their lists' roots, charter, closure.
+        Dim g = f.Uctlprojectcontrol2.gridControl
+        For Each r In {"1 Open", "2 Close", "3 Pending", "4 Pending", "5 Rejected"}
+            g.Cell(CInt(r(0).ToString()), 1).Text = "CR" & r(0)
+            g.Cell(CInt(r(0).ToString()), 11).Text = r.Substring(2)
+        Next
+        Dim actions() As String = {"Approve", "Defer", "Defer", "Need Additional Informaiton", "Escalate"}
+        For r = 1 To actions.Length
+            c.gridIssue.Cell(r, 1).Text = r.ToString()
+            c.gridIssue.Cell(r, 14).Text = actions(r - 1)
+        Next
+        f.Uctlprojectsow2.gridSOW.Cell(1, 1).Text = "1"
+        f.Uctlprojectsow2.gridSOW.Cell(2, 1).Text = "2"
+        f.UCtlProjectRisk2.gridRisk.Cell(1, 1).Text = "R1"
+        f.Ctlprojectcp1.tvcp.Nodes.Add("Stakeholder List").Nodes.Add("ann")
+        Dim team = f.Uctlprojectrc2.tvProjectTeam.Nodes.Add("Project Team")
+        For Each m In {"bob", "carl", "dora"}
+            team.Nodes.Add(m)
+        Next
+        f.Uctlprojectcharter2.txtApprovedBy.Text = "Kim"
+        f.Uctlprojectcharter2.dtApproveddate.Value = #3/4/2024 10:00:00 AM#
+        f.Uctlprojectlesson2.chkCloseProject.Checked = True
+
+        ' A first visit gives the chart its costs (1000) for the baseline, the budget. Then Design
+        ' is done at 800 and Build half done: 60 % of the work, costs 1200.
+        Visit(f)
+        SaveBaseline(c)
+        For Each p In {"0 100 800", "1 50 400"}
+            Dim v = p.Split(" "c)
+            c.Project1.SelectedTask = c.Project1.Project.Tasks(CInt(v(0)))
+            WhenShown(Of jaltavan.pert.TaskView)(Sub(d)
+                                                     d.nuCompleted.Value = CDec(v(1))
+                                                     d.rbFixed.Checked = True
+                                                     d.txtCost.Text = v(2)
+                                                     d.btOK.PerformClick()
+                                                 End Sub)
+            c.UpdateTaskToolStripMenuItem.PerformClick()
+        Next
+
+        For Each t In c.Project1.Project.Tasks
+            Console.WriteLine("{0} {1} {2} {3} {4} {5}", t.Name, t.Start, t.Finish, t.PercentCompleted, t.Tag, t.DurationString)
+        Next
+        Dim expected() As String = {"Project Charter=Approved by Kim at " & #3/4/2024 10:00:00 AM#.ToUniversalTime(), "No. of Requirements=2",
+            "No. of team members=3", "No. of Stakeholders=1",
+            "No. of Change Requests=Opened : 1    Closed : 1     Pending : 2     Resolved : 0     Other : 1",
+            "No. of Issues=Approved : 1     Disapproved : 0     Deferred : 2     Need Additional Information : 1     Other : 1",
+            "No. of Risks=1", "No. of Unstarted Tasks=1", "No. of Started Tasks=1", "No. of Completed Tasks=1", "Confirm to close project=YES"}
+        Assert.Equal(expected, Visit(f))
+        Assert.Equal(expected, Visit(f))
+        ' A change to a register shows on the next visit.
+        g.Cell(1, 11).Text = "Resolved"
+        Assert.Contains("No. of Change Requests=Opened : 0    Closed : 1     Pending : 2     Resolved : 1     Other : 1", Visit(f))
+
+        ' The plan runs from start over four days (its finish "?" dropped): of the budget 1000 the
+        ' planned value is 250 a day gone; earned 600, costs 1200.
+        Dim s = f.UCtlProjectsummary2
+        Dim pv As Long = DateDiff(DateInterval.Day, start, Now) * 250
+        Assert.Equal({start.ToString("MM/dd/yyyy"), start.AddDays(4).ToString("MM/dd/yyyy") & "?", "60%", "1000", "1200", "In Progress"},
+                     {s.txtExpectedStartDate.Text, s.txtExpectedCompletionDate.Text, s.txtPercentageofCompletion.Text, s.txtPlannedCost.Text, s.txtActualCost.Text, s.txtStatus.Text})
+        Assert.Equal({"-600.00", String.Format("{0:f}", 600 - pv), "0.50", String.Format("{0:f}", 600 / pv), "2000.00", "800.00", "-1000.00"},
+                     {s.txtCostVariance.Text, s.txtScheduleVariance.Text, s.txtCPI.Text, s.txtSPI.Text, s.txtEAC.Text, s.txtETC.Text, s.txtVAC.Text})
+        ' Warnings beside the negative CV, SV and VAC only.
+        Assert.Equal({False, False, True, True, False, False, True},
+                     {s.pb1, s.pb2, s.pb3, s.pb4, s.pb5, s.pb6, s.pb7}.Select(Function(p) p.Image IsNot Nothing AndAlso p.Image Is p.InitialImage).ToArray())
+        ' The performance bar shows the percentage and can't be dragged away from it.
+        Assert.Equal(60, s.tbPerformance.Value)
+        s.tbPerformance.Value = 90
+        Assert.Equal(60, s.tbPerformance.Value)
+    End Sub
+
+    <Fact>
+    Public Sub BaselineSavedBeforeAnyCostGivesAZeroBudget()
+        Dim f = NewMainForm(), start As Date
+        Dim c = Plan(f, start)
+        ' The chart has no costs yet, so the baseline's budget is empty.
+        SaveBaseline(c)
+        Assert.Equal(11, Visit(f).Length)
+        Dim s = f.UCtlProjectsummary2
+        Assert.Equal({"0", "1000", "0.00", "NIL", "NIL", "NIL"}, {s.txtPlannedCost.Text, s.txtActualCost.Text, s.txtScheduleVariance.Text, s.txtCPI.Text, s.txtSPI.Text, s.txtEAC.Text})
+    End Sub
+
+    <Fact>
+    Public Sub PreviewPrintsTheSummary()
+        Dim f = NewMainForm(), start As Date
+        Plan(f, start)
+        Visit(f)
+        Dim s = f.UCtlProjectsummary2
+        Dim pages As Integer = 0, inked As Integer = 0
+        WhenShown(Of PrintDocumentForm)(
+            Sub(d)
+                Dim preview = d.Controls.OfType(Of PrintPreviewControl)().Single()
+                Dim controller As New Drawing.Printing.PreviewPrintController()
+                preview.Document.PrintController = controller
+                preview.Document.Print()
+                Dim shots = controller.GetPreviewPageInfo()
+                pages = shots.Length
+                Using page As New Bitmap(shots(0).Image)
+                    page.Save("/tmp/wi/page.png")
+                    For y = 150 To page.Height - 150 Step 3
+                        For x = 0 To page.Width - 1 Step 3
+                            If page.GetPixel(x, y).GetBrightness() < 0.5 Then inked += 1
+                        Next
+                    Next
+                End Using
+                d.Close()
+            End Sub)
+        CallPrivate(s, "tsSummary_ItemClicked", s.tsSummary, New ToolStripItemClickedEventArgs(s.tsPreview))
+        Assert.True(pages >= 1)
+        Assert.True(inked > 100, "a blank page")
+    End Sub
+End Class

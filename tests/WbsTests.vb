@@ -1,0 +1,264 @@
+Imports System.IO
+Imports System.Reflection
+Imports System.Xml
+Imports jaltavan.wbs
+Imports jaltavan.wbs2
+Imports Xunit
+
+''' <summary>
+''' Issue 17: the WBS panel (013) as the main form hosts it, its PERT entry and weights, and the
+''' PERT Gantt. The main form is never shown; a shape is clicked through the diagram's own
+''' OnMouseDown, and tool strips through the panels' own ItemClicked handlers.
+''' </summary>
+Public Class WbsTests
+
+    Private Shared Function Wbs(f As jaltavan.frmMainForm) As uctlprojectwbsm
+        CallPrivate(f, "SelectedKnowledgeArea", "Work Breakdown Structure", 0)
+        Return f.Uctlprojectwbsm1
+    End Function
+
+    Private Shared Sub Pick(w As uctlprojectwbsm, s As ShapeBase)
+        Dim c As LithiumControl = w.wbscontrol
+        Dim e As New MouseEventArgs(MouseButtons.Left, 1, s.Bounds.X + 5 + c.AutoScrollPosition.X, s.Bounds.Y + 5 + c.AutoScrollPosition.Y, 0)
+        CallPrivate(c, "OnMouseDown", e)
+    End Sub
+
+    ''' <summary>Add Child of the shape with this text: the new shape.</summary>
+    Private Shared Function AddChild(w As uctlprojectwbsm, parent As String) As ShapeBase
+        Pick(w, Shape(w, parent))
+        w.mnuAddChild.PerformClick()
+        Return w.wbscontrol.Shapes.Last()
+    End Function
+
+    Private Shared Function Shape(w As uctlprojectwbsm, text As String) As ShapeBase
+        Return w.wbscontrol.Shapes.Single(Function(s) s.Text = text)
+    End Function
+
+    ''' <summary>Picks the task, types a description, duration and after-task, and stores it (Add).</summary>
+    Private Shared Sub Edit(w As uctlprojectwbsm, text As String, desc As String, duration As Integer, after As String)
+        Pick(w, Shape(w, text))
+        w.txtTaskDescription.Text = desc
+        w.NumDuration.Value = duration
+        w.txtAfterTask.Text = after
+        CallPrivate(w.btAdd, "OnClick", EventArgs.Empty)
+    End Sub
+
+    Private Shared Function Texts(w As uctlprojectwbsm) As String
+        Return String.Join(",", w.wbscontrol.Shapes.Select(Function(s) s.Text))
+    End Function
+
+    Private Shared Sub Tool(strip As ToolStrip, item As ToolStripItem)
+        CallPrivate(strip, "OnItemClicked", New ToolStripItemClickedEventArgs(item))
+    End Sub
+
+    ''' <summary>The WBS toolbar's PERT button; act answers the PERT entry dialog, which is then closed.</summary>
+    Private Shared Sub Pert(w As uctlprojectwbsm, act As Action(Of frmPERTEntry))
+        Dim err As Exception = Nothing
+        WhenShown(Of frmPERTEntry)(Sub(d)
+                                       Try
+                                           act(d)
+                                       Catch ex As Exception
+                                           err = ex
+                                       End Try
+                                       d.Close()
+                                   End Sub)
+        Tool(w.tsWBS, w.tsPERT)
+        If err IsNot Nothing Then Throw New Exception("in the PERT dialog", err)
+    End Sub
+
+    ''' <summary>Tasks 1 (1.1, 1.2) and 2 (2.1); 1.2 comes after 1.1 and 2.1 after 1.2.</summary>
+    Private Shared Function PlanProject(f As jaltavan.frmMainForm) As uctlprojectwbsm
+        CreateProject(f, "P1", #1/1/2024#, #6/30/2024#)
+        Dim w = Wbs(f)
+        AddChild(w, "Project - P1")
+        AddChild(w, "Project - P1")
+        AddChild(w, "Task - {1}")
+        AddChild(w, "Task - {1}")
+        AddChild(w, "Task - {2}")
+        Edit(w, "Task - {1.1}", "Design", 2, "")
+        Edit(w, "Task - {1.2}", "Build", 3, "1.1")
+        Edit(w, "Task - {2.1}", "Test", 4, "1.2")
+        Return w
+    End Function
+
+    <Fact>
+    Public Sub TasksAddedAndSavedComeBackWhenTheProjectIsOpened()
+        NewDataDir()
+        Dim f = NewMainForm()
+        CreateProject(f, "P1", #1/1/2024#, #6/30/2024#)
+        f.Uctlprojectrc2.tvProjectTeam.Nodes.Add("Project Team").Nodes.Add("ann")
+        f.Uctlprojectrc2.tvProjectTeam.Nodes(0).Nodes.Add("bob")
+        Dim w = Wbs(f)
+        AddChild(w, "Project - P1")
+        AddChild(w, "Project - P1")
+        AddChild(w, "Task - {1}")
+        AddChild(w, "Task - {1}")
+        Pick(w, Shape(w, "Task - {1.2}"))
+        w.txtTaskDescription.Text = "Design"
+        w.lbPerson.SetSelected(1, True)
+        w.NumDuration.Value = 5
+        w.rbFixed.Checked = True
+        w.numCost.Value = 250
+        w.txtAfterTask.Text = "1.1"
+        CallPrivate(w.btAdd, "OnClick", EventArgs.Empty)
+        ClickToolbar(f, f.tsSaveAll)
+
+        CreateProject(f, "P2", #1/1/2024#, #6/30/2024#)
+        Assert.Equal("Project - P2", Texts(w))
+        OpenProject(f, "P1")
+        Wbs(f)
+        Assert.Equal("Project - P1,Task - {1},Task - {2},Task - {1.1},Design{1.2}", Texts(w))
+        Pick(w, Shape(w, "Design{1.2}"))
+        Assert.Equal({"1.2", "Design", "bob", "5", "True", "250", "1.1"},
+                     {w.txtTaskNo.Text, w.txtTaskDescription.Text, String.Join(",", w.lbPerson.SelectedItems.Cast(Of String)),
+                      w.NumDuration.Text, w.rbFixed.Checked.ToString(), w.numCost.Value.ToString("0"), w.txtAfterTask.Text})
+    End Sub
+
+    ''' <summary>Retrieve opens a saved WBS; Add Child of the root then numbers the next core task.</summary>
+    <Fact>
+    Public Sub AddChildAfterRetrieveNumbersTheRootsAndDeeperChildren()
+        NewDataDir()
+        Dim f = NewMainForm()
+        Dim dir As String = CreateProject(f, "P1", #1/1/2024#, #6/30/2024#)
+        Dim w = Wbs(f)
+        AddChild(w, "Project - P1")
+        AddChild(w, "Project - P1")
+        w.SaveData()
+        w.mnuNewDiagram.PerformClick()
+        WhenShown(Function(d) d.GetType().FullName.EndsWith("DialogForm"),
+                  Sub(d)
+                      Dim flags = BindingFlags.NonPublic Or BindingFlags.Instance
+                      CType(GetType(FileDialog).GetField("fileNameComboBox", flags).GetValue(w.OpenFileDialog1), ComboBox).Text = Path.Combine(dir, "P1_wbs.xml")
+                      CType(GetType(FileDialog).GetField("openSaveButton", flags).GetValue(w.OpenFileDialog1), Button).PerformClick()
+                  End Sub)
+        Tool(w.tsWBS, w.tsRetrieve)
+        Assert.Equal("Project - P1,Task - {1},Task - {2}", Texts(w))
+        AddChild(w, "Project - P1")
+        AddChild(w, "Task - {2}")
+        Assert.Equal("Project - P1,Task - {1},Task - {2},Task - {3},Task - {2.1}", Texts(w))
+        Assert.Equal("3", kpmslib.RetrieveXMLString("TaskNo", Shape(w, "Task - {3}").Note, "[", "]"))
+    End Sub
+
+    ''' <summary>
+    ''' Every Add and Delete writes the tree to szTmpFile, which the Chart panel builds its Gantt
+    ''' chart from; another project starts without it.
+    ''' </summary>
+    <Fact>
+    Public Sub TheTempFileHoldsTheTreeForTheChartOfThisProjectOnly()
+        NewDataDir()
+        Dim f = NewMainForm()
+        Dim w = PlanProject(f)
+        Pick(w, Shape(w, "Task - {2}"))
+        w.mnuDelete.PerformClick()
+        Dim doc As New XmlDocument
+        doc.Load(w.szTmpFile)
+        Dim saved = doc.SelectNodes("/NetronLightGraph/Node").Cast(Of XmlNode).Select(
+            Function(n) n.SelectSingleNode("Data[@key='Text']").InnerText & "=" & n.SelectSingleNode("Data[@key='Note']").InnerText)
+        Assert.Equal(w.wbscontrol.Shapes.Select(Function(s) s.Text & "=" & s.Note), saved)
+        Assert.Equal("Project - P1,Task - {1},Design{1.1},Build{1.2}", Texts(w))
+
+        Dim chart = f.UctlProjectChart1
+        Dim generate = Sub()
+                           CallPrivate(f, "SelectedKnowledgeArea", "Chart", 0)
+                           Tool(chart.tsChart, chart.tsChart.Items(3))
+                       End Sub
+        generate()
+        Assert.Equal({"Task 1", "Design", "Build"}, chart.Project1.Project.Tasks.Select(Function(t) t.Name))
+        CreateProject(f, "P2", #1/1/2024#, #6/30/2024#)
+        generate()
+        Assert.Empty(chart.Project1.Project.Tasks)
+    End Sub
+
+    ''' <summary>
+    ''' The weighted duration is (P*wP + E*wE + O*wO) / (wP + wE + wO): first with the usual PERT
+    ''' weights 1, 4, 1 (none saved yet), then with the weights saved through frmWeight. Save
+    ''' writes the rows to the summary, and the next PERT dialog reads them back.
+    ''' </summary>
+    <Fact>
+    Public Sub WeightedDurationsFollowTheEstimatesAndTheSavedWeights()
+        NewDataDir()
+        Dim f = NewMainForm()
+        Dim w = PlanProject(f)
+        Dim setRow = Sub(g As FlexCell.Grid, r As Integer, p As String, e As String, o As String)
+                         g.Cell(r, 3).Text = p
+                         g.Cell(r, 4).Text = e
+                         g.Cell(r, 5).Text = o
+                     End Sub
+        Dim rows As String = Nothing
+        Pert(w, Sub(d)
+                    Dim g = d.gdPERT
+                    Assert.Equal({"1.1", "1.2", "2.1"}, {g.Cell(1, 0).Text, g.Cell(2, 0).Text, g.Cell(3, 0).Text})
+                    setRow(g, 1, "10", "6", "2")
+                    WhenShown(Of frmWeight)(Sub(x)
+                                                x.numOptimistic.Value = 1
+                                                x.numExpected.Value = 2
+                                                x.numPessmistic.Value = 1
+                                                x.btSave.PerformClick()
+                                            End Sub)
+                    Tool(d.tsPERT, d.tsPERTWeight)
+                    setRow(g, 2, "9", "5", "1")
+                    Tool(d.tsPERT, d.tsSave)
+                End Sub)
+        Pert(w, Sub(d)
+                    setRow(d.gdPERT, 3, "8", "4", "4")
+                    rows = String.Join(";", Enumerable.Range(1, 3).Select(
+                        Function(r) String.Join(",", Enumerable.Range(0, 6).Select(Function(c) d.gdPERT.Cell(r, c).Text))))
+                End Sub)
+        Assert.Equal("1.1,Design,6,10,6,2;1.2,Build,5,9,5,1;2.1,Test,5,8,4,4", rows)
+
+        Dim summary As New XmlDocument
+        summary.Load(Path.Combine(jaltavan.App.gtxt_ProjectPath, "P1_summary.xml"))
+        Dim weights = summary.SelectSingleNode("/ProjectRoot/WeightTable")
+        Assert.Equal({1D, 2D, 1D}, {"Optimistic", "Expected", "Pessimistic"}.Select(Function(a) CDec(weights.Attributes(a).Value)))
+        Dim saved = summary.SelectNodes("/ProjectRoot/PERTTable").Cast(Of XmlElement).Select(
+            Function(x) String.Join(",", {"TaskNo", "Duration", "PDuration", "EDuration", "ODuration"}.Select(Function(a) x.GetAttribute(a))))
+        Assert.Equal({"1.1,6,10,6,2", "1.2,5,9,5,1", "2.1,4,4,4,4"}, saved)
+    End Sub
+
+    ''' <summary>
+    ''' The Gantt button of the PERT dialog: one view per estimate, with the WBS tasks in task
+    ''' number order, indented by level, each leaf's duration, and a link for each after-task.
+    ''' </summary>
+    <Fact>
+    Public Sub PertGanttShowsTheTasksDurationsAndLinks()
+        NewDataDir()
+        Dim f = NewMainForm()
+        Dim w = PlanProject(f)
+        Dim wa As String = Nothing, pessimistic As String = Nothing
+        Dim show = Function(v As DlhSoft.ProjectManagement.ControlLibrary.ProjectView) String.Join(";", v.Project.Tasks.Select(
+            Function(t) t.Name & "," & t.IndentLevel & "," & t.Duration & "," & String.Join("+", t.Dependencies.Cast(Of DlhSoft.ProjectManagement.Framework.Dependency).Select(Function(x) x.DependentOfTask.Name))))
+        Pert(w, Sub(d)
+                    d.gdPERT.Cell(3, 3).Text = "7"
+                    WhenShown(Of frmPERTChart)(Sub(c)
+                                                   wa = show(c.pvWA)
+                                                   pessimistic = show(c.pvPessimistic)
+                                                   c.Close()
+                                               End Sub)
+                    Tool(d.tsPERT, d.tsGanttChart)
+                End Sub)
+        Assert.Equal("Task 1,0,5,;Design,1,2,;Build,1,3,Design;Task 2,0,4.5,;Test,1,4.5,Build", wa)
+        Assert.Equal("Task 1,0,5,;Design,1,2,;Build,1,3,Design;Task 2,0,7,;Test,1,7,Build", pessimistic)
+    End Sub
+
+    ''' <summary>
+    ''' Without the summary file, the PERT dialog (twice on loading), its weights and its Gantt
+    ''' (once per view) each say so.
+    ''' </summary>
+    <Fact>
+    Public Sub PertWithoutTheSummaryFileSaysSo()
+        NewDataDir()
+        Dim f = NewMainForm()
+        Dim w = PlanProject(f)
+        File.Delete(Path.Combine(jaltavan.App.gtxt_ProjectPath, "P1_summary.xml"))
+        Dim texts = Messages(Sub() Pert(w, Sub(d)
+                                                WhenShown(Of frmWeight)(Sub(x) x.btSave.PerformClick())
+                                                Tool(d.tsPERT, d.tsPERTWeight)
+                                                WhenShown(Of frmPERTChart)(Sub(c) c.Close())
+                                                Tool(d.tsPERT, d.tsGanttChart)
+                                            End Sub))
+        Dim missing As String = kpmslib.g_res.GetString("MissingSummaryFile", kpmslib.g_culture1)
+        Dim notFound As String = kpmslib.g_res.GetString("SummaryNotFound", kpmslib.g_culture1)
+        Assert.Equal({missing, missing, missing, notFound, notFound, notFound, notFound}, texts.OrderBy(Function(x) x))
+    End Sub
+
+End Class
