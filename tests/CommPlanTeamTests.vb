@@ -54,7 +54,7 @@ Public Class CommPlanTeamTests
         cp.tvcp.SelectedNode = parent.Nodes(parent.Nodes.Count - 1)
         cp.txtStakeholder.Text = id
         cp.txtemail.Text = id & "@example.com"
-        Click(cp.btAdd)
+        Messages(Sub() Click(cp.btAdd))
         Return cp.tvcp.SelectedNode
     End Function
 
@@ -65,7 +65,7 @@ Public Class CommPlanTeamTests
         rc.tvProjectTeam.SelectedNode = parent.Nodes(parent.Nodes.Count - 1)
         rc.txtName.Text = name
         rc.txtemail.Text = name & "@example.com"
-        Click(rc.btAdd)
+        Messages(Sub() Click(rc.btAdd))
         Return rc.tvProjectTeam.SelectedNode
     End Function
 
@@ -117,6 +117,19 @@ Public Class CommPlanTeamTests
         Return f
     End Function
 
+    ''' <summary>
+    ''' A main form with the offline project P1 created, or opened again by a new main form (the
+    ''' messages any panel shows meanwhile answered).
+    ''' </summary>
+    Private Shared Function OfflineProject(Optional reopen As Boolean = False) As jaltavan.frmMainForm
+        If Not reopen Then NewDataDir()
+        Dim f = NewMainForm()
+        Messages(Sub()
+                     If reopen Then OpenProject(f, "P1") Else CreateProject(f, "P1", #1/1/2024#, #6/30/2024#)
+                 End Sub)
+        Return f
+    End Function
+
     ''' <summary>A script of the server stand-in, as another user's program would call it.</summary>
     Private Shared Sub ServerCall(server As ServerStandIn, script As String, query As String)
         Using w As New WebClient
@@ -132,9 +145,8 @@ Public Class CommPlanTeamTests
 
     <Fact>
     Public Sub CommPlanSavedOfflineComesBackWithItsDetails()
-        NewDataDir()
-        Dim f = NewMainForm()
-        Dim dir = CreateProject(f, "P1", #1/1/2024#, #6/30/2024#)
+        Dim f = OfflineProject()
+        Dim dir = jaltavan.App.gtxt_ProjectPath
         Dim cp = CommPlan(f)
         Assert.False(cp.btUserList.Enabled)
         cp.NewToolStripMenuItem.PerformClick()
@@ -145,13 +157,12 @@ Public Class CommPlanTeamTests
         cp.rbBiweekly.Checked = True
         cp.chkEmail.Checked = True
         cp.chkMeeting.Checked = True
-        Click(cp.btAdd)
+        Messages(Sub() Click(cp.btAdd))
         AddStakeholder(cp, ann, "bob")
         SaveAll(f)
         Assert.True(File.Exists(Path.Combine(dir, "P1_cp.xml")))
 
-        Dim g = NewMainForm()
-        OpenProject(g, "P1")
+        Dim g = OfflineProject(True)
         cp = CommPlan(g)
         Assert.Equal("Stakeholder List(ann(bob))", Outline(cp.tvcp.Nodes))
         cp.tvcp.SelectedNode = cp.tvcp.Nodes(0).Nodes(0)
@@ -167,9 +178,8 @@ Public Class CommPlanTeamTests
 
     <Fact>
     Public Sub TeamSavedOfflineComesBackWithItsDetails()
-        NewDataDir()
-        Dim f = NewMainForm()
-        Dim dir = CreateProject(f, "P1", #1/1/2024#, #6/30/2024#)
+        Dim f = OfflineProject()
+        Dim dir = jaltavan.App.gtxt_ProjectPath
         Dim rc = Team(f)
         Assert.False(rc.btUserList.Enabled Or rc.btRetreiveRole.Enabled)
         rc.mnuNew.PerformClick()
@@ -178,7 +188,7 @@ Public Class CommPlanTeamTests
         rc.txtTelephone.Text = "(852) 2345-6789"
         rc.rbParttime.Checked = True
         rc.txtSkills.Text = "SQL"
-        Click(rc.btAdd)
+        Messages(Sub() Click(rc.btAdd))
         ' A member added under another member reports to that member.
         rc.tvProjectTeam.SelectedNode = ann
         rc.mnuAdd.PerformClick()
@@ -186,12 +196,11 @@ Public Class CommPlanTeamTests
         rc.tvProjectTeam.SelectedNode = ann.Nodes(0)
         rc.txtName.Text = "carl"
         rc.txtemail.Text = "carl@example.com"
-        Click(rc.btAdd)
+        Messages(Sub() Click(rc.btAdd))
         SaveAll(f)
         Assert.True(File.Exists(Path.Combine(dir, "P1_rc.xml")))
 
-        Dim g = NewMainForm()
-        OpenProject(g, "P1")
+        Dim g = OfflineProject(True)
         rc = Team(g)
         Assert.Equal("Project Team(ann(carl))", Outline(rc.tvProjectTeam.Nodes))
         rc.tvProjectTeam.SelectedNode = rc.tvProjectTeam.Nodes(0).Nodes(0)
@@ -205,9 +214,7 @@ Public Class CommPlanTeamTests
 
     <Fact>
     Public Sub AddRefusesABadUserNameOrEmail()
-        NewDataDir()
-        Dim f = NewMainForm()
-        CreateProject(f, "P1", #1/1/2024#, #6/30/2024#)
+        Dim f = OfflineProject()
         Dim cp = CommPlan(f)
         cp.NewToolStripMenuItem.PerformClick()
         Dim node = AddStakeholder(cp, cp.tvcp.Nodes(0), "ann")
@@ -233,9 +240,7 @@ Public Class CommPlanTeamTests
 
     <Fact>
     Public Sub TreeMenusAndDragAndDropReshapeBothTrees()
-        NewDataDir()
-        Dim f = NewMainForm()
-        CreateProject(f, "P1", #1/1/2024#, #6/30/2024#)
+        Dim f = OfflineProject()
         Dim cp = CommPlan(f)
         cp.NewToolStripMenuItem.PerformClick()
         cp.NewToolStripMenuItem.PerformClick()
@@ -272,9 +277,7 @@ Public Class CommPlanTeamTests
 
     <Fact>
     Public Sub ClickOnStakeholderShowsItsBalloonHelp()
-        NewDataDir()
-        Dim f = NewMainForm()
-        CreateProject(f, "P1", #1/1/2024#, #6/30/2024#)
+        Dim f = OfflineProject()
         Dim cp = CommPlan(f)
         Click(cp.txtStakeholder)
         Dim balloon = Application.OpenForms.OfType(Of Balloon.NET.BalloonHelp).Single(Function(b) b.Visible)
@@ -288,9 +291,7 @@ Public Class CommPlanTeamTests
 
     <Fact>
     Public Sub RetrieveLoadsTheChosenFileInPlaceOfTheTree()
-        NewDataDir()
-        Dim f = NewMainForm()
-        CreateProject(f, "P1", #1/1/2024#, #6/30/2024#)
+        Dim f = OfflineProject()
         Dim cp = CommPlan(f)
         cp.NewToolStripMenuItem.PerformClick()
         AddStakeholder(cp, cp.tvcp.Nodes(0), "ann")
@@ -310,7 +311,7 @@ Public Class CommPlanTeamTests
                           CType(t.GetField("fileNameComboBox", flags).GetValue(d.Dialog), ComboBox).Text = d.Name
                           CType(t.GetField("openSaveButton", flags).GetValue(d.Dialog), Button).PerformClick()
                       End Sub)
-            Tool(d.Strip, d.Item)
+            Assert.Empty(Messages(Sub() Tool(d.Strip, d.Item)))
         Next
         Assert.Equal("Stakeholder List(ann)", Outline(cp.tvcp.Nodes))
         Assert.Equal("Project Team(bob)", Outline(rc.tvProjectTeam.Nodes))
@@ -318,9 +319,7 @@ Public Class CommPlanTeamTests
 
     <Fact>
     Public Sub PreviewPrintsTheTree()
-        NewDataDir()
-        Dim f = NewMainForm()
-        CreateProject(f, "P1", #1/1/2024#, #6/30/2024#)
+        Dim f = OfflineProject()
         Dim cp = CommPlan(f)
         Dim rc = Team(f)
         For Each c In {New With {.Strip = cp.tsCP, .Item = CType(cp.tsPreview, ToolStripItem), .Tree = cp.tvcp},
@@ -336,7 +335,7 @@ Public Class CommPlanTeamTests
                     pages = controller.GetPreviewPageInfo().Length
                     d.Close()
                 End Sub)
-            Tool(c.Strip, c.Item)
+            Assert.Empty(Messages(Sub() Tool(c.Strip, c.Item)))
             Assert.Same(c.Tree, printed)
             Assert.Equal(1, pages)
         Next
@@ -344,9 +343,7 @@ Public Class CommPlanTeamTests
 
     <Fact>
     Public Sub GettersGiveTheSummaryCountsAndTheWbsPersonList()
-        NewDataDir()
-        Dim f = NewMainForm()
-        CreateProject(f, "P1", #1/1/2024#, #6/30/2024#)
+        Dim f = OfflineProject()
         ' Every node but one root counts as a stakeholder, a second root included.
         Dim tv = f.Ctlprojectcp1.tvcp
         tv.Nodes.Add("Stakeholder List").Nodes.Add("ann").Nodes.Add("bob")
@@ -399,8 +396,10 @@ Public Class CommPlanTeamTests
                 Dim file = Path.Combine(server.DataDir, "projects", "P2", "P2" & ext)
                 IO.File.WriteAllText(file, IO.File.ReadAllText(file).Replace("<Text>ann</Text>", "<Text>zoe</Text>").Replace("<Text>bob</Text>", "<Text>yan</Text>"))
             Next
-            Tool(cp.tsCP, cp.tsDownload)
-            Tool(rc.tsRC, rc.tsDownload)
+            Assert.Empty(Messages(Sub()
+                                      Tool(cp.tsCP, cp.tsDownload)
+                                      Tool(rc.tsRC, rc.tsDownload)
+                                  End Sub))
             Assert.Equal("Stakeholder List(zoe)", Outline(cp.tvcp.Nodes))
             Assert.Equal("Project Team(yan)", Outline(rc.tvProjectTeam.Nodes))
             Assert.Contains("zoe", File.ReadAllText(Path.Combine(jaltavan.App.gtxt_ProjectPath, "P2_cp.xml")))
@@ -460,7 +459,7 @@ Public Class CommPlanTeamTests
                                                                         d.btOK.PerformClick()
                                                                     End Sub)
                            End If
-                           Click(btn)
+                           Assert.Empty(Messages(Sub() Click(btn)))
                        End Sub
             Dim cp = CommPlan(f)
             pick(False, cp.btUserList)

@@ -217,7 +217,6 @@ Public Class MainFormProjectTests
                 selected = d.ListSelected.Items.Cast(Of String).ToArray()
                 d.ListProjects.SelectedItem = "P2"
                 d.btAdd.PerformClick()
-                d.rbDetails.Checked = False
                 d.btClose.PerformClick()
             End Sub
         WhenShown(pick)

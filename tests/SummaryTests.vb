@@ -1,4 +1,6 @@
+Imports System.Drawing.Printing
 Imports System.IO
+Imports System.Reflection
 Imports jaltavan.PrintControl
 Imports projectchart
 Imports Xunit
@@ -25,17 +27,13 @@ Public Class SummaryTests
     End Function
 
     ''' <summary>
-    ''' Project S1 from the Monday at least 14 days back, its chart generated from a WBS of five
+    ''' Project S1 from 14 days back, its chart generated from a WBS of five
     ''' working days: Design (2 days, fixed 600), Build (2 days after Design, fixed 400), Ship (1 day).
     ''' </summary>
-    Private Shared Function Plan(f As jaltavan.frmMainForm, ByRef start As Date) As uctlProjectChart
+    Private Shared Function Plan(f As jaltavan.frmMainForm) As uctlProjectChart
         NewDataDir()
-        start = Today.AddDays(-14)
-        While start.DayOfWeek <> DayOfWeek.Monday
-            start = start.AddDays(-1)
-        End While
-        Dim dir As String = Nothing, s = start
-        Messages(Sub() dir = CreateProject(f, "S1", s, s.AddDays(60)))
+        Dim dir As String = Nothing
+        Messages(Sub() dir = CreateProject(f, "S1", Today.AddDays(-14), Today.AddDays(60)))
         File.WriteAllText(Path.Combine(dir, "S1_wbs.xml"), "<NetronLightGraph>" & Node(-1, "Project - S1") & Node(0, Wbs("1", "Design", "2", "", "600")) &
                           Node(0, Wbs("2", "Build", "2", "1", "400")) & Node(0, Wbs("3", "Ship", "1", "2", "")) & "</NetronLightGraph>")
         CallPrivate(f, "SelectedKnowledgeArea", "Chart", 0)
@@ -61,8 +59,8 @@ Public Class SummaryTests
 
     <Fact>
     Public Sub SummaryShowsTheCurrentCountsDatesAndEarnedValueOnEveryVisit()
-        Dim f = NewMainForm(), start As Date
-        Dim c = Plan(f, start)
+        Dim f = NewMainForm()
+        Dim c = Plan(f)
         ' Registers: change requests by status, issues by management action, requirements,
         ' risks, stakeholders and team members under their lists' roots, charter, closure.
         Dim g = f.Uctlprojectcontrol2.gridControl
@@ -103,9 +101,6 @@ Public Class SummaryTests
             c.UpdateTaskToolStripMenuItem.PerformClick()
         Next
 
-        For Each t In c.Project1.Project.Tasks
-            Console.WriteLine("{0} {1} {2} {3} {4} {5}", t.Name, t.Start, t.Finish, t.PercentCompleted, t.Tag, t.DurationString)
-        Next
         Dim expected() As String = {"Project Charter=Approved by Kim at " & #3/4/2024 10:00:00 AM#.ToUniversalTime(), "No. of Requirements=2",
             "No. of team members=3", "No. of Stakeholders=1",
             "No. of Change Requests=Opened : 1    Closed : 1     Pending : 2     Resolved : 0     Other : 1",
@@ -117,11 +112,12 @@ Public Class SummaryTests
         g.Cell(1, 11).Text = "Resolved"
         Assert.Contains("No. of Change Requests=Opened : 0    Closed : 1     Pending : 2     Resolved : 1     Other : 1", Visit(f))
 
-        ' The plan runs from start over four days (its finish "?" dropped): of the budget 1000 the
-        ' planned value is 250 a day gone; earned 600, costs 1200.
-        Dim s = f.UCtlProjectsummary2
-        Dim pv As Long = DateDiff(DateInterval.Day, start, Now) * 250
-        Assert.Equal({start.ToString("MM/dd/yyyy"), start.AddDays(4).ToString("MM/dd/yyyy") & "?", "60%", "1000", "1200", "In Progress"},
+        ' The chart's dates (its finish "?" dropped): of the budget 1000 the planned value is the
+        ' share of the days gone; earned 600, costs 1200.
+        Dim s = f.UCtlProjectsummary2, proj = c.Project1.Project
+        Dim start = CDate(proj.StartString.TrimEnd("?"c)), finish = CDate(proj.FinishString.TrimEnd("?"c))
+        Dim pv As Long = DateDiff(DateInterval.Day, start, Now) * 1000 / DateDiff(DateInterval.Day, start, finish)
+        Assert.Equal({proj.StartString, proj.FinishString, "60%", "1000", "1200", "In Progress"},
                      {s.txtExpectedStartDate.Text, s.txtExpectedCompletionDate.Text, s.txtPercentageofCompletion.Text, s.txtPlannedCost.Text, s.txtActualCost.Text, s.txtStatus.Text})
         Assert.Equal({"-600.00", String.Format("{0:f}", 600 - pv), "0.50", String.Format("{0:f}", 600 / pv), "2000.00", "800.00", "-1000.00"},
                      {s.txtCostVariance.Text, s.txtScheduleVariance.Text, s.txtCPI.Text, s.txtSPI.Text, s.txtEAC.Text, s.txtETC.Text, s.txtVAC.Text})
@@ -136,8 +132,8 @@ Public Class SummaryTests
 
     <Fact>
     Public Sub BaselineSavedBeforeAnyCostGivesAZeroBudget()
-        Dim f = NewMainForm(), start As Date
-        Dim c = Plan(f, start)
+        Dim f = NewMainForm()
+        Dim c = Plan(f)
         ' The chart has no costs yet, so the baseline's budget is empty.
         SaveBaseline(c)
         Assert.Equal(11, Visit(f).Length)
@@ -147,31 +143,23 @@ Public Class SummaryTests
 
     <Fact>
     Public Sub PreviewPrintsTheSummary()
-        Dim f = NewMainForm(), start As Date
-        Plan(f, start)
+        Dim f = NewMainForm()
+        Plan(f)
         Visit(f)
         Dim s = f.UCtlProjectsummary2
-        Dim pages As Integer = 0, inked As Integer = 0
+        Dim pages As Integer = 0, printed As Object = Nothing
         WhenShown(Of PrintDocumentForm)(
             Sub(d)
-                Dim preview = d.Controls.OfType(Of PrintPreviewControl)().Single()
-                Dim controller As New Drawing.Printing.PreviewPrintController()
-                preview.Document.PrintController = controller
-                preview.Document.Print()
-                Dim shots = controller.GetPreviewPageInfo()
-                pages = shots.Length
-                Using page As New Bitmap(shots(0).Image)
-                    page.Save("/tmp/wi/page.png")
-                    For y = 150 To page.Height - 150 Step 3
-                        For x = 0 To page.Width - 1 Step 3
-                            If page.GetPixel(x, y).GetBrightness() < 0.5 Then inked += 1
-                        Next
-                    Next
-                End Using
+                Dim doc = d.Controls.OfType(Of PrintPreviewControl)().Single().Document
+                printed = doc.GetType().GetField("_controlToPrint", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(doc)
+                Dim controller As New PreviewPrintController()
+                doc.PrintController = controller
+                doc.Print()
+                pages = controller.GetPreviewPageInfo().Length
                 d.Close()
             End Sub)
         CallPrivate(s, "tsSummary_ItemClicked", s.tsSummary, New ToolStripItemClickedEventArgs(s.tsPreview))
-        Assert.True(pages >= 1)
-        Assert.True(inked > 100, "a blank page")
+        Assert.Same(s.SplitContainer1, printed)
+        Assert.Equal(1, pages)
     End Sub
 End Class

@@ -138,6 +138,7 @@ Public Class CurrentReport
                     ' current project.
                     Case "S"
                         .Cols = 16
+                        .Rows = 14
 
                         .Cell(0, 1).Text = "Current Project"
                         .Cell(1, 0).Text = "Start Date"
@@ -702,7 +703,7 @@ Public Class CurrentReport
 
     ''' <summary>
     ''' Fills column 1 with the current project, using a cost summed over all tasks. It then reads
-    ''' each BaselineSummary node from &lt;ProjectID&gt;_Summary.xml into a value and difference
+    ''' each BaselineSummary node from &lt;ProjectID&gt;_summary.xml into a value and difference
     ''' column pair.
     ''' </summary>
     Private Sub SummaryReport(ByVal szDataPath As String, ByVal szProjectID As String)
@@ -856,7 +857,7 @@ Public Class CurrentReport
                 End If
 
                 xmlDoc = XmlHelper.CreateXmlDocument
-                strFilePath = szDataPath + szProjectID + "\" + szProjectID + "_Summary.xml"
+                strFilePath = szDataPath + szProjectID + "\" + szProjectID + "_summary.xml"
                 If System.IO.File.Exists(strFilePath) Then
                     xmlDoc.Load(strFilePath)
 
@@ -1075,11 +1076,12 @@ Public Class CurrentReport
                         .Cell(nSubtask, 2).Text = pjCurrent.Tasks(nTask).StartString
                         .Cell(nSubtask, 3).Text = pjCurrent.Tasks(nTask).FinishString
                         .Cell(nSubtask, 4).Text = pjCurrent.Tasks(nTask).CompletedWorkString
-                        .Cell(nSubtask, 5).Text = pjCurrent.Tasks(nTask).Status
+                        .Cell(nSubtask, 5).Text = pjCurrent.Tasks(nTask).StatusString
                         .Cell(nSubtask, 6).Text = pjCurrent.Tasks(nTask).DurationString
                         .Cell(nSubtask, 7).Text = pjCurrent.Tasks(nTask).AssignmentsString
 
                         nSubtask = nSubtask + 1
+                        If nSubtask >= .Rows Then .Rows = nSubtask + 1
                     End If
                 Next
 
@@ -1115,6 +1117,7 @@ Public Class CurrentReport
                         .Cell(nSubtask, 6).Text = pjCurrent.Tasks(nTask).DurationString
                         .Cell(nSubtask, 7).Text = pjCurrent.Tasks(nTask).AssignmentsString
                         nSubtask = nSubtask + 1
+                        If nSubtask >= .Rows Then .Rows = nSubtask + 1
                     End If
                 Next
 
@@ -1131,6 +1134,7 @@ Public Class CurrentReport
                         .Cell(nSubtask, 6).Text = pjCurrent.Tasks(nTask).DurationString
                         .Cell(nSubtask, 7).Text = pjCurrent.Tasks(nTask).AssignmentsString
                         nSubtask = nSubtask + 1
+                        If nSubtask >= .Rows Then .Rows = nSubtask + 1
                     End If
                 Next
 
@@ -1145,6 +1149,7 @@ Public Class CurrentReport
                         .Cell(nSubtask, 6).Text = pjCurrent.Tasks(nTask).DurationString
                         .Cell(nSubtask, 7).Text = pjCurrent.Tasks(nTask).AssignmentsString
                         nSubtask = nSubtask + 1
+                        If nSubtask >= .Rows Then .Rows = nSubtask + 1
                     End If
                 Next
 
@@ -1171,6 +1176,7 @@ Public Class CurrentReport
                         .Cell(nMilestone, 1).Text = pjCurrent.Tasks(nTask).Name
                         .Cell(nMilestone, 2).Text = pjCurrent.Tasks(nTask).StartString
                         nMilestone = nMilestone + 1
+                        If nMilestone >= .Rows Then .Rows = nMilestone + 1
                     End If
                 Next
             End With
@@ -1197,7 +1203,7 @@ Public Class CurrentReport
 
             ' Cuts the path at the last occurrence of the project ID so the ID folder can be added
             ' back once. For example, "C:\data\P1\" with ID "P1" becomes "C:\data\", and the file
-            ' read is "C:\data\P1\P1_Summary.xml". If the ID is not found (-1) or sits at position
+            ' read is "C:\data\P1\P1_summary.xml". If the ID is not found (-1) or sits at position
             ' 0, the path is kept.
             xPos = szDataPath.LastIndexOf(szProjectID)
 
@@ -1207,7 +1213,7 @@ Public Class CurrentReport
 
             xmlDoc = XmlHelper.CreateXmlDocument
             nCol = 1
-            strFilePath = szDataPath + szProjectID + "\" + szProjectID + "_Summary.xml"
+            strFilePath = szDataPath + szProjectID + "\" + szProjectID + "_summary.xml"
             If System.IO.File.Exists(strFilePath) Then
                 xmlDoc.Load(strFilePath)
 
@@ -1225,6 +1231,7 @@ Public Class CurrentReport
                     szResource = XmlHelper.GetAttributeArray(xmNodelist, "Assignments")
 
                     For nCol = 0 To xmNodelist.Count - 1
+                        If nCol + 1 >= gdCurrentReport.Rows Then gdCurrentReport.Rows = nCol + 2
                         gdCurrentReport.Cell(nCol + 1, 1).Text = szTask(nCol)
                         gdCurrentReport.Cell(nCol + 1, 2).Text = szStart(nCol)
                         gdCurrentReport.Cell(nCol + 1, 3).Text = szFinish(nCol)

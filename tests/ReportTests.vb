@@ -1,0 +1,228 @@
+Imports System.IO
+Imports System.Reflection
+Imports System.Text
+Imports System.Text.RegularExpressions
+Imports System.Xml
+Imports DlhSoft.ProjectManagement.ControlLibrary
+Imports DlhSoft.ProjectManagement.Framework
+Imports PdfSharp.Pdf
+Imports PdfSharp.Pdf.Advanced
+Imports PdfSharp.Pdf.IO
+Imports Xunit
+
+''' <summary>
+''' The Report menu: the status and resource reports over ticked projects, the merged Gantt chart,
+''' and the current project's reports opened from the chart panel, with their exports.
+''' </summary>
+Public Class ReportTests
+
+    ''' <summary>
+    ''' Writes a plan file as the chart panel saves it. A task is "name|indent|days (m for a
+    ''' milestone)|percent|resources|predecessor|fixed cost"; Ann earns 10 an hour, Bob 20, Cy 5.
+    ''' </summary>
+    Private Shared Sub SavePlan(file As String, start As Date, ParamArray specs() As String)
+        Dim rates As New Dictionary(Of String, Double) From {{"Ann", 10}, {"Bob", 20}, {"Cy", 5}}
+        Dim v As New ProjectView()
+        Dim p As Project = v.Project
+        p.Name = Path.GetFileName(file).Split("_"c)(0)
+        p.Start = start
+        For Each spec In specs
+            Dim s() As String = spec.Split("|"c)
+            Dim t As Task = p.Tasks.AddNew()
+            t.Name = s(0)
+            For i As Integer = 1 To CInt(s(1))
+                t.IncreaseIndent()
+            Next
+            If s(2) = "m" Then t.Milestone = True Else t.Duration = CDbl(s(2))
+            t.PercentCompleted = CDbl(s(3))
+            For Each name In s(4).Split({","c}, StringSplitOptions.RemoveEmptyEntries)
+                Dim r As Resource = p.Resources.FirstOrDefault(Function(x) x.Name = name)
+                If r Is Nothing Then
+                    r = p.Resources.AddNew()
+                    r.Name = name
+                    r.WorkHourCost = rates(name)
+                End If
+                t.Assignments.Add(New Assignment(r))
+            Next
+            If s(5) <> "" Then t.Dependencies.Add(New Dependency(p.Tasks.First(Function(x) x.Name = s(5))))
+            If s(6) <> "" Then t.Tag = kpmslib.GenXMLString("cost", s(6), "[", "]")
+        Next
+        v.Save(file)
+    End Sub
+
+    ''' <summary>Three tasks of P1 from Monday 1 Jan 2024, and P2's two from 15 Jan.</summary>
+    Private Shared Sub TwoPlans(data As String)
+        SavePlan(Path.Combine(data, "local\P1\P1_chart.xml"), #1/1/2024#, "Design|0|1|0|||", "Sketch|1|3|100|Ann||",
+                 "Review|1|2|50|Ann,Bob|Sketch|", "Build|0|4|0|Bob|Review|500")
+        SavePlan(Path.Combine(data, "local\P2\P2_chart.xml"), #1/15/2024#, "Test|0|2|0|Ann||", "Fix|0|1|0|Cy|Test|")
+    End Sub
+
+    ''' <summary>Report menu: ticks these projects in the picker.</summary>
+    Private Shared Sub PickProjects(item As ToolStripItem, ParamArray ids() As String)
+        WhenShown(Of jaltavan.frmSelectProject)(
+            Sub(d)
+                For Each it As ListViewItem In d.lvProject.Items
+                    it.Checked = ids.Contains(it.Text)
+                Next
+                d.btSelect.PerformClick()
+            End Sub)
+        item.PerformClick()
+    End Sub
+
+    Private Shared Function Texts(g As FlexCell.Grid, r As Integer, Optional c1 As Integer = 1, Optional c2 As Integer = -1) As String
+        If c2 < 0 Then c2 = g.Cols - 1
+        Return String.Join("|", Enumerable.Range(c1, c2 - c1 + 1).Select(Function(c) g.Cell(r, c).Text))
+    End Function
+
+    Private Shared Function Column(g As FlexCell.Grid, c As Integer) As String()
+        Return Enumerable.Range(1, g.Rows - 1).Select(Function(r) g.Cell(r, c).Text).Where(Function(t) t <> "").ToArray()
+    End Function
+
+    ''' <summary>Answers the save dialog that the next export opens with this file.</summary>
+    Private Shared Sub SaveAs(dialog As FileDialog, file As String)
+        WhenShown(Function(frm) frm.GetType().Name = "DialogForm",
+                  Sub(frm)
+                      Dim flags = BindingFlags.NonPublic Or BindingFlags.Instance
+                      CType(GetType(FileDialog).GetField("fileNameComboBox", flags).GetValue(dialog), ComboBox).Text = file
+                      CType(GetType(FileDialog).GetField("openSaveButton", flags).GetValue(dialog), Button).PerformClick()
+                  End Sub)
+    End Sub
+
+    ''' <summary>Runs an export to Excel and one to PDF; returns the workbook's rows and the PDF's text.</summary>
+    Private Shared Function Exports(dialog As FileDialog, excel As ToolStripItem, pdf As ToolStripItem) As Tuple(Of String(), String)
+        Dim dir As String = NewDataDir()
+        SaveAs(dialog, Path.Combine(dir, "r.xls"))
+        excel.PerformClick()
+        SaveAs(dialog, Path.Combine(dir, "r.pdf"))
+        pdf.PerformClick()
+        Dim rows = MiniExcelLibs.MiniExcel.Query(Path.Combine(dir, "r.xls"), excelType:=MiniExcelLibs.ExcelType.XLSX).Cast(Of IDictionary(Of String, Object)) _
+            .Select(Function(r) String.Join("|", r.Values)).ToArray()
+        Dim doc As PdfDocument = PdfReader.Open(Path.Combine(dir, "r.pdf"), PdfDocumentOpenMode.Import)
+        Dim text As String = String.Join(" ", doc.Pages.Cast(Of PdfPage).SelectMany(Function(p) p.Contents.Elements).SelectMany(
+            Function(e) Regex.Matches(Encoding.GetEncoding(1252).GetString(CType(CType(e, PdfReference).Value, PdfDictionary).Stream.UnfilteredValue), "\((.*?)\) Tj").Cast(Of Match).Select(Function(m) m.Groups(1).Value)))
+        Return Tuple.Create(rows, text)
+    End Function
+
+    ''' <summary>Clicks Preview and returns the number of pages the preview shows.</summary>
+    Private Shared Function PreviewPages(preview As Action) As Integer
+        Dim pages As Integer = 0
+        WhenShown(Of PrintPreviewDialog)(Sub(d)
+                                             Dim pc As New Drawing.Printing.PreviewPrintController
+                                             d.Document.PrintController = pc
+                                             d.Document.Print()
+                                             pages = pc.GetPreviewPageInfo().Length
+                                             d.Close()
+                                         End Sub)
+        preview()
+        Return pages
+    End Function
+
+    Private Shared Sub SetFigures(dir As String, id As String, schedule As String(), cost As String())
+        Dim file As String = Path.Combine(dir, id & "_summary.xml")
+        Dim doc As New XmlDocument
+        doc.Load(file)
+        For Each n As XmlNode In doc.SelectNodes("/ProjectRoot/ScheduleTable|/ProjectRoot/CostTable")
+            n.ParentNode.RemoveChild(n)
+        Next
+        For Each table In {New With {.Name = "ScheduleTable", .Values = schedule, .Keys = {"PercentageCompleted", "EstimatedDelay", "Status", "ActualStartDate", "FinishDate", "RemainingWork"}},
+                           New With {.Name = "CostTable", .Values = cost, .Keys = {"TotalProjectCost", "ActualCost", "MonthlyBudget", "BudgetAtCompletion"}}}
+            Dim e As XmlElement = doc.CreateElement(table.Name)
+            For i As Integer = 0 To table.Keys.Length - 1
+                e.SetAttribute(table.Keys(i), table.Values(i))
+            Next
+            doc.DocumentElement.AppendChild(e)
+        Next
+        doc.Save(file)
+    End Sub
+
+    <Fact>
+    Public Sub StatusReportGivesEachProjectsEarnedValueFiguresAndExports()
+        NewDataDir()
+        Dim f = NewMainForm()
+        Dim p1 As String = CreateProject(f, "P1", Date.Today.AddDays(-10), Date.Today.AddDays(30))
+        SetFigures(p1, "P1", {"40%", "3d", "In Progress", "01/02/2024", "02/20/2024?", "60h"}, {"1200", "500", "100", "1000"})
+        ' Planned in zero days, a day ago.
+        Dim p2 As String = CreateProject(f, "P2", Date.Today.AddDays(-1), Date.Today.AddDays(-1))
+        SetFigures(p2, "P2", {"50%", "0d", "In Progress", "01/03/2024", "01/04/2024", "8h"}, {"300", "200", "100", "1000"})
+        PickProjects(f.ProjectStatusReportsToolStripMenuItem, "P1", "P2")
+        Assert.Equal(p2, jaltavan.App.gtxt_ProjectPath)
+        Dim rpt = Application.OpenForms.OfType(Of jaltavan.CurrentResourcesReport)().Single()
+        Try
+            Dim g = rpt.gdCurrentReport
+            Dim n = Function(x As Double) String.Format("{0:f}", x)
+            ' EV = 40% of 1000 = 400, PV = 10 of 40 days of 1000 = 250, AC = 500; EAC = 1000 / 0.8.
+            Dim row1 As String = String.Join("|", {"P1", "In Progress", "40%", Date.Today.AddDays(-10).ToLongDateString(), Date.Today.AddDays(30).ToLongDateString(), "01/02/2024",
+                "02/20/2024", "3d", "60h", n(0.8), n(1.6), n(-100), n(150), n(1250), n(750), n(-250)})
+            ' EV = 500, PV = the whole 1000 a day after the zero-day plan, AC = 200; no finish shown.
+            Dim row2 As String = String.Join("|", {n(2.5), n(0.5), n(300), n(-500), n(400), n(200), n(600)})
+            Assert.Equal(row1, Texts(g, 1))
+            Assert.Equal(row2, Texts(g, 2, 10))
+            Assert.Equal("", g.Cell(2, 7).Text)
+            rpt.tsGenerate.PerformClick()
+            Assert.Equal(row1, Texts(g, 1))
+
+            Dim files = Exports(rpt.SaveFile, rpt.ExcelToolStripMenuItem, rpt.AcrobatPdfToolStripMenuItem)
+            Assert.StartsWith("Project Name|Status|Percentage|", files.Item1(0))
+            Assert.Equal(row1, files.Item1(1))
+            Assert.Contains("Variance At Completion", files.Item2)
+            Assert.Contains(n(1250), files.Item2)
+            Assert.Equal(1, PreviewPages(Sub() rpt.tsPreview.PerformClick()))
+        Finally
+            rpt.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ResourceReportListsEachResourcesTasksInTheDateRange()
+        Dim data As String = NewDataDir()
+        Dim f = NewMainForm()
+        CreateProject(f, "P1", #1/1/2024#, #6/30/2024#)
+        CreateProject(f, "P2", #1/1/2024#, #6/30/2024#)
+        TwoPlans(data)
+        PickProjects(f.ResourcesManagementReportsToolStripMenuItem, "P1", "P2")
+        Dim rpt = Application.OpenForms.OfType(Of jaltavan.CurrentResourcesReport)().Single()
+        Try
+            rpt.dtEndDate.Value = #1/5/2024#
+            rpt.dtStartDate.Value = #1/3/2024#
+            rpt.tsGenerate.PerformClick()
+            Dim g = rpt.gdCurrentReport
+            ' Bob's Build starts after the range; Ann's P2 task is after it too.
+            Assert.Equal({"Ann|P1|Sketch|100%|Completed", "||Review|50%|In Progress", "Bob|P1|Review|50%|In Progress", "Ann|P2|NIL||", "||||"},
+                         Enumerable.Range(1, 5).Select(Function(r) Texts(g, r, 1, 5)).ToArray())
+            Assert.Equal("2d|8h|120.00|8h|16h", Texts(g, 2, 10, 14))
+        Finally
+            rpt.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub MergeJoinsTheChartsTasksResourcesAndLinks()
+        Dim data As String = NewDataDir()
+        Dim f = NewMainForm()
+        CreateProject(f, "P1", #1/1/2024#, #6/30/2024#)
+        Dim p2 As String = CreateProject(f, "P2", #1/1/2024#, #6/30/2024#)
+        TwoPlans(data)
+        PickProjects(f.MerageChartsToolStripMenuItem, "P1", "P2")
+        Assert.Equal(p2, jaltavan.App.gtxt_ProjectPath)
+        Dim m = Application.OpenForms.OfType(Of jaltavan.MergeCharts)().Single()
+        Try
+            Dim p As Project = m.ProjectView1.Project
+            Assert.True(Pump(Function() p.Tasks.Count = 6))
+            Assert.Equal({"Design 0", "Sketch 1 Ann", "Review 1 Ann,Bob <Sketch", "Build 0 Bob <Review", "Test 0 Ann", "Fix 0 Cy <Test"},
+                         p.Tasks.Select(Function(t) String.Join(" ", {t.Name, t.IndentLevel.ToString(), t.AssignmentsString.Replace(", ", ","),
+                             String.Concat(t.Dependencies.Select(Function(d) "<" & d.DependentOfTask.Name))}.Where(Function(s) s <> ""))).ToArray())
+            Assert.Equal({"Ann", "Bob", "Cy"}, p.Resources.Select(Function(r) r.Name).ToArray())
+            Assert.Equal(#1/1/2024#, p.Start)
+            Assert.Equal(#1/16/2024 17:00#, p.Tasks(5).Finish)
+            For Each d In {New With {.Item = m.ByWeekToolStripMenuItem, .Scale = ScaleType.ByWeek}, New With {.Item = m.ByMonthToolStripMenuItem, .Scale = ScaleType.ByMonth},
+                           New With {.Item = m.ByYearToolStripMenuItem, .Scale = ScaleType.ByYear}, New With {.Item = m.ByQuarterToolStripMenuItem, .Scale = ScaleType.ByQuarter}}
+                d.Item.PerformClick()
+                Assert.Equal(d.Scale, m.ProjectView1.ScaleType)
+            Next
+            Assert.Equal(1, PreviewPages(Sub() m.PreviewToolStripMenuItem.PerformClick()))
+        Finally
+            m.Dispose()
+        End Try
+    End Sub
+
+End Class
