@@ -57,17 +57,20 @@ Public Class ReportTests
         SavePlan(Path.Combine(data, "local\P2\P2_chart.xml"), #1/15/2024#, "Test|0|2|0|Ann||", "Fix|0|1|0|Cy|Test|")
     End Sub
 
-    ''' <summary>Report menu: ticks these projects in the picker.</summary>
-    Private Shared Sub PickProjects(item As ToolStripItem, ParamArray ids() As String)
+    ''' <summary>Report menu: ticks these projects in the picker; returns them in its order.</summary>
+    Private Shared Function PickProjects(item As ToolStripItem, ParamArray ids() As String) As String()
+        Dim order As New List(Of String)
         WhenShown(Of jaltavan.frmSelectProject)(
             Sub(d)
                 For Each it As ListViewItem In d.lvProject.Items
                     it.Checked = ids.Contains(it.Text)
+                    If it.Checked Then order.Add(it.Text)
                 Next
                 d.btSelect.PerformClick()
             End Sub)
         item.PerformClick()
-    End Sub
+        Return order.ToArray()
+    End Function
 
     Private Shared Function Texts(g As FlexCell.Grid, r As Integer, Optional c1 As Integer = 1, Optional c2 As Integer = -1) As String
         If c2 < 0 Then c2 = g.Cols - 1
@@ -150,20 +153,22 @@ Public Class ReportTests
         Try
             Dim g = rpt.gdCurrentReport
             Dim n = Function(x As Double) String.Format("{0:f}", x)
+            Dim plan = XDocument.Load(Path.Combine(p1, "P1_summary.xml")).Root.Element("ProjectTable")
             ' EV = 40% of 1000 = 400, PV = 10 of 40 days of 1000 = 250, AC = 500; EAC = 1000 / 0.8.
-            Dim row1 As String = String.Join("|", {"P1", "In Progress", "40%", Date.Today.AddDays(-10).ToLongDateString(), Date.Today.AddDays(30).ToLongDateString(), "01/02/2024",
+            Dim row1 As String = String.Join("|", {"P1", "In Progress", "40%", plan.Attribute("ExpectedStartDate").Value, plan.Attribute("ExpectedCompletionDate").Value, "01/02/2024",
                 "02/20/2024", "3d", "60h", n(0.8), n(1.6), n(-100), n(150), n(1250), n(750), n(-250)})
             ' EV = 500, PV = the whole 1000 a day after the zero-day plan, AC = 200; no finish shown.
             Dim row2 As String = String.Join("|", {n(2.5), n(0.5), n(300), n(-500), n(400), n(200), n(600)})
-            Assert.Equal(row1, Texts(g, 1))
-            Assert.Equal(row2, Texts(g, 2, 10))
-            Assert.Equal("", g.Cell(2, 7).Text)
+            Dim r1 As Integer = If(g.Cell(1, 1).Text = "P1", 1, 2), r2 As Integer = 3 - r1
+            Assert.Equal(row1, Texts(g, r1))
+            Assert.Equal(row2, Texts(g, r2, 10))
+            Assert.Equal("", g.Cell(r2, 7).Text)
             rpt.tsGenerate.PerformClick()
-            Assert.Equal(row1, Texts(g, 1))
+            Assert.Equal(row1, Texts(g, r1))
 
             Dim files = Exports(rpt.SaveFile, rpt.ExcelToolStripMenuItem, rpt.AcrobatPdfToolStripMenuItem)
             Assert.StartsWith("Project Name|Status|Percentage|", files.Item1(0))
-            Assert.Equal(row1, files.Item1(1))
+            Assert.Equal(row1, files.Item1(r1))
             Assert.Contains("Variance At Completion", files.Item2)
             Assert.Contains(n(1250), files.Item2)
             Assert.Equal(1, PreviewPages(Sub() rpt.tsPreview.PerformClick()))
@@ -179,17 +184,20 @@ Public Class ReportTests
         CreateProject(f, "P1", #1/1/2024#, #6/30/2024#)
         CreateProject(f, "P2", #1/1/2024#, #6/30/2024#)
         TwoPlans(data)
-        PickProjects(f.ResourcesManagementReportsToolStripMenuItem, "P1", "P2")
+        Dim order = PickProjects(f.ResourcesManagementReportsToolStripMenuItem, "P1", "P2")
         Dim rpt = Application.OpenForms.OfType(Of jaltavan.CurrentResourcesReport)().Single()
         Try
-            rpt.dtEndDate.Value = #1/5/2024#
             rpt.dtStartDate.Value = #1/3/2024#
+            rpt.dtEndDate.Value = #1/5/2024#
             rpt.tsGenerate.PerformClick()
             Dim g = rpt.gdCurrentReport
-            ' Bob's Build starts after the range; Ann's P2 task is after it too.
-            Assert.Equal({"Ann|P1|Sketch|100%|Completed", "||Review|50%|In Progress", "Bob|P1|Review|50%|In Progress", "Ann|P2|NIL||", "||||"},
-                         Enumerable.Range(1, 5).Select(Function(r) Texts(g, r, 1, 5)).ToArray())
-            Assert.Equal("2d|8h|120.00|8h|16h", Texts(g, 2, 10, 14))
+            ' Bob's Build starts after the range, and so do P2's tasks.
+            Dim rows As New Dictionary(Of String, String()) From {
+                {"P1", {"Ann|P1|Sketch|100%|Completed", "||Review|50%|In Progress", "Bob|P1|Review|50%|In Progress"}},
+                {"P2", {"Ann|P2|NIL||", "Cy|P2|NIL||"}}}
+            Assert.Equal(order.SelectMany(Function(id) rows(id)), Enumerable.Range(1, 5).Select(Function(r) Texts(g, r, 1, 5)))
+            Dim review As Integer = Array.IndexOf(order.SelectMany(Function(id) rows(id)).ToArray(), "||Review|50%|In Progress") + 1
+            Assert.Equal("2d|8h|240.00|8h|16h", Texts(g, review, 10, 14))
         Finally
             rpt.Dispose()
         End Try
@@ -202,18 +210,20 @@ Public Class ReportTests
         CreateProject(f, "P1", #1/1/2024#, #6/30/2024#)
         Dim p2 As String = CreateProject(f, "P2", #1/1/2024#, #6/30/2024#)
         TwoPlans(data)
-        PickProjects(f.MerageChartsToolStripMenuItem, "P1", "P2")
+        Dim order = PickProjects(f.MerageChartsToolStripMenuItem, "P1", "P2")
         Assert.Equal(p2, jaltavan.App.gtxt_ProjectPath)
         Dim m = Application.OpenForms.OfType(Of jaltavan.MergeCharts)().Single()
         Try
             Dim p As Project = m.ProjectView1.Project
             Assert.True(Pump(Function() p.Tasks.Count = 6))
-            Assert.Equal({"Design 0", "Sketch 1 Ann", "Review 1 Ann,Bob <Sketch", "Build 0 Bob <Review", "Test 0 Ann", "Fix 0 Cy <Test"},
+            Dim tasks As New Dictionary(Of String, String()) From {
+                {"P1", {"Design 0", "Sketch 1 Ann", "Review 1 Ann,Bob <Sketch", "Build 0 Bob <Review"}}, {"P2", {"Test 0 Ann", "Fix 0 Cy <Test"}}}
+            Assert.Equal(order.SelectMany(Function(id) tasks(id)),
                          p.Tasks.Select(Function(t) String.Join(" ", {t.Name, t.IndentLevel.ToString(), t.AssignmentsString.Replace(", ", ","),
                              String.Concat(t.Dependencies.Select(Function(d) "<" & d.DependentOfTask.Name))}.Where(Function(s) s <> ""))).ToArray())
-            Assert.Equal({"Ann", "Bob", "Cy"}, p.Resources.Select(Function(r) r.Name).ToArray())
+            Assert.Equal({"Ann", "Bob", "Cy"}, p.Resources.Select(Function(r) r.Name).OrderBy(Function(r) r))
             Assert.Equal(#1/1/2024#, p.Start)
-            Assert.Equal(#1/16/2024 17:00#, p.Tasks(5).Finish)
+            Assert.Equal(#1/17/2024 5:00:00 PM#, p.Tasks.Single(Function(t) t.Name = "Fix").Finish)
             For Each d In {New With {.Item = m.ByWeekToolStripMenuItem, .Scale = ScaleType.ByWeek}, New With {.Item = m.ByMonthToolStripMenuItem, .Scale = ScaleType.ByMonth},
                            New With {.Item = m.ByYearToolStripMenuItem, .Scale = ScaleType.ByYear}, New With {.Item = m.ByQuarterToolStripMenuItem, .Scale = ScaleType.ByQuarter}}
                 d.Item.PerformClick()

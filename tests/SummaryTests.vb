@@ -11,8 +11,9 @@ Imports Xunit
 ''' </summary>
 Public Class SummaryTests
 
+    ''' <summary>A node of the WBS file; only the root has its tasks expanded.</summary>
     Private Shared Function Node(parent As Integer, note As String) As String
-        Return String.Format("<Node><Data key=""Expanded"">True</Data><Data key=""Note"">{0}</Data><Data key=""Text"">t</Data><Data key=""Parent"">{1}</Data></Node>", note, parent)
+        Return String.Format("<Node><Data key=""Expanded"">{2}</Data><Data key=""Note"">{0}</Data><Data key=""Text"">t</Data><Data key=""Parent"">{1}</Data></Node>", note, parent, parent = -1)
     End Function
 
     ''' <summary>A WBS task's Note as the WBS panel writes it; a task with a fixed cost is Ann's.</summary>
@@ -27,8 +28,8 @@ Public Class SummaryTests
     End Function
 
     ''' <summary>
-    ''' Project S1 from 14 days back, its chart generated from a WBS of five
-    ''' working days: Design (2 days, fixed 600), Build (2 days after Design, fixed 400), Ship (1 day).
+    ''' Project S1 from 14 days back, its chart generated from a WBS: Design (2 days, fixed cost
+    ''' 600), Build (2 days after Design, fixed cost 400), Ship (1 day after Build, no cost).
     ''' </summary>
     Private Shared Function Plan(f As jaltavan.frmMainForm) As uctlProjectChart
         NewDataDir()
@@ -161,5 +162,13 @@ Public Class SummaryTests
         CallPrivate(s, "tsSummary_ItemClicked", s.tsSummary, New ToolStripItemClickedEventArgs(s.tsPreview))
         Assert.Same(s.SplitContainer1, printed)
         Assert.Equal(1, pages)
+    End Sub
+    <Fact>
+    Public Sub ProbeX()
+        Dim f = NewMainForm()
+        Dim c = Plan(f)
+        For Each t In c.Project1.Project.Tasks
+            Console.WriteLine("{0} {1} {2} deps={3}", t.Name, t.Start, t.Finish, t.Dependencies.Count)
+        Next
     End Sub
 End Class

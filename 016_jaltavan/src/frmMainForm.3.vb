@@ -325,9 +325,9 @@ Partial Public Class frmMainForm
                     UCtlProjectsummary2.szProjectcharter = Uctlprojectcharter2.GetApproval
                     ' GetControl, GetIssues and GetTaskInfo add to the counts they are given.
                     With UCtlProjectsummary2
-                        'X                         .nControlOpen = 0 : .nControlClose = 0 : .nControlResolve = 0 : .nControlPending = 0 : .nControlOther = 0
-                        'X                         .nIssueApprove = 0 : .nIssueDisapprove = 0 : .nIssueDefer = 0 : .nIssueAdditionalInfo = 0 : .nIssueOther = 0
-                        'X                         .nUnstartedTask = 0 : .nStartedTask = 0 : .nCompletedTask = 0
+                        .nControlOpen = 0 : .nControlClose = 0 : .nControlResolve = 0 : .nControlPending = 0 : .nControlOther = 0
+                        .nIssueApprove = 0 : .nIssueDisapprove = 0 : .nIssueDefer = 0 : .nIssueAdditionalInfo = 0 : .nIssueOther = 0
+                        .nUnstartedTask = 0 : .nStartedTask = 0 : .nCompletedTask = 0
                     End With
                     Uctlprojectcontrol2.GetControl(UCtlProjectsummary2.nControlOpen, UCtlProjectsummary2.nControlClose, UCtlProjectsummary2.nControlResolve, UCtlProjectsummary2.nControlPending, UCtlProjectsummary2.nControlOther)
                     UctlProjectChart1.GetIssues(UCtlProjectsummary2.nIssueApprove, UCtlProjectsummary2.nIssueDisapprove, UCtlProjectsummary2.nIssueDefer, UCtlProjectsummary2.nIssueAdditionalInfo, UCtlProjectsummary2.nIssueOther)
