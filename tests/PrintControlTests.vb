@@ -22,7 +22,7 @@ Public Class PrintControlTests
         Dim p As New Preview
         p.Host = New Form With {.Size = New Size(500, 400)}
         Dim panel As New Panel With {.Size = New Size(400, 300), .BackColor = Color.White}
-        panel.Controls.Add(New Label With {.AutoSize = False, .Bounds = New Rectangle(0, 0, 400, 3000), .Text = "Team"})
+        panel.Controls.Add(New Label With {.AutoSize = False, .Bounds = New Rectangle(0, 0, 400, 3000), .Text = "Team", .BackColor = Color.Yellow})
         p.Host.Controls.Add(panel)
         p.Host.Show()
         p.Form = New PrintDocumentForm(panel)
@@ -72,6 +72,8 @@ Public Class PrintControlTests
             ' 3000 pixels on pages of 969 (A4) or 900 (Letter), each next page 10 back.
             Dim pages = RenderPages(p.Document)
             Assert.Equal(4, pages.Length)
+            ' The control is printed with the controls on it (the yellow label).
+            Assert.NotEmpty(Pixels(pages(0), Color.Yellow, pages(0).Height \ 2, pages(0).Height \ 2 + 1, 0, pages(0).Width))
             Dim numbers As New List(Of String)
             For Each page In pages
                 Dim w = page.Width, h = page.Height

@@ -19,6 +19,7 @@ Public Class ReportTests
     ''' <summary>
     ''' Writes a plan file as the chart panel saves it. A task is "name|indent|days (m for a
     ''' milestone)|percent|resources|predecessor|fixed cost"; Ann earns 10 an hour, Bob 20, Cy 5.
+    ''' Fixed costs go in the project's Notes, where the panel keeps them.
     ''' </summary>
     Private Shared Sub SavePlan(file As String, start As Date, ParamArray specs() As String)
         Dim rates As New Dictionary(Of String, Double) From {{"Ann", 10}, {"Bob", 20}, {"Cy", 5}}
@@ -45,8 +46,9 @@ Public Class ReportTests
                 t.Assignments.Add(New Assignment(r))
             Next
             If s(5) <> "" Then t.Dependencies.Add(New Dependency(p.Tasks.First(Function(x) x.Name = s(5))))
-            If s(6) <> "" Then t.Tag = kpmslib.GenXMLString("cost", s(6), "[", "]")
+            If s(6) <> "" Then p.Notes &= String.Format("<Value WbsCode=""{0}"" TaskName=""{1}"" Cost=""[cost]{2}[/cost]"" />", t.WbsCode, t.Name, s(6))
         Next
+        If p.Notes <> "" Then p.Notes = "<OtherCost>" & p.Notes & "</OtherCost>"
         v.Save(file)
     End Sub
 
@@ -233,6 +235,81 @@ Public Class ReportTests
         Finally
             m.Dispose()
         End Try
+    End Sub
+
+    ''' <summary>Opens a current-project report from the menu; act runs while it is shown.</summary>
+    Private Shared Function Report(item As ToolStripItem, Optional act As Action(Of projectchart.CurrentReport) = Nothing) As FlexCell.Grid
+        Dim grid As FlexCell.Grid = Nothing
+        WhenShown(Of projectchart.CurrentReport)(Sub(d)
+                                                     grid = d.gdCurrentReport
+                                                     If act IsNot Nothing Then act(d)
+                                                     d.Close()
+                                                 End Sub)
+        item.PerformClick()
+        Return grid
+    End Function
+
+    ''' <summary>
+    ''' P1 from Monday 1 Jan 2024: ten phases, each with a one-day work task (after the one before;
+    ''' Ann on odd ones, Bob on even ones, the tenth at a fixed 500) and a gate milestone. Works 1 to
+    ''' 3 are done and work 4 is half done. The chart panel opens it and saves a baseline with details.
+    ''' </summary>
+    <Fact>
+    Public Sub CurrentProjectReportsShowThePlanAndItsBaseline()
+        Dim data As String = NewDataDir()
+        Dim f = NewMainForm()
+        CreateProject(f, "P1", #1/1/2024#, #6/30/2024#)
+        SavePlan(Path.Combine(data, "local\P1\P1_chart.xml"), #1/1/2024#, Enumerable.Range(1, 10).SelectMany(
+            Function(k) {String.Format("Phase {0}|0|1|0|||", k),
+                         String.Format("Work {0}|1|1|{1}|{2}|{3}|{4}", k, If(k < 4, 100, If(k = 4, 50, 0)), If(k Mod 2 = 1, "Ann", "Bob"), If(k > 1, "Work " & (k - 1), ""), If(k = 10, "500", "")),
+                         String.Format("Gate {0}|1|m|0||Work {0}|", k)}).ToArray())
+        OpenProject(f, "P1")
+        WhenShown(Of projectchart.Baseline)(Sub(d)
+                                                d.txtBaseline.Text = "B1"
+                                                d.rbEntire.Checked = True
+                                                d.btSave.PerformClick()
+                                            End Sub)
+        f.UctlProjectChart1.SaveBaselineToolStripMenuItem.PerformClick()
+        Dim names = Function(prefix As String) Enumerable.Range(1, 10).Select(Function(k) prefix & k).ToArray()
+
+        Dim g = Report(f.SummaryToolStripMenuItem)
+        ' Works cost 8 hours at 10 (Ann) or 20 (Bob), the tenth 500: 5 x 80 + 4 x 160 + 500.
+        Assert.Equal({"01/01/2024", "01/12/2024", "28h", "In Progress", "30", "10", "2", "35%", "1540"},
+                     {1, 2, 3, 4, 5, 6, 7, 10, 11}.Select(Function(r) g.Cell(r, 1).Text))
+        Assert.StartsWith("B1 ", g.Cell(0, 2).Text)
+        Assert.Equal("30|0", Texts(g, 5, 2, 3))
+
+        Dim files As Tuple(Of String(), String) = Nothing
+        Dim pages As Integer
+        g = Report(f.TopLevelToolStripMenuItem, Sub(d)
+                                                     files = Exports(d.SaveFile, d.ExcelToolStripMenuItem, d.AcrobatPdfToolStripMenuItem)
+                                                     pages = PreviewPages(Sub() d.tsPreview.PerformClick())
+                                                 End Sub)
+        Assert.Equal(names("Phase "), Column(g, 1))
+        Assert.Equal({"Completed", "In Progress", "Not Started"}, {3, 4, 5}.Select(Function(r) g.Cell(r, 5).Text))
+        Assert.Equal("Phase 4|01/04/2024|01/04/2024|4h|In Progress|1d|", Texts(g, 4, 1, 7))
+        Assert.Equal("Task Name|Start Date|Finish Date|Completed|Status|Duration|Resources||", files.Item1(0))
+        Assert.Equal("Phase 10|01/12/2024|01/12/2024|0h|Not Started|1d|||", files.Item1(10))
+        Assert.Contains("Phase 10", files.Item2)
+        Assert.Equal(1, pages)
+
+        g = Report(f.CurrentAccumulateToolStripMenuItem)
+        Assert.Equal({"Unstarted task", "Started task", "Completed task"}, Column(g, 0))
+        Assert.Equal({"Started task", "Completed task"}, {17, 18}.Select(Function(r) g.Cell(r, 0).Text))
+        Assert.Equal(names("Gate ").Take(4).Concat(Enumerable.Range(5, 6).SelectMany(Function(k) {"Work " & k, "Gate " & k})).Concat({"Work 4", "Work 1", "Work 2", "Work 3"}), Column(g, 1))
+
+        g = Report(f.MilestonesToolStripMenuItem)
+        Assert.Equal(names("Gate "), Column(g, 1))
+        Assert.Equal("Gate 10|01/12/2024", Texts(g, 10, 1, 2))
+
+        g = Report(f.BudgetToolStripMenuItem)
+        Assert.Equal(30, Column(g, 1).Length)
+        Assert.Equal("Work 10|01/12/2024|01/12/2024|500|Bob", Texts(g, 29, 1, 5))
+
+        g = Report(f.AssignmentsToolStripMenuItem)
+        Assert.Equal({"Ann", "Bob"}, Column(g, 1))
+        Assert.Equal("Work 9|10|0|80|Work", Texts(g, 6, 2, 6))
+        Assert.Equal("Work 10|20|0|500|Fixed", Texts(g, 12, 2, 6))
     End Sub
 
 End Class

@@ -163,12 +163,4 @@ Public Class SummaryTests
         Assert.Same(s.SplitContainer1, printed)
         Assert.Equal(1, pages)
     End Sub
-    <Fact>
-    Public Sub ProbeX()
-        Dim f = NewMainForm()
-        Dim c = Plan(f)
-        For Each t In c.Project1.Project.Tasks
-            Console.WriteLine("{0} {1} {2} deps={3}", t.Name, t.Start, t.Finish, t.Dependencies.Count)
-        Next
-    End Sub
 End Class

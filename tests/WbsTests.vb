@@ -51,17 +51,21 @@ Public Class WbsTests
         CallPrivate(strip, "OnItemClicked", New ToolStripItemClickedEventArgs(item))
     End Sub
 
-    ''' <summary>The WBS toolbar's PERT button; act answers the PERT entry dialog, which is then closed.</summary>
+    ''' <summary>
+    ''' The WBS toolbar's PERT button; act answers the PERT entry dialog once it has loaded (no
+    ''' message box of its Load still open), and the dialog is then closed.
+    ''' </summary>
     Private Shared Sub Pert(w As uctlprojectwbsm, act As Action(Of frmPERTEntry))
         Dim err As Exception = Nothing
-        WhenShown(Of frmPERTEntry)(Sub(d)
-                                       Try
-                                           act(d)
-                                       Catch ex As Exception
-                                           err = ex
-                                       End Try
-                                       d.Close()
-                                   End Sub)
+        WhenShown(Function(d) TypeOf d Is frmPERTEntry AndAlso Not Application.OpenForms.Cast(Of Form).Any(Function(m) m.GetType().Name = "MessageBoxForm"),
+                  Sub(d)
+                      Try
+                          act(d)
+                      Catch ex As Exception
+                          err = ex
+                      End Try
+                      d.Close()
+                  End Sub)
         Tool(w.tsWBS, w.tsPERT)
         If err IsNot Nothing Then Throw New Exception("in the PERT dialog", err)
     End Sub
@@ -258,7 +262,7 @@ Public Class WbsTests
                                             End Sub))
         Dim missing As String = kpmslib.g_res.GetString("MissingSummaryFile", kpmslib.g_culture1)
         Dim notFound As String = kpmslib.g_res.GetString("SummaryNotFound", kpmslib.g_culture1)
-        Assert.Equal({missing, missing, missing, notFound, notFound, notFound, notFound}, texts.OrderBy(Function(x) x))
+        Assert.Equal({missing, missing, missing, notFound, notFound, notFound, notFound}, texts)
     End Sub
 
 End Class

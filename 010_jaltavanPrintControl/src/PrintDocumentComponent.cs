@@ -180,7 +180,7 @@ namespace jaltavan.PrintControl
             // The capture uses _width and _height rather than the actual control size, so the two
             // must agree for the full content to appear.
             Bitmap bitmap = new Bitmap(_width, _height);
-            _controlToPrint.DrawToBitmap(bitmap, new Rectangle(0, 0, _width, _height));
+            DrawControl(_controlToPrint, bitmap);
 
             // The centre position is estimated from character count times 0.625 of the point size,
             // not from a measured string width, so long or wide text will be off centre.
@@ -374,7 +374,7 @@ namespace jaltavan.PrintControl
             }
 
             Bitmap bm = new Bitmap(_width, _height);
-            _controlToPrint.DrawToBitmap(bm, new Rectangle(0, 0, _width, _height));
+            DrawControl(_controlToPrint, bm);
 
             for (int i = 0; i < parents.Count; i++)
             {
@@ -542,6 +542,27 @@ namespace jaltavan.PrintControl
             foreach (TreeNode childTreeNode in treeNode.Nodes)
             {
                 EnumNodes(childTreeNode);
+            }
+        }
+
+        // Draws the control into the bitmap. Mono's DrawToBitmap paints the control alone, without
+        // the controls on it, so there each visible child is drawn in its place as well.
+        private static void DrawControl(Control control, Bitmap bitmap)
+        {
+            control.DrawToBitmap(bitmap, new Rectangle(0, 0, bitmap.Width, bitmap.Height));
+            if (Type.GetType("Mono.Runtime") == null) return;
+            using (Graphics g = Graphics.FromImage(bitmap))
+            {
+                for (int i = control.Controls.Count - 1; i >= 0; i--)
+                {
+                    Control child = control.Controls[i];
+                    if (!child.Visible || child.Width <= 0 || child.Height <= 0) continue;
+                    using (Bitmap part = new Bitmap(child.Width, child.Height))
+                    {
+                        DrawControl(child, part);
+                        g.DrawImage(part, child.Left, child.Top);
+                    }
+                }
             }
         }
     }
