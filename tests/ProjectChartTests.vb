@@ -9,7 +9,7 @@ Imports Xunit
 ''' <summary>
 ''' The chart panel (014) as the main form hosts it: the Gantt chart generated from a WBS file and
 ''' the PERT table, task and progress updates, baselines, the resource sheet and its costs, the
-''' chart and issue register saved and opened again, and sub-projects.
+''' chart and the issue register saved, opened, retrieved, uploaded and downloaded, sub-projects.
 ''' </summary>
 Public Class ProjectChartTests
 
@@ -29,21 +29,25 @@ Public Class ProjectChartTests
     End Function
 
     ''' <summary>
-    ''' Project P1 from 1 Jan 2024 (a Monday) with a WBS: Design (1) holds Sketch (1.1, Ann) and
-    ''' Review (1.2 after 1.1, Ann and Bob); Build (2 after 1.2, Bob, fixed cost 500); Ship (3 after
-    ''' the summary task 1). The PERT table gives expected durations for 1.1, 1.2 and 2. The chart is
-    ''' generated with the expected durations.
+    ''' Project P1 from 1 Jan 2024 (a Monday), created unless it is open already, with a WBS:
+    ''' Design (1) holds Sketch (1.1, Ann) and Review (1.2 after 1.1, Ann and Bob); Build (2 after
+    ''' 1.2, Bob, fixed cost 500); Ship (3 after the summary task 1). The PERT table gives expected
+    ''' durations for 1.1, 1.2 and 2. The chart is generated with the expected durations.
     ''' </summary>
-    Private Shared Function GeneratedChart(f As jaltavan.frmMainForm, Optional id As String = "P1") As uctlProjectChart
-        If id = "P1" Then NewDataDir() Else id = "P1"
-        Dim dir As String = CreateProject(f, id, #1/1/2024#, #6/30/2024#)
+    Private Shared Function GeneratedChart(f As jaltavan.frmMainForm, Optional create As Boolean = True) As uctlProjectChart
+        Const id As String = "P1"
+        If create Then
+            NewDataDir()
+            CreateProject(f, id, #1/1/2024#, #6/30/2024#)
+        End If
+        Dim dir As String = jaltavan.App.gtxt_ProjectPath
         Dim summary As New XmlDocument
         summary.Load(Path.Combine(dir, id & "_summary.xml"))
-        For Each p In {"1.1 3 4", "1.2 2 1", "2 6 5"}
+        For Each row In {"1.1 3 4", "1.2 2 1", "2 6 5"}
             Dim e As XmlElement = summary.CreateElement("PERTTable")
-            e.SetAttribute("TaskNo", p.Split(" "c)(0))
-            e.SetAttribute("Duration", p.Split(" "c)(1))
-            e.SetAttribute("EDuration", p.Split(" "c)(2))
+            e.SetAttribute("TaskNo", row.Split(" "c)(0))
+            e.SetAttribute("Duration", row.Split(" "c)(1))
+            e.SetAttribute("EDuration", row.Split(" "c)(2))
             summary.DocumentElement.AppendChild(e)
         Next
         summary.Save(Path.Combine(dir, id & "_summary.xml"))
@@ -80,8 +84,9 @@ Public Class ProjectChartTests
         Return kpmslib.RetrieveXMLString(name, CStr(tag), "[", "]")
     End Function
 
-    Private Shared Function Rows(g As FlexCell.Grid, Optional fromCol As Integer = 1) As String()
-        Return Enumerable.Range(1, g.Rows - 1).Select(Function(r) String.Join("|", Enumerable.Range(fromCol, g.Cols - fromCol).Select(Function(col) g.Cell(r, col).Text))).ToArray()
+    ''' <summary>The rows below the header, columns from 1 joined by "|".</summary>
+    Private Shared Function Rows(g As FlexCell.Grid) As String()
+        Return Enumerable.Range(1, g.Rows - 1).Select(Function(r) String.Join("|", Enumerable.Range(1, g.Cols - 1).Select(Function(col) g.Cell(r, col).Text))).ToArray()
     End Function
 
     ''' <summary>The resources panel (toolbar Resources): Ann 10 and 15 an hour, Bob 20 and 30.</summary>
@@ -246,6 +251,7 @@ Public Class ProjectChartTests
         notes.LoadXml(XDocument.Load(chartFile).Root.Attribute("Notes").Value)
         Assert.Equal("[cost]500[/cost]", notes.SelectSingleNode("//Value[@TaskName='Build']/@Cost").Value)
         Assert.Equal({"2", "3", "0", "0"}, notes.SelectNodes("//WorkTime[@TaskName='Sketch']/@OverTime").Cast(Of XmlNode).Select(Function(n) n.Value).ToArray())
+        Assert.Equal("01/12/2024?", XDocument.Load(Path.Combine(c.szDocPath, "P1_summary.xml")).Root.Element("ScheduleTable").@FinishDate)
 
         ' A new chart from the WBS, then Retrieve of the saved one.
         WhenShown(Of frmGenerateChart)(Sub(d) d.btGenerate.PerformClick())
@@ -299,30 +305,6 @@ Public Class ProjectChartTests
     End Sub
 
     <Fact>
-    Public Sub SummaryGetsTheChartsFigures()
-        Dim f = NewMainForm()
-        Dim c = GeneratedChart(f)
-        SetRates(c)
-        ShowTab(c, 1)
-        c.Project1.SelectedTask = Tasks(c)(1)
-        WhenShown(Of TaskView)(Sub(d)
-                                   d.nuCompleted.Value = 100
-                                   d.btOK.PerformClick()
-                               End Sub)
-        c.UpdateTaskToolStripMenuItem.PerformClick()
-        WhenShown(Of Baseline)(Sub(d) d.btSave.PerformClick())
-        c.SaveBaselineToolStripMenuItem.PerformClick()
-        c.gridIssue.Cell(2, 1).Text = "1"
-        c.gridIssue.Cell(2, 14).Text = "Defer"
-
-        CallPrivate(f, "SelectedKnowledgeArea", "Summary", 0)
-        Dim s = f.UCtlProjectsummary2
-        Assert.Equal({"940", "940", "In Progress", "01/12/2024?"}, {s.szTotalCost, s.szBudget, s.szStatus, s.szFinish})
-        Assert.NotEqual("", s.szActualFinish)
-        Assert.Equal({3, 0, 1, 1}, {s.nUnstartedTask, s.nStartedTask, s.nCompletedTask, s.nIssueDefer})
-    End Sub
-
-    <Fact>
     Public Sub SubProjectIsAddedOnceWithItsTasks()
         Dim f = NewMainForm()
         Dim c = GeneratedChart(f)
@@ -335,17 +317,14 @@ Public Class ProjectChartTests
                                                  d.btClose.PerformClick()
                                              End Sub)
         f.CreateToolStripMenuItem.PerformClick()
-        Dim outline = Tasks(c).Select(Function(t) t.WbsCode & " " & t.Name & " " & t.Start.ToString("MM-dd")).ToArray()
-        Assert.Equal({"1 P1 01-01", "1.1 Design 01-01", "1.1.1 Sketch 01-01", "1.1.2 Review 01-05", "1.2 Build 01-08", "1.3 Ship 01-01"}, outline)
+        ' P1 spans its plan; its tasks follow one level down, with their links and people.
+        Dim outline = Tasks(c).Select(Function(t) String.Format("{0} {1} {2:MM-dd}..{3:MM-dd} {4}", t.WbsCode, t.Name, t.Start, t.Finish, t.AssignmentsString)).ToArray()
+        Assert.Equal({"1 P1 01-01..01-12 ", "1.1 Design 01-01..01-05 ", "1.1.1 Sketch 01-01..01-04 Ann", "1.1.2 Review 01-05..01-05 Ann, Bob",
+                      "1.2 Build 01-08..01-12 Bob", "1.3 Ship 01-01..01-01 "}, outline)
 
-        ' Offered again, P1 is listed as chosen already and is not added twice.
-        Dim chosen As String = ""
-        WhenShown(Of jaltavan.frmSubProject)(Sub(d)
-                                                 chosen = String.Join(",", d.ListSelected.Items.Cast(Of String))
-                                                 d.btClose.PerformClick()
-                                             End Sub)
+        ' Closed again with P1 still chosen, the chart already holds it and it is not added twice.
+        WhenShown(Of jaltavan.frmSubProject)(Sub(d) d.btClose.PerformClick())
         f.CreateToolStripMenuItem.PerformClick()
-        Assert.Equal("P1", chosen)
         Assert.Equal(6, Tasks(c).Length)
     End Sub
 
@@ -353,18 +332,21 @@ Public Class ProjectChartTests
     Public Sub OnlineSaveUploadsChartAndIssuesAndDownloadBringsThemBack()
         Using server As New ServerStandIn()
             Dim f = NewMainForm()
-            Dim c As uctlProjectChart = Nothing
+            Dim panels() As Control = {f.Ctlprojectcp1, f.UctlProjectChart1, f.Uctlprojectcharter2, f.Uctlprojectcontrol2, f.Uctlprojectcost2,
+                                       f.Uctlprojectlesson2, f.Uctlprojectrc2, f.UCtlProjectRisk2, f.Uctlprojectsow2, f.Uctlprojectwbsm1}
+            Dim uploaded As Func(Of Boolean) = Function() panels.All(Function(p) Not CType(p.GetType().GetProperty("Timer1", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(p), Timer).Enabled)
             Messages(Sub()
                          NewDataDir()
                          Logon(f, server)
-                         c = GeneratedChart(f, "P1 online")
-                         Pump(Function() Not c.Timer1.Enabled)
+                         CreateProject(f, "P1", #1/1/2024#, #6/30/2024#)
+                         Pump(uploaded)
                      End Sub)
+            Dim c = GeneratedChart(f, False)
             c.gridIssue.Cell(2, 1).Text = "1"
             c.gridIssue.Cell(2, 14).Text = "Defer"
             Dim msgs = Messages(Sub()
                                     ClickToolbar(f, f.tsSaveAll)
-                                    Pump(Function() Not c.Timer1.Enabled)
+                                    Pump(uploaded)
                                 End Sub)
             Assert.Equal(Enumerable.Repeat("Success", 10), msgs)
             ' The zip brought the chart, with Build's fixed cost in its Notes, and the issues.

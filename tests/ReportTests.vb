@@ -53,10 +53,10 @@ Public Class ReportTests
     End Sub
 
     ''' <summary>Three tasks of P1 from Monday 1 Jan 2024, and P2's two from 15 Jan.</summary>
-    Private Shared Sub TwoPlans(data As String)
-        SavePlan(Path.Combine(data, "local\P1\P1_chart.xml"), #1/1/2024#, "Design|0|1|0|||", "Sketch|1|3|100|Ann||",
+    Private Shared Sub TwoPlans(data As String, Optional mode As String = "local")
+        SavePlan(Path.Combine(data, mode, "P1", "P1_chart.xml"), #1/1/2024#, "Design|0|1|0|||", "Sketch|1|3|100|Ann||",
                  "Review|1|2|50|Ann,Bob|Sketch|", "Build|0|4|0|Bob|Review|500")
-        SavePlan(Path.Combine(data, "local\P2\P2_chart.xml"), #1/15/2024#, "Test|0|2|0|Ann||", "Fix|0|1|0|Cy|Test|")
+        SavePlan(Path.Combine(data, mode, "P2", "P2_chart.xml"), #1/15/2024#, "Test|0|2|0|Ann||", "Fix|0|1|0|Cy|Test|")
     End Sub
 
     ''' <summary>Report menu: ticks these projects in the picker; returns them in its order.</summary>
@@ -205,16 +205,26 @@ Public Class ReportTests
         End Try
     End Sub
 
-    <Fact>
-    Public Sub MergeJoinsTheChartsTasksResourcesAndLinks()
+    ''' <summary>Online, the charts are those of the remote folder.</summary>
+    <Theory, InlineData(False), InlineData(True)>
+    Public Sub MergeJoinsTheChartsTasksResourcesAndLinks(online As Boolean)
         Dim data As String = NewDataDir()
         Dim f = NewMainForm()
-        CreateProject(f, "P1", #1/1/2024#, #6/30/2024#)
-        Dim p2 As String = CreateProject(f, "P2", #1/1/2024#, #6/30/2024#)
-        TwoPlans(data)
-        Dim order = PickProjects(f.MerageChartsToolStripMenuItem, "P1", "P2")
-        Assert.Equal(p2, jaltavan.App.gtxt_ProjectPath)
-        Dim m = Application.OpenForms.OfType(Of jaltavan.MergeCharts)().Single()
+        Dim p2 As String = Nothing
+        Using server As ServerStandIn = If(online, New ServerStandIn(), Nothing)
+            Messages(Sub()
+                         If online Then Logon(f, server)
+                         CreateProject(f, "P1", #1/1/2024#, #6/30/2024#)
+                         p2 = CreateProject(f, "P2", #1/1/2024#, #6/30/2024#)
+                     End Sub)
+            TwoPlans(data, If(online, "remote", "local"))
+            Dim order = PickProjects(f.MerageChartsToolStripMenuItem, "P1", "P2")
+            Assert.Equal(p2, jaltavan.App.gtxt_ProjectPath)
+            Merged(Application.OpenForms.OfType(Of jaltavan.MergeCharts)().Single(), order, online)
+        End Using
+    End Sub
+
+    Private Shared Sub Merged(m As jaltavan.MergeCharts, order As String(), online As Boolean)
         Try
             Dim p As Project = m.ProjectView1.Project
             Assert.True(Pump(Function() p.Tasks.Count = 6))
@@ -226,6 +236,7 @@ Public Class ReportTests
             Assert.Equal({"Ann", "Bob", "Cy"}, p.Resources.Select(Function(r) r.Name).OrderBy(Function(r) r))
             Assert.Equal(#1/1/2024#, p.Start)
             Assert.Equal(#1/17/2024 5:00:00 PM#, p.Tasks.Single(Function(t) t.Name = "Fix").Finish)
+            If online Then Return
             For Each d In {New With {.Item = m.ByWeekToolStripMenuItem, .Scale = ScaleType.ByWeek}, New With {.Item = m.ByMonthToolStripMenuItem, .Scale = ScaleType.ByMonth},
                            New With {.Item = m.ByYearToolStripMenuItem, .Scale = ScaleType.ByYear}, New With {.Item = m.ByQuarterToolStripMenuItem, .Scale = ScaleType.ByQuarter}}
                 d.Item.PerformClick()

@@ -39,15 +39,30 @@ Public Module TestUtil
             Sub()
                 For Each f As Form In Application.OpenForms
                     If f.Visible AndAlso match(f) Then
-                        t.Stop()
-                        t.Dispose()
+                        Forget(t)
                         act(f)
                         Return
                     End If
                 Next
-                If (DateTime.Now - started).TotalMilliseconds > timeoutMs Then t.Stop() : t.Dispose()
+                If (DateTime.Now - started).TotalMilliseconds > timeoutMs Then Forget(t)
             End Sub
+        waiting.Add(t)
         t.Start()
+    End Sub
+
+    ' The answers still waiting; a new test's main form drops those an earlier test left.
+    Private ReadOnly waiting As New List(Of Timer)
+
+    Private Sub Forget(t As Timer)
+        t.Stop()
+        t.Dispose()
+        waiting.Remove(t)
+    End Sub
+
+    Public Sub ForgetWaitingAnswers()
+        For Each t As Timer In waiting.ToArray()
+            Forget(t)
+        Next
     End Sub
 
     Public Sub WhenShown(Of T As Form)(act As Action(Of T))
@@ -146,6 +161,7 @@ End Class
 Public Module MainFormUtil
 
     Public Function NewMainForm() As jaltavan.frmMainForm
+        ForgetWaitingAnswers()
         jaltavan.App.gtxt_CurrentMode = "Offline"
         jaltavan.App.bConnected = False
         jaltavan.App.gtxt_ProjectPath = Nothing

@@ -52,12 +52,13 @@ Public Class WbsTests
     End Sub
 
     ''' <summary>
-    ''' The WBS toolbar's PERT button; act answers the PERT entry dialog once it has loaded (no
-    ''' message box of its Load still open), and the dialog is then closed.
+    ''' The WBS toolbar's PERT button; act answers the PERT entry dialog once its Load has ended
+    ''' (blInitial), and the dialog is then closed.
     ''' </summary>
     Private Shared Sub Pert(w As uctlprojectwbsm, act As Action(Of frmPERTEntry))
         Dim err As Exception = Nothing
-        WhenShown(Function(d) TypeOf d Is frmPERTEntry AndAlso Not Application.OpenForms.Cast(Of Form).Any(Function(m) m.GetType().Name = "MessageBoxForm"),
+        Dim loaded As FieldInfo = GetType(frmPERTEntry).GetField("blInitial", BindingFlags.NonPublic Or BindingFlags.Instance)
+        WhenShown(Function(d) TypeOf d Is frmPERTEntry AndAlso CBool(loaded.GetValue(d)),
                   Sub(d)
                       Try
                           act(d)
@@ -85,6 +86,10 @@ Public Class WbsTests
         Return w
     End Function
 
+    ''' <summary>
+    ''' Tasks added under the root and under a task, one with its details and a person of the
+    ''' Team panel, are saved with the project and come back, details included, when it is opened.
+    ''' </summary>
     <Fact>
     Public Sub TasksAddedAndSavedComeBackWhenTheProjectIsOpened()
         NewDataDir()
@@ -127,7 +132,7 @@ Public Class WbsTests
         Dim w = Wbs(f)
         AddChild(w, "Project - P1")
         AddChild(w, "Project - P1")
-        w.SaveData()
+        ClickToolbar(f, f.tsSaveAll)
         w.mnuNewDiagram.PerformClick()
         WhenShown(Function(d) d.GetType().FullName.EndsWith("DialogForm"),
                   Sub(d)
@@ -141,6 +146,59 @@ Public Class WbsTests
         AddChild(w, "Task - {2}")
         Assert.Equal("Project - P1,Task - {1},Task - {2},Task - {3},Task - {2.1}", Texts(w))
         Assert.Equal("3", kpmslib.RetrieveXMLString("TaskNo", Shape(w, "Task - {3}").Note, "[", "]"))
+    End Sub
+
+    ''' <summary>
+    ''' An after-task must be another existing task without children, or it is cleared with a
+    ''' message; Add stores nothing for a task after itself, or with "[" or "]" in a text, which
+    ''' would break the Note.
+    ''' </summary>
+    <Fact>
+    Public Sub AfterTaskAndTextChecksKeepTheNotesValid()
+        NewDataDir()
+        Dim f = NewMainForm()
+        Dim w = PlanProject(f)
+        Pick(w, Shape(w, "Build{1.2}"))
+        Dim res = Function(key As String) kpmslib.g_res.GetString(key, kpmslib.g_culture1)
+        Dim leave = Function(after As String)
+                        w.txtAfterTask.Text = after
+                        Return String.Join("|", Messages(Sub() CallPrivate(w.txtAfterTask, "OnLeave", EventArgs.Empty))) & "=" & w.txtAfterTask.Text
+                    End Function
+        Assert.Equal(res("NoSelfTaskDependency") & "=", leave("1.2"))
+        Assert.Equal(res("InvalidTaskDependency") & "=", leave("1"))
+        Assert.Equal(res("NotFoundTaskDependency") & "=", leave("9"))
+        Assert.Equal("=1.1", leave("1.1"))
+
+        Dim note As String = Shape(w, "Build{1.2}").Note
+        w.txtTaskDescription.Text = "Rebuild"
+        w.txtAfterTask.Text = "1.2"
+        Assert.Equal({res("TaskDependency")}, Messages(Sub() CallPrivate(w.btAdd, "OnClick", EventArgs.Empty)))
+        w.txtAfterTask.Text = "1.1"
+        w.txtDeliverables.Text = "[Cost]9[/Cost]"
+        Assert.Empty(Messages(Sub() CallPrivate(w.btAdd, "OnClick", EventArgs.Empty)))
+        Assert.Equal(note, Shape(w, "Build{1.2}").Note)
+    End Sub
+
+    ''' <summary>Preview hands the tree diagram to the print form.</summary>
+    <Fact>
+    Public Sub PreviewPrintsTheTree()
+        NewDataDir()
+        Dim f = NewMainForm()
+        Dim w = PlanProject(f)
+        Dim printed As Object = Nothing, pages As Integer = 0
+        WhenShown(Of jaltavan.PrintControl.PrintDocumentForm)(
+            Sub(d)
+                Dim doc = d.Controls.OfType(Of PrintPreviewControl).Single().Document
+                printed = doc.GetType().GetField("_controlToPrint", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(doc)
+                Dim controller As New Drawing.Printing.PreviewPrintController()
+                doc.PrintController = controller
+                doc.Print()
+                pages = controller.GetPreviewPageInfo().Length
+                d.Close()
+            End Sub)
+        Tool(w.tsWBS, w.tsPreview)
+        Assert.Same(w.wbscontrol, printed)
+        Assert.Equal(1, pages)
     End Sub
 
     ''' <summary>
@@ -263,6 +321,45 @@ Public Class WbsTests
         Dim missing As String = kpmslib.g_res.GetString("MissingSummaryFile", kpmslib.g_culture1)
         Dim notFound As String = kpmslib.g_res.GetString("SummaryNotFound", kpmslib.g_culture1)
         Assert.Equal({missing, missing, missing, notFound, notFound, notFound, notFound}, texts)
+    End Sub
+
+    ''' <summary>
+    ''' Online, a server user can be added to the person list; Save uploads the tree under the
+    ''' WBS lock and gives the lock back, and Download brings back the server's copy.
+    ''' </summary>
+    <Fact>
+    Public Sub OnlineSaveUploadsTheTreeAndDownloadBringsBackTheServerCopy()
+        Using server As New ServerStandIn()
+            NewDataDir()
+            Dim f = NewMainForm()
+            Dim w = f.Uctlprojectwbsm1
+            Messages(Sub()
+                         Logon(f, server)
+                         CreateProject(f, "P2", #1/1/2024#, #3/1/2024#)
+                         Pump(Function() Not w.Timer1.Enabled)
+                         OpenProject(f, "P2")
+                     End Sub)
+            Wbs(f)
+            WhenShown(Of jaltavan.frmSelectUser)(Sub(d)
+                                                     d.lvUser.Items.Cast(Of ListViewItem).Single(Function(x) x.Text = "admin").Selected = True
+                                                     d.btOK.PerformClick()
+                                                 End Sub)
+            CallPrivate(w.btUserList, "OnClick", EventArgs.Empty)
+            Assert.Equal({"admin"}, w.lbPerson.Items.Cast(Of String))
+            AddChild(w, "Project - P2")
+            Edit(w, "Task - {1}", "Plan", 2, "")
+            Assert.Contains("Success", Messages(Sub()
+                                                    ClickToolbar(f, f.tsSaveAll)
+                                                    Pump(Function() Not w.Timer1.Enabled)
+                                                End Sub))
+            Dim copy As String = Path.Combine(server.DataDir, "projects", "P2", "P2_wbs.xml")
+            Assert.Contains("Plan{1}", File.ReadAllText(copy))
+            Assert.DoesNotContain("table=""wbs""", File.ReadAllText(Path.Combine(server.DataDir, "data.xml")))
+
+            File.WriteAllText(copy, File.ReadAllText(copy).Replace("Plan{1}", "Ship{1}"))
+            Assert.Empty(Messages(Sub() Tool(w.tsWBS, w.tsDownload)))
+            Assert.Equal("Project - P2,Ship{1}", Texts(w))
+        End Using
     End Sub
 
 End Class

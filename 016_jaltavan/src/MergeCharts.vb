@@ -181,9 +181,9 @@ Public Class MergeCharts
         If bDone = False Then
             Dim i As Integer
             For i = 0 To nProject - 1 Step 1
-                ' For a project "A" this reads <DataPath>\local\A\A_chart.xml, the same
-                ' naming the Open dialog filter expects.
-                Dim FileName As String = szDataPath + "\local\" + szProject(i) + "\" + szProject(i) + "_chart.xml"
+                ' For a project "A" this reads <DataPath>\local\A\A_chart.xml (\remote\ online), the
+                ' same naming the Open dialog filter expects.
+                Dim FileName As String = szDataPath + IIf(App.gtxt_CurrentMode = "Online", "\remote\", "\local\") + szProject(i) + "\" + szProject(i) + "_chart.xml"
 
                 Me.GenerateCharts(FileName)
 

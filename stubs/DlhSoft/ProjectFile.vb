@@ -1,7 +1,6 @@
 ' Stand-in for the outside project-management library, which can't be had. Written from the
 ' program's calls: the file that ProjectView.Save writes and ProjectView.Open reads, in an XML
-' format of this replacement's own (root element ProjectPlan), with every figure the program sets
-' but a task's Tag, the caller's own object (the program keeps it in the project's Notes).
+' format of this replacement's own (root element ProjectPlan), with every figure the program sets.
 Imports System.Globalization
 Imports System.Xml
 
@@ -58,6 +57,7 @@ Namespace DlhSoft.ProjectManagement.Framework
                 PutDate(e, "Resume", t._resume)
                 Put(e, "WbsCode", t.wbs)
                 Put(e, "Notes", t._notes)
+                If t._tag IsNot Nothing Then e.SetAttributeValue("Tag", CStr(t._tag))
                 For Each a As Assignment In t.Assignments
                     If a.Resource Is Nothing OrElse TypeOf a.Resource Is UnknownResource Then
                         e.Add(New XElement("Assignment", New XAttribute("Unknown", "true")))
@@ -144,6 +144,7 @@ Namespace DlhSoft.ProjectManagement.Framework
                 t._resume = ADate(te, "Resume")
                 t.wbs = A(te, "WbsCode")
                 t._notes = A(te, "Notes")
+                If te.Attribute("Tag") IsNot Nothing Then t._tag = A(te, "Tag")
                 For Each ae As XElement In te.Elements("Assignment")
                     Dim name As String = A(ae, "Resource")
                     Dim r As Resource = Nothing
