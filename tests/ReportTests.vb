@@ -95,7 +95,7 @@ Public Class ReportTests
 
     ''' <summary>Runs an export to Excel and one to PDF; returns the workbook's rows and the PDF's text.</summary>
     Private Shared Function Exports(dialog As FileDialog, excel As ToolStripItem, pdf As ToolStripItem) As Tuple(Of String(), String)
-        Dim dir As String = NewDataDir()
+        Dim dir As String = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "jr" & Guid.NewGuid().ToString("N"))).FullName
         SaveAs(dialog, Path.Combine(dir, "r.xls"))
         excel.PerformClick()
         SaveAs(dialog, Path.Combine(dir, "r.pdf"))
@@ -122,6 +122,7 @@ Public Class ReportTests
         Return pages
     End Function
 
+    ''' <summary>The summary's ScheduleTable and CostTable, as the chart and cost panels write them.</summary>
     Private Shared Sub SetFigures(dir As String, id As String, schedule As String(), cost As String())
         Dim file As String = Path.Combine(dir, id & "_summary.xml")
         Dim doc As New XmlDocument
@@ -212,10 +213,16 @@ Public Class ReportTests
         Dim f = NewMainForm()
         Dim p2 As String = Nothing
         Using server As ServerStandIn = If(online, New ServerStandIn(), Nothing)
+            ' Online, every panel saves and uploads the new project; its Timer1 ends the upload.
+            Dim uploaded = Function() {f.Ctlprojectcp1, f.UctlProjectChart1, f.Uctlprojectcharter2, f.Uctlprojectcontrol2, f.Uctlprojectcost2, f.Uctlprojectlesson2,
+                                       f.Uctlprojectrc2, f.UCtlProjectRisk2, f.Uctlprojectsow2, CType(f.Uctlprojectwbsm1, Control)}.All(
+                                       Function(c) Not CType(c.GetType().GetProperty("Timer1", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(c), Timer).Enabled)
             Messages(Sub()
                          If online Then Logon(f, server)
                          CreateProject(f, "P1", #1/1/2024#, #6/30/2024#)
+                         Pump(uploaded)
                          p2 = CreateProject(f, "P2", #1/1/2024#, #6/30/2024#)
+                         Pump(uploaded)
                      End Sub)
             TwoPlans(data, If(online, "remote", "local"))
             Dim order = PickProjects(f.MerageChartsToolStripMenuItem, "P1", "P2")
