@@ -38,7 +38,8 @@ Public Module TestUtil
         AddHandler t.Tick,
             Sub()
                 For Each f As Form In Application.OpenForms
-                    If f.Visible AndAlso match(f) Then
+                    ' Under Mono a form is visible before its Load has run: wait for the Load.
+                    If f.Visible AndAlso CBool(formLoaded.GetValue(f)) AndAlso match(f) Then
                         Forget(t)
                         act(f)
                         Return
@@ -49,6 +50,8 @@ Public Module TestUtil
         waiting.Add(t)
         t.Start()
     End Sub
+
+    Private ReadOnly formLoaded As FieldInfo = GetType(Form).GetField("is_loaded", BindingFlags.NonPublic Or BindingFlags.Instance)
 
     ' The answers still waiting; a new test's main form drops those an earlier test left.
     Private ReadOnly waiting As New List(Of Timer)

@@ -51,22 +51,17 @@ Public Class WbsTests
         CallPrivate(strip, "OnItemClicked", New ToolStripItemClickedEventArgs(item))
     End Sub
 
-    ''' <summary>
-    ''' The WBS toolbar's PERT button; act answers the PERT entry dialog once its Load has ended
-    ''' (blInitial), and the dialog is then closed.
-    ''' </summary>
+    ''' <summary>The WBS toolbar's PERT button; act answers the PERT entry dialog, which is then closed.</summary>
     Private Shared Sub Pert(w As uctlprojectwbsm, act As Action(Of frmPERTEntry))
         Dim err As Exception = Nothing
-        Dim loaded As FieldInfo = GetType(frmPERTEntry).GetField("blInitial", BindingFlags.NonPublic Or BindingFlags.Instance)
-        WhenShown(Function(d) TypeOf d Is frmPERTEntry AndAlso CBool(loaded.GetValue(d)),
-                  Sub(d)
-                      Try
-                          act(d)
-                      Catch ex As Exception
-                          err = ex
-                      End Try
-                      d.Close()
-                  End Sub)
+        WhenShown(Of frmPERTEntry)(Sub(d)
+                                       Try
+                                           act(d)
+                                       Catch ex As Exception
+                                           err = ex
+                                       End Try
+                                       d.Close()
+                                   End Sub)
         Tool(w.tsWBS, w.tsPERT)
         If err IsNot Nothing Then Throw New Exception("in the PERT dialog", err)
     End Sub
