@@ -162,16 +162,7 @@ Public Class ChangeControlSowTests
         Dim f = NewMainForm()
         NewProject(f)
         For Each r In Registers(f)
-            Dim pages As Integer = 0
-            WhenShown(Of PrintPreviewDialog)(Sub(d)
-                                                 Dim pc As New Drawing.Printing.PreviewPrintController
-                                                 d.Document.PrintController = pc
-                                                 d.Document.Print()
-                                                 pages = pc.GetPreviewPageInfo().Length
-                                                 d.Close()
-                                             End Sub)
-            r.Click(0)
-            Assert.Equal(1, pages)
+            Assert.Equal(1, PreviewPages(Sub() r.Click(0)))
         Next
     End Sub
 

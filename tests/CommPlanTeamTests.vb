@@ -1,7 +1,6 @@
 Imports System.IO
 Imports System.Net
 Imports System.Reflection
-Imports System.Drawing.Printing
 Imports jaltavan.cp
 Imports jaltavan.rc
 Imports Xunit
@@ -325,17 +324,7 @@ Public Class CommPlanTeamTests
         For Each c In {New With {.Strip = cp.tsCP, .Item = CType(cp.tsPreview, ToolStripItem), .Tree = cp.tvcp},
                        New With {.Strip = rc.tsRC, .Item = CType(rc.tsPreview, ToolStripItem), .Tree = rc.tvProjectTeam}}
             Dim pages As Integer = 0, printed As Object = Nothing
-            WhenShown(Of jaltavan.PrintControl.PrintDocumentForm)(
-                Sub(d)
-                    Dim doc = d.Controls.OfType(Of PrintPreviewControl).Single().Document
-                    printed = doc.GetType().GetField("_controlToPrint", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(doc)
-                    Dim controller As New PreviewPrintController()
-                    doc.PrintController = controller
-                    doc.Print()
-                    pages = controller.GetPreviewPageInfo().Length
-                    d.Close()
-                End Sub)
-            Assert.Empty(Messages(Sub() Tool(c.Strip, c.Item)))
+            Assert.Empty(Messages(Sub() pages = PrintFormPages(Sub() Tool(c.Strip, c.Item), printed)))
             Assert.Same(c.Tree, printed)
             Assert.Equal(1, pages)
         Next

@@ -108,20 +108,6 @@ Public Class ReportTests
         Return Tuple.Create(rows, text)
     End Function
 
-    ''' <summary>Clicks Preview and returns the number of pages the preview shows.</summary>
-    Private Shared Function PreviewPages(preview As Action) As Integer
-        Dim pages As Integer = 0
-        WhenShown(Of PrintPreviewDialog)(Sub(d)
-                                             Dim pc As New Drawing.Printing.PreviewPrintController
-                                             d.Document.PrintController = pc
-                                             d.Document.Print()
-                                             pages = pc.GetPreviewPageInfo().Length
-                                             d.Close()
-                                         End Sub)
-        preview()
-        Return pages
-    End Function
-
     ''' <summary>The summary's ScheduleTable and CostTable, as the chart and cost panels write them.</summary>
     Private Shared Sub SetFigures(dir As String, id As String, schedule As String(), cost As String())
         Dim file As String = Path.Combine(dir, id & "_summary.xml")

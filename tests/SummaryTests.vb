@@ -1,7 +1,4 @@
-Imports System.Drawing.Printing
 Imports System.IO
-Imports System.Reflection
-Imports jaltavan.PrintControl
 Imports projectchart
 Imports Xunit
 
@@ -148,18 +145,8 @@ Public Class SummaryTests
         Plan(f)
         Visit(f)
         Dim s = f.UCtlProjectsummary2
-        Dim pages As Integer = 0, printed As Object = Nothing
-        WhenShown(Of PrintDocumentForm)(
-            Sub(d)
-                Dim doc = d.Controls.OfType(Of PrintPreviewControl)().Single().Document
-                printed = doc.GetType().GetField("_controlToPrint", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(doc)
-                Dim controller As New PreviewPrintController()
-                doc.PrintController = controller
-                doc.Print()
-                pages = controller.GetPreviewPageInfo().Length
-                d.Close()
-            End Sub)
-        CallPrivate(s, "tsSummary_ItemClicked", s.tsSummary, New ToolStripItemClickedEventArgs(s.tsPreview))
+        Dim printed As Object = Nothing
+        Dim pages As Integer = PrintFormPages(Sub() CallPrivate(s, "tsSummary_ItemClicked", s.tsSummary, New ToolStripItemClickedEventArgs(s.tsPreview)), printed)
         Assert.Same(s.SplitContainer1, printed)
         Assert.Equal(1, pages)
     End Sub

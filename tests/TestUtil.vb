@@ -120,6 +120,42 @@ Public Module TestUtil
         Return False
     End Function
 
+    ''' <summary>Runs preview, answering the PrintPreviewDialog it opens; returns the pages shown.</summary>
+    Public Function PreviewPages(preview As Action) As Integer
+        Dim pages As Integer = 0
+        WhenShown(Of PrintPreviewDialog)(Sub(d)
+                                             pages = PageCount(d.Document)
+                                             d.Close()
+                                         End Sub)
+        preview()
+        Return pages
+    End Function
+
+    ''' <summary>
+    ''' Runs preview, answering the print form of part 010 that it opens; returns the pages shown
+    ''' and, in printed, the control the form prints.
+    ''' </summary>
+    Public Function PrintFormPages(preview As Action, ByRef printed As Object) As Integer
+        Dim pages As Integer = 0, control As Object = Nothing
+        WhenShown(Of jaltavan.PrintControl.PrintDocumentForm)(
+            Sub(d)
+                Dim doc = d.Controls.OfType(Of PrintPreviewControl)().Single().Document
+                control = doc.GetType().GetField("_controlToPrint", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(doc)
+                pages = PageCount(doc)
+                d.Close()
+            End Sub)
+        preview()
+        printed = control
+        Return pages
+    End Function
+
+    Private Function PageCount(doc As Drawing.Printing.PrintDocument) As Integer
+        Dim controller As New Drawing.Printing.PreviewPrintController()
+        doc.PrintController = controller
+        doc.Print()
+        Return controller.GetPreviewPageInfo().Length
+    End Function
+
 End Module
 
 ''' <summary>

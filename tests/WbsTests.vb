@@ -180,18 +180,8 @@ Public Class WbsTests
         NewDataDir()
         Dim f = NewMainForm()
         Dim w = PlanProject(f)
-        Dim printed As Object = Nothing, pages As Integer = 0
-        WhenShown(Of jaltavan.PrintControl.PrintDocumentForm)(
-            Sub(d)
-                Dim doc = d.Controls.OfType(Of PrintPreviewControl).Single().Document
-                printed = doc.GetType().GetField("_controlToPrint", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(doc)
-                Dim controller As New Drawing.Printing.PreviewPrintController()
-                doc.PrintController = controller
-                doc.Print()
-                pages = controller.GetPreviewPageInfo().Length
-                d.Close()
-            End Sub)
-        Tool(w.tsWBS, w.tsPreview)
+        Dim printed As Object = Nothing
+        Dim pages As Integer = PrintFormPages(Sub() Tool(w.tsWBS, w.tsPreview), printed)
         Assert.Same(w.wbscontrol, printed)
         Assert.Equal(1, pages)
     End Sub
