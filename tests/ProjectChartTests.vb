@@ -237,6 +237,32 @@ Public Class ProjectChartTests
         Assert.Equal("350", c.gdResourceSheet.Cell(2, 5).Text)
     End Sub
 
+    ''' <summary>
+    ''' On the shown main form: the chart picked in the project tree, its tabs clicked (resource
+    ''' sheet and network diagram), then another area picked and the chart again.
+    ''' </summary>
+    <Fact>
+    Public Sub OnTheShownFormTheTabsFillTheSheetAndNetworkAndTheChartIsLeftAndReturnedTo()
+        Dim f = ShownMainForm()
+        Dim c = GeneratedChart(f)
+        SetRates(c)
+        Dim area = Function(name As String) f.tvProject1.Nodes(0).Nodes(0).Nodes.Cast(Of TreeNode).Single(Function(n) n.Text = name)
+        c.JaltavanTabControl1.SelectedIndex = 1
+        Assert.Equal("940", CStr(c.Project1.Project.Tag))
+        Assert.Equal(7, c.gdResourceSheet.Rows)
+        c.JaltavanTabControl1.SelectedIndex = 3
+        Dim picture As DrawablePicture = GetType(PERT).GetField("m_Picture", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(c.Pert1)
+        Dim boxes = picture.Drawables.OfType(Of DrawableRectangle)()
+        Assert.All({"Sketch", "Review", "Build", "Ship"}, Sub(name) Assert.Contains(boxes, Function(r) r.Label.Contains(name)))
+        Assert.Contains(boxes, Function(r) r.ForeColor = Color.Red)
+        f.tvProject1.SelectedNode = area("Risk")
+        Assert.True(f.UCtlProjectRisk2.Visible)
+        Assert.False(c.Visible)
+        f.tvProject1.SelectedNode = area("Chart")
+        Assert.True(c.Visible)
+        f.Dispose()
+    End Sub
+
     <Fact>
     Public Sub RetrievedChartKeepsItsFixedCostsAndOvertime()
         Dim f = NewMainForm()

@@ -214,6 +214,18 @@ Public Module MainFormUtil
         Return f
     End Function
 
+    ''' <summary>
+    ''' The main form behind the licence check, shown as a user sees it: its Load, which holds the
+    ''' check, taken off the Load event.
+    ''' </summary>
+    Public Function ShownMainForm() As jaltavan.frmMainForm
+        Dim f = NewMainForm()
+        GetType(Form).GetEvent("Load").RemoveEventHandler(f, [Delegate].CreateDelegate(GetType(EventHandler), f, "MainForm_Load"))
+        f.Show()
+        Application.DoEvents()
+        Return f
+    End Function
+
     ''' <summary>Calls a private member of the program's own code, as its handlers do.</summary>
     Public Function CallPrivate(o As Object, name As String, ParamArray args() As Object) As Object
         Return o.GetType().GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).Invoke(o, args)

@@ -394,7 +394,7 @@ Partial Class frmMainForm
         Me.UctlProjectChart1.BackColor = System.Drawing.Color.CornflowerBlue
         Me.UctlProjectChart1.Location = New System.Drawing.Point(128, 221)
         Me.UctlProjectChart1.Name = "UctlProjectChart1"
-        Me.UctlProjectChart1.Size = New System.Drawing.Size(10, 27)
+        Me.UctlProjectChart1.Size = New System.Drawing.Size(773, 662)
         Me.UctlProjectChart1.TabIndex = 53
         Me.UctlProjectChart1.Visible = False
         '
