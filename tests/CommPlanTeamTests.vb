@@ -323,10 +323,10 @@ Public Class CommPlanTeamTests
         Dim rc = Team(f)
         For Each c In {New With {.Strip = cp.tsCP, .Item = CType(cp.tsPreview, ToolStripItem), .Tree = cp.tvcp},
                        New With {.Strip = rc.tsRC, .Item = CType(rc.tsPreview, ToolStripItem), .Tree = rc.tvProjectTeam}}
-            Dim pages As Integer = 0, printed As Object = Nothing
+            Dim pages() As Bitmap = Nothing, printed As Object = Nothing
             Assert.Empty(Messages(Sub() pages = PrintFormPages(Sub() Tool(c.Strip, c.Item), printed)))
             Assert.Same(c.Tree, printed)
-            Assert.Equal(1, pages)
+            Assert.Single(pages)
         Next
     End Sub
 

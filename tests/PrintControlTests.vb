@@ -46,25 +46,6 @@ Public Class PrintControlTests
         p.Host.Dispose()
     End Sub
 
-    Private Shared Function RenderPages(doc As PrintDocument) As Bitmap()
-        Dim controller As New PreviewPrintController()
-        doc.PrintController = controller
-        doc.Print()
-        Return controller.GetPreviewPageInfo().Select(Function(i) New Bitmap(i.Image)).ToArray()
-    End Function
-
-    ' Positions of the pixels of one pure colour inside the given rows and columns.
-    Private Shared Function Pixels(page As Bitmap, colour As Color, top As Integer, bottom As Integer, left As Integer, right As Integer) As List(Of Point)
-        Dim found As New List(Of Point)
-        For y = top To bottom - 1
-            For x = left To right - 1
-                Dim c = page.GetPixel(x, y)
-                If Math.Abs(CInt(c.R) - colour.R) + Math.Abs(CInt(c.G) - colour.G) + Math.Abs(CInt(c.B) - colour.B) < 90 Then found.Add(New Point(x, y))
-            Next
-        Next
-        Return found
-    End Function
-
     <Fact>
     Public Sub PreviewPagesATallControlWithHeaderFooterAndPageNumbers()
         Dim p = OpenPreview()

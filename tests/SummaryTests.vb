@@ -141,13 +141,19 @@ Public Class SummaryTests
 
     <Fact>
     Public Sub PreviewPrintsTheSummary()
-        Dim f = NewMainForm()
+        Dim f = ShownMainForm()
         Plan(f)
         Visit(f)
         Dim s = f.UCtlProjectsummary2
         Dim printed As Object = Nothing
-        Dim pages As Integer = PrintFormPages(Sub() CallPrivate(s, "tsSummary_ItemClicked", s.tsSummary, New ToolStripItemClickedEventArgs(s.tsPreview)), printed)
+        Dim pages() As Bitmap = PrintFormPages(Sub() CallPrivate(s, "tsSummary_ItemClicked", s.tsSummary, New ToolStripItemClickedEventArgs(s.tsPreview)), printed)
         Assert.Same(s.SplitContainer1, printed)
-        Assert.Equal(1, pages)
+        Assert.Single(pages)
+        ' The list's rows stand on the page where the list stands in the split container, within
+        ' the margins of 100 and scaled down to their width.
+        Dim scale As Double = Math.Min(1, (pages(0).Width - 200) / s.SplitContainer1.Width)
+        Dim top As Integer = s.SplitContainer1.PointToClient(s.lvProjectStatus.PointToScreen(Point.Empty)).Y
+        Assert.NotEmpty(Pixels(pages(0), Color.Black, 100 + CInt(top * scale), 100 + CInt(s.SplitContainer1.Height * scale), 100, pages(0).Width - 100))
+        f.Dispose()
     End Sub
 End Class

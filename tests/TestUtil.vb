@@ -124,7 +124,7 @@ Public Module TestUtil
     Public Function PreviewPages(preview As Action) As Integer
         Dim pages As Integer = 0
         WhenShown(Of PrintPreviewDialog)(Sub(d)
-                                             pages = PageCount(d.Document)
+                                             pages = RenderPages(d.Document).Length
                                              d.Close()
                                          End Sub)
         preview()
@@ -135,13 +135,13 @@ Public Module TestUtil
     ''' Runs preview, answering the print form of part 010 that it opens; returns the pages shown
     ''' and, in printed, the control the form prints.
     ''' </summary>
-    Public Function PrintFormPages(preview As Action, ByRef printed As Object) As Integer
-        Dim pages As Integer = 0, control As Object = Nothing
+    Public Function PrintFormPages(preview As Action, ByRef printed As Object) As Bitmap()
+        Dim pages() As Bitmap = Nothing, control As Object = Nothing
         WhenShown(Of jaltavan.PrintControl.PrintDocumentForm)(
             Sub(d)
                 Dim doc = d.Controls.OfType(Of PrintPreviewControl)().Single().Document
                 control = doc.GetType().GetField("_controlToPrint", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(doc)
-                pages = PageCount(doc)
+                pages = RenderPages(doc)
                 d.Close()
             End Sub)
         preview()
@@ -149,11 +149,24 @@ Public Module TestUtil
         Return pages
     End Function
 
-    Private Function PageCount(doc As Drawing.Printing.PrintDocument) As Integer
+    ''' <summary>The pages of the document as its print preview draws them.</summary>
+    Public Function RenderPages(doc As Drawing.Printing.PrintDocument) As Bitmap()
         Dim controller As New Drawing.Printing.PreviewPrintController()
         doc.PrintController = controller
         doc.Print()
-        Return controller.GetPreviewPageInfo().Length
+        Return controller.GetPreviewPageInfo().Select(Function(i) New Bitmap(i.Image)).ToArray()
+    End Function
+
+    ''' <summary>Positions of the pixels of one colour inside the given rows and columns.</summary>
+    Public Function Pixels(page As Bitmap, colour As Color, top As Integer, bottom As Integer, left As Integer, right As Integer) As List(Of Point)
+        Dim found As New List(Of Point)
+        For y = top To bottom - 1
+            For x = left To right - 1
+                Dim c = page.GetPixel(x, y)
+                If Math.Abs(CInt(c.R) - colour.R) + Math.Abs(CInt(c.G) - colour.G) + Math.Abs(CInt(c.B) - colour.B) < 90 Then found.Add(New Point(x, y))
+            Next
+        Next
+        Return found
     End Function
 
 End Module

@@ -174,16 +174,19 @@ Public Class WbsTests
         Assert.Equal(note, Shape(w, "Build{1.2}").Note)
     End Sub
 
-    ''' <summary>Preview hands the tree diagram to the print form.</summary>
+    ''' <summary>Preview hands the tree diagram to the print form, which prints it.</summary>
     <Fact>
     Public Sub PreviewPrintsTheTree()
         NewDataDir()
-        Dim f = NewMainForm()
+        Dim f = ShownMainForm()
         Dim w = PlanProject(f)
         Dim printed As Object = Nothing
-        Dim pages As Integer = PrintFormPages(Sub() Tool(w.tsWBS, w.tsPreview), printed)
+        Dim pages() As Bitmap = PrintFormPages(Sub() Tool(w.tsWBS, w.tsPreview), printed)
         Assert.Same(w.wbscontrol, printed)
-        Assert.Equal(1, pages)
+        Assert.Single(pages)
+        ' The boxes, lines and texts of the diagram are drawn in black between the header and footer.
+        Assert.NotEmpty(Pixels(pages(0), Color.Black, 100, pages(0).Height - 100, 0, pages(0).Width))
+        f.Dispose()
     End Sub
 
     ''' <summary>

@@ -4,6 +4,7 @@ using System.ComponentModel;
 using System.Drawing;
 using System.Drawing.Imaging;
 using System.Drawing.Printing;
+using System.Reflection;
 using System.Windows.Forms;
 
 namespace jaltavan.PrintControl
@@ -546,16 +547,18 @@ namespace jaltavan.PrintControl
         }
 
         // Draws the control into the bitmap. Mono's DrawToBitmap paints the control alone, without
-        // the controls on it, so there each visible child is drawn in its place as well.
+        // the controls on it, so there each visible child is drawn in its place as well, with the
+        // parts Mono keeps out of Controls (a list view's rows and header).
         private static void DrawControl(Control control, Bitmap bitmap)
         {
             control.DrawToBitmap(bitmap, new Rectangle(0, 0, bitmap.Width, bitmap.Height));
             if (Type.GetType("Mono.Runtime") == null) return;
+            Control[] children = (Control[])control.Controls.GetType().GetMethod("GetAllControls", BindingFlags.NonPublic | BindingFlags.Instance).Invoke(control.Controls, null);
             using (Graphics g = Graphics.FromImage(bitmap))
             {
-                for (int i = control.Controls.Count - 1; i >= 0; i--)
+                for (int i = children.Length - 1; i >= 0; i--)
                 {
-                    Control child = control.Controls[i];
+                    Control child = children[i];
                     if (!child.Visible || child.Width <= 0 || child.Height <= 0) continue;
                     using (Bitmap part = new Bitmap(child.Width, child.Height))
                     {

@@ -193,6 +193,11 @@ Namespace jaltavan.wbs
             End If
         End Sub
 
+        ''' <summary>The whole diagram, as printing captures it.</summary>
+        Public Overrides Function GetPreferredSize(ByVal proposedSize As Size) As Size
+            Return AutoScrollMinSize
+        End Function
+
         Protected Overrides Sub OnFontChanged(ByVal e As EventArgs)
             MyBase.OnFontChanged(e)
             Invalidate()
