@@ -181,6 +181,14 @@ Public Class OnlineTests
         End Using
     End Sub
 
+    ''' <summary>A grid cell as the grid draws it, its pixels joined.</summary>
+    Private Shared Function CellPixels(g As FlexCell.Grid, row As Integer, col As Integer) As String
+        Using b As New Bitmap(40, 20), gr As Graphics = Graphics.FromImage(b)
+            CallPrivate(g, "DrawCell", gr, row, col, New Rectangle(0, 0, 40, 20))
+            Return String.Join(",", Enumerable.Range(0, 800).Select(Function(i) b.GetPixel(i Mod 40, i \ 40).ToArgb()))
+        End Using
+    End Function
+
     <Fact>
     Public Sub RoleIsAddedUpdatedAndDeleted()
         NewDataDir()
@@ -188,12 +196,17 @@ Public Class OnlineTests
             Dim f = NewMainForm()
             Logon(f, server)
             ' Row 2 is the project charter, columns 2 to 5 its Read, Update, Create and Delete.
+            Dim checkedCell, uncheckedCell As String
             WhenShown(Of jaltavan.frmRole)(Sub(d)
                                                d.txtRole.Text = "Viewer"
                                                d.gdAccessControl.Cell(2, 2).Text = "1"
+                                               checkedCell = CellPixels(d.gdAccessControl, 2, 2)
+                                               uncheckedCell = CellPixels(d.gdAccessControl, 2, 3)
                                                d.btSave.PerformClick()
                                            End Sub)
             f.AddRoleToolStripMenuItem.PerformClick()
+            ' A right held shows in its check cell.
+            Assert.NotEqual(uncheckedCell, checkedCell)
             Assert.Equal("0000" & "1000" & New String("0"c, 52), Row(server, "role", "role", "Viewer").GetAttribute("ACL"))
 
             WhenShown(Of jaltavan.frmRole)(Sub(d)

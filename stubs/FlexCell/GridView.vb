@@ -211,6 +211,18 @@ Partial Public Class Grid
         End Select
     End Sub
 
+    ''' <summary>True for an image with no visible pixel, such as blank placeholder art.</summary>
+    Private Shared Function IsBlank(ByVal img As Image) As Boolean
+        Dim bmp As Bitmap = TryCast(img, Bitmap)
+        If bmp Is Nothing Then Return False
+        For x As Integer = 0 To bmp.Width - 1
+            For y As Integer = 0 To bmp.Height - 1
+                If bmp.GetPixel(x, y).A > 0 Then Return False
+            Next
+        Next
+        Return True
+    End Function
+
     Private Sub DrawCell(ByVal g As Graphics, ByVal r As Integer, ByVal c As Integer, ByVal rect As Rectangle)
         Dim d As CellData = CellAt(r, c)
         Dim fixedCell As Boolean = r < mFixedRows OrElse c < mFixedCols
@@ -239,7 +251,7 @@ Partial Public Class Grid
         If fixedCell AndAlso c = 0 AndAlso r >= mFixedRows AndAlso DisplayRowNumber AndAlso text = "" Then text = r.ToString()
         If Not fixedCell AndAlso Column(c).CellType = CellTypeEnum.CheckBox Then
             Dim img As Image = If(text = "1", CheckedImage, UncheckedImage)
-            If img IsNot Nothing Then
+            If img IsNot Nothing AndAlso Not IsBlank(img) Then
                 g.DrawImage(img, rect.X + (rect.Width - img.Width) \ 2, rect.Y + (rect.Height - img.Height) \ 2, img.Width, img.Height)
             Else
                 Dim box As New Rectangle(rect.X + (rect.Width - 13) \ 2, rect.Y + (rect.Height - 13) \ 2, 13, 13)
