@@ -210,11 +210,18 @@ Public Class MainFormProjectTests
         CreateProject(f, "P2", #2/1/2024#, #4/1/2024#)
         CreateProject(f, "P3", #3/1/2024#, #5/1/2024#)
         CreateProject(f, "P1", #1/1/2024#, #3/1/2024#)
-        Dim offered As String() = Nothing, selected As String() = Nothing
+        Dim offered As String() = Nothing, selected As String() = Nothing, moved As New List(Of Integer)
         Dim pick As Action(Of jaltavan.frmSubProject) =
             Sub(d)
                 offered = d.ListProjects.Items.Cast(Of String).ToArray()
                 selected = d.ListSelected.Items.Cast(Of String).ToArray()
+                ' Both added at once and taken back at once, then P2 alone.
+                For Each l In {d.ListProjects, d.ListSelected}
+                    l.SetSelected(0, True)
+                    l.SetSelected(1, True)
+                    If l Is d.ListProjects Then d.btAdd.PerformClick() Else d.btRemove.PerformClick()
+                    moved.Add(d.ListSelected.Items.Count)
+                Next
                 d.ListProjects.SelectedItem = "P2"
                 d.btAdd.PerformClick()
                 d.btClose.PerformClick()
@@ -223,6 +230,7 @@ Public Class MainFormProjectTests
         Assert.Empty(Messages(Sub() f.CreateToolStripMenuItem.PerformClick()))
         Assert.Equal({"P2", "P3"}, offered.OrderBy(Function(s) s).ToArray())
         Assert.Empty(selected)
+        Assert.Equal({2, 0}, moved)
         Dim summary As New XmlDocument
         summary.Load(Path.Combine(dataDir, "local", "P1", "P1_summary.xml"))
         Assert.Equal({"P2"}, summary.SelectNodes("/ProjectRoot/SubProject/@Name").Cast(Of XmlNode).Select(Function(n) n.Value).ToArray())

@@ -259,9 +259,10 @@ Public Class OnlineTests
         File.WriteAllText(Path.Combine(dir, fileName), "The plan of " & id)
         doc.txtDocumentName.Text = "Plan"
         doc.rtKeywords.Text = keywords
-        doc.txtFileName.Text = dir & "\" & fileName
-        WhenShown(Of jaltavan.frmSelectUser)(Sub(s) Pick(s.lvUser, "admin", s.btOK))
         ' The main form is not shown, so its panels' buttons take no PerformClick.
+        AnswerFileDialog(Path.Combine(dir, fileName))
+        CallPrivate(doc, "btBrowse_Click", doc.btBrowse, EventArgs.Empty)
+        WhenShown(Of jaltavan.frmSelectUser)(Sub(s) Pick(s.lvUser, "admin", s.btOK))
         CallPrivate(doc, "btUserList_Click", doc.btUserList, EventArgs.Empty)
         doc.gridSharedBy.Cell(1, 2).Text = "1"
         Return Messages(Sub()

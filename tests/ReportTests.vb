@@ -176,16 +176,18 @@ Public Class ReportTests
         Dim order = PickProjects(f.ResourcesManagementReportsToolStripMenuItem, "P1", "P2")
         Dim rpt = Application.OpenForms.OfType(Of jaltavan.CurrentResourcesReport)().Single()
         Try
-            rpt.dtStartDate.Value = #1/3/2024#
-            rpt.dtEndDate.Value = #1/5/2024#
+            ' An end before the start is pushed forward to it: the report covers 5 Jan alone.
+            rpt.dtStartDate.Value = #1/5/2024#
+            rpt.dtEndDate.Value = #1/3/2024#
+            Assert.Equal(#1/5/2024#, rpt.dtEndDate.Value.Date)
             rpt.tsGenerate.PerformClick()
             Dim g = rpt.gdCurrentReport
-            ' Bob's Build starts after the range, and so do P2's tasks.
+            ' Sketch ends before the day, Bob's Build starts after it, and so do P2's tasks.
             Dim rows As New Dictionary(Of String, String()) From {
-                {"P1", {"Ann|P1|Sketch|100%|Completed", "||Review|50%|In Progress", "Bob|P1|Review|50%|In Progress"}},
+                {"P1", {"Ann|P1|Review|50%|In Progress", "Bob|P1|Review|50%|In Progress"}},
                 {"P2", {"Ann|P2|NIL||", "Cy|P2|NIL||"}}}
-            Assert.Equal(order.SelectMany(Function(id) rows(id)), Enumerable.Range(1, 5).Select(Function(r) Texts(g, r, 1, 5)))
-            Dim review As Integer = Array.IndexOf(order.SelectMany(Function(id) rows(id)).ToArray(), "||Review|50%|In Progress") + 1
+            Assert.Equal(order.SelectMany(Function(id) rows(id)), Enumerable.Range(1, 4).Select(Function(r) Texts(g, r, 1, 5)))
+            Dim review As Integer = Array.IndexOf(order.SelectMany(Function(id) rows(id)).ToArray(), "Bob|P1|Review|50%|In Progress") + 1
             Assert.Equal("2d|8h|240.00|8h|16h", Texts(g, review, 10, 14))
         Finally
             rpt.Dispose()
@@ -228,7 +230,10 @@ Public Class ReportTests
                              String.Concat(t.Dependencies.Select(Function(d) "<" & d.DependentOfTask.Name))}.Where(Function(s) s <> ""))).ToArray())
             Assert.Equal({"Ann", "Bob", "Cy"}, p.Resources.Select(Function(r) r.Name).OrderBy(Function(r) r))
             Assert.Equal(#1/1/2024#, p.Start)
-            Assert.Equal(#1/17/2024 5:00:00 PM#, p.Tasks.Single(Function(t) t.Name = "Fix").Finish)
+            ' Each project's tasks keep their own dates, whichever project starts the merged plan.
+            Dim dates As New Dictionary(Of String, String()) From {
+                {"P1", {"01-01..01-05", "01-01..01-03", "01-04..01-05", "01-08..01-11"}}, {"P2", {"01-15..01-16", "01-17..01-17"}}}
+            Assert.Equal(order.SelectMany(Function(id) dates(id)), p.Tasks.Select(Function(t) String.Format("{0:MM-dd}..{1:MM-dd}", t.Start, t.Finish)))
             If online Then Return
             For Each d In {New With {.Item = m.ByWeekToolStripMenuItem, .Scale = ScaleType.ByWeek}, New With {.Item = m.ByMonthToolStripMenuItem, .Scale = ScaleType.ByMonth},
                            New With {.Item = m.ByYearToolStripMenuItem, .Scale = ScaleType.ByYear}, New With {.Item = m.ByQuarterToolStripMenuItem, .Scale = ScaleType.ByQuarter}}

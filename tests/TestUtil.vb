@@ -109,6 +109,19 @@ Public Module TestUtil
         Return texts
     End Function
 
+    ''' <summary>
+    ''' Answers Mono's file dialog that opens next as a user does: the file name typed in its box,
+    ''' then Open (or Save).
+    ''' </summary>
+    Public Sub AnswerFileDialog(file As String)
+        WhenShown(Function(d) d.GetType().Name = "DialogForm",
+                  Sub(d)
+                      ' Its combo boxes: file type, file name, folder.
+                      d.Controls.OfType(Of ComboBox)().ElementAt(1).Text = file
+                      CType(d.AcceptButton, Button).PerformClick()
+                  End Sub)
+    End Sub
+
     ''' <summary>Runs the message loop until the condition holds or the time is up.</summary>
     Public Function Pump(condition As Func(Of Boolean), Optional timeoutMs As Integer = 20000) As Boolean
         Dim started As DateTime = DateTime.Now

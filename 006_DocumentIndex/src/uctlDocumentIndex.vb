@@ -97,9 +97,9 @@ Partial Public Class uctlDocumentIndex
     Private Sub tbDocumentIndex_ButtonClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs) Handles tbDocumentIndex.ButtonClick
         Dim fname As String
         fname = Me.txtFileName.Text
-        ' Keeps only the text after the last backslash. With "C:\docs\plan.doc" this gives
-        ' "plan.doc". With no backslash, LastIndexOf gives -1, so the whole text is kept.
-        fname = fname.Substring(fname.LastIndexOf("\") + 1)
+        ' Keeps only the text after the last directory separator. With "C:\docs\plan.doc" this gives
+        ' "plan.doc". With no separator, LastIndexOf gives -1, so the whole text is kept.
+        fname = fname.Substring(fname.LastIndexOf(IO.Path.DirectorySeparatorChar) + 1)
         ' Buttons are matched by position. The toolbar holds tbSave, tbNewDoc and tbReset, which
         ' are indexes 0, 1 and 2.
         Select Case tbDocumentIndex.Buttons.IndexOf(e.Button)
@@ -132,7 +132,7 @@ Partial Public Class uctlDocumentIndex
                     ' The zip goes next to the source file and is named projectID_fileName.zip.
                     ' For project "P7" and "C:\docs\plan.doc" it is "C:\docs\P7_plan.doc.zip".
                     ' Timer1_Tick rebuilds this name on its own, so both must change together.
-                    szFolderPath = txtFileName.Text.Substring(0, txtFileName.Text.LastIndexOf("\") + 1) + szProjectID + "_" + fname + ".zip"
+                    szFolderPath = txtFileName.Text.Substring(0, txtFileName.Text.LastIndexOf(IO.Path.DirectorySeparatorChar) + 1) + szProjectID + "_" + fname + ".zip"
                     Try
                         Dim objCompress As CompressionHelper
                         Dim zipdata() As Byte
@@ -346,7 +346,7 @@ Partial Public Class uctlDocumentIndex
             'unzip to folder
             fname = txtFileName.Text
             ' This must produce the same name as the zip created when saving, minus ".zip".
-            fname = szProjectID + "_" + fname.Substring(fname.LastIndexOf("\") + 1)
+            fname = szProjectID + "_" + fname.Substring(fname.LastIndexOf(IO.Path.DirectorySeparatorChar) + 1)
             szTemp = fname + ".zip"
             Try
                 ' On failure, s carries the message that is shown to the user.

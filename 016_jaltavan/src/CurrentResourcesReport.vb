@@ -617,7 +617,7 @@ Public Class CurrentResourcesReport
     ''' <summary>
     ''' Keeps start at or before end by pulling start back to the end date.
     ''' </summary>
-    Private Sub dtStartDate_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dtStartDate.TextChanged
+    Private Sub dtStartDate_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dtStartDate.TextChanged, dtStartDate.ValueChanged
         If dtStartDate.Value > dtEndDate.Value Then
             dtStartDate.Value = dtEndDate.Value
         End If
@@ -626,7 +626,7 @@ Public Class CurrentResourcesReport
     ''' <summary>
     ''' Keeps end at or after start by pushing end forward to the start date.
     ''' </summary>
-    Private Sub dtEndDate_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dtEndDate.TextChanged
+    Private Sub dtEndDate_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dtEndDate.TextChanged, dtEndDate.ValueChanged
         If dtEndDate.Value < dtStartDate.Value Then
             dtEndDate.Value = dtStartDate.Value
         End If

@@ -136,20 +136,15 @@ Public Class frmSubProject
 
     Private Sub btAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btAdd.Click
         Dim nII As Integer
-        Dim nIIcount As Integer
         Try
 
-            ' Copy into the other list before removing, since removal clears the selection being
-            ' read.
-            For nII = 0 To ListProjects.SelectedItems.Count - 1
-                ListSelected.Items.Add(ListProjects.SelectedItems(nII))
-            Next
-
-            nIIcount = ListProjects.SelectedItems.Count - 1
-            For nII = 0 To nIIcount
-                ' Each removal drops the item from SelectedItems, so index 0 is always the next
-                ' one; the count is taken beforehand because SelectedItems shrinks.
-                ListProjects.Items.Remove(ListProjects.SelectedItems(0))
+            ' The selected items are taken before any is moved, since a removal can clear the
+            ' selection being read.
+            Dim aSelected(ListProjects.SelectedItems.Count - 1) As Object
+            ListProjects.SelectedItems.CopyTo(aSelected, 0)
+            For nII = 0 To aSelected.Length - 1
+                ListSelected.Items.Add(aSelected(nII))
+                ListProjects.Items.Remove(aSelected(nII))
             Next
         Catch ex As Exception
             SendPCInfo(App.bConnected, ex.ToString)
@@ -160,18 +155,14 @@ Public Class frmSubProject
 
     Private Sub btRemove_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btRemove.Click
         Dim nII As Integer
-        Dim nIIcount As Integer
         Try
 
-            For nII = 0 To ListSelected.SelectedItems.Count - 1
-                ListProjects.Items.Add(ListSelected.SelectedItems(nII))
-            Next
-
-            nIIcount = ListSelected.SelectedIndices.Count - 1
-            For nII = 0 To nIIcount
-                ' Same pattern as in btAdd_Click: take item 0 until the pre-counted number of
-                ' selected items is removed.
-                ListSelected.Items.Remove(ListSelected.SelectedItems(0))
+            ' Same pattern as in btAdd_Click: the selected items are taken first, then moved.
+            Dim aSelected(ListSelected.SelectedItems.Count - 1) As Object
+            ListSelected.SelectedItems.CopyTo(aSelected, 0)
+            For nII = 0 To aSelected.Length - 1
+                ListProjects.Items.Add(aSelected(nII))
+                ListSelected.Items.Remove(aSelected(nII))
             Next
 
 

@@ -202,16 +202,13 @@ Namespace DlhSoft.ProjectManagement.Framework
             End Get
         End Property
 
-        ''' <summary>A set start is kept as the earliest start; predecessors may push it later.
-        ''' Setting the start it already has changes nothing.</summary>
+        ''' <summary>A set start is kept as the earliest start; predecessors may push it later.</summary>
         Public Property Start As Date
             Get
                 Sync()
                 Return cStart
             End Get
             Set(ByVal value As Date)
-                Sync()
-                If value = cStart Then Return
                 _start = value
                 Changed()
             End Set
