@@ -92,7 +92,10 @@ Partial Public Module kpmslib
             cipher.GenerateIV()
             Dim plain() As Byte = Encoding.UTF8.GetBytes(szText)
             Dim body() As Byte = cipher.CreateEncryptor().TransformFinalBlock(plain, 0, plain.Length)
-            Dim data() As Byte = salt.Concat(cipher.IV).Concat(body).ToArray()
+            Dim data(salt.Length + cipher.IV.Length + body.Length - 1) As Byte
+            salt.CopyTo(data, 0)
+            cipher.IV.CopyTo(data, salt.Length)
+            body.CopyTo(data, salt.Length + cipher.IV.Length)
             If bBase64 Then
                 Return Convert.ToBase64String(data)
             End If
@@ -109,13 +112,19 @@ Partial Public Module kpmslib
         If bBase64 Then
             data = Convert.FromBase64String(szText)
         Else
-            data = Enumerable.Range(0, szText.Length \ 2).Select(Function(i) Convert.ToByte(szText.Substring(i * 2, 2), 16)).ToArray()
+            ReDim data(szText.Length \ 2 - 1)
+            For i As Integer = 0 To data.Length - 1
+                data(i) = Convert.ToByte(szText.Substring(i * 2, 2), 16)
+            Next
         End If
         If data.Length < 40 Then
             Throw New CryptographicException("The text is not an encrypted text")
         End If
-        Using cipher As Aes = CreateCipher(szPassPhrase, data.Take(8).ToArray(), nKeyWords)
-            cipher.IV = data.Skip(8).Take(16).ToArray()
+        Dim salt(7) As Byte, iv(15) As Byte
+        Array.Copy(data, 0, salt, 0, 8)
+        Array.Copy(data, 8, iv, 0, 16)
+        Using cipher As Aes = CreateCipher(szPassPhrase, salt, nKeyWords)
+            cipher.IV = iv
             Dim plain() As Byte = cipher.CreateDecryptor().TransformFinalBlock(data, 24, data.Length - 24)
             Return Encoding.UTF8.GetString(plain)
         End Using
@@ -177,7 +186,6 @@ Partial Public Module kpmslib
         Return szText Is Nothing OrElse szText.IndexOfAny({"["c, "]"c}) < 0
     End Function
 
-    ' A serial number is the encrypted licence text the vendor issues: <R>Y|N</R><email>...
     Private Function LicenseTag(ByVal szSerial As String, ByVal szTag As String) As String
         Try
             Return RetrieveXMLString(szTag, DecryptText(LicensePassPhrase, szSerial.Trim(), True, 4), "<", ">")

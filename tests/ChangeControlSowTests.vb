@@ -13,7 +13,6 @@ Public Class ChangeControlSowTests
         Public Grid As FlexCell.Grid
         Public Strip As ToolStrip
         Public Handler As String
-        Public Dialog As OpenFileDialog
         Public Timer As Timer
         Public Menu As ContextMenuStrip
         Public Kind As String
@@ -41,9 +40,9 @@ Public Class ChangeControlSowTests
     Private Shared Function Registers(f As jaltavan.frmMainForm) As Register()
         Dim c = f.Uctlprojectcontrol2, s = f.Uctlprojectsow2
         Return {
-            New Register With {.Panel = c, .Grid = c.gridControl, .Strip = c.tsControl, .Handler = "tsControl_ItemClicked", .Dialog = c.OpenFileDialog1,
+            New Register With {.Panel = c, .Grid = c.gridControl, .Strip = c.tsControl, .Handler = "tsControl_ItemClicked",
                                .Timer = c.Timer1, .Menu = c.ContextMenuStrip1, .Kind = "ctl", .Msg = "Control", .Save = Sub() c.SaveData()},
-            New Register With {.Panel = s, .Grid = s.gridSOW, .Strip = s.tsSOW, .Handler = "tsSOW_ItemClicked", .Dialog = s.OpenFileDialog1,
+            New Register With {.Panel = s, .Grid = s.gridSOW, .Strip = s.tsSOW, .Handler = "tsSOW_ItemClicked",
                                .Timer = s.Timer1, .Menu = s.ContextMenuStrip1, .Kind = "sow", .Msg = "SOW", .Save = Sub() s.SaveData()}}
     End Function
 
@@ -145,12 +144,7 @@ Public Class ChangeControlSowTests
             r.Grid.Cell(1, 1).Text = "saved"
             Messages(r.Save)
             r.Grid.Cell(1, 1).Text = "edited"
-            WhenShown(Function(d) d.GetType().Name = "DialogForm",
-                      Sub(d)
-                          Dim t = GetType(FileDialog), flags = BindingFlags.NonPublic Or BindingFlags.Instance
-                          CType(t.GetField("fileNameComboBox", flags).GetValue(r.Dialog), ComboBox).Text = Path.Combine(dir, r.FileName("P1"))
-                          CType(t.GetField("openSaveButton", flags).GetValue(r.Dialog), Button).PerformClick()
-                      End Sub)
+            AnswerFileDialog(Path.Combine(dir, r.FileName("P1")))
             r.Click(1)
             Assert.Equal("saved", r.Grid.Cell(1, 1).Text)
         Next

@@ -116,11 +116,7 @@ Public Class CharterTests
         Fill(c, "Ferry", "")
         ClickToolbar(f, f.tsSaveAll)
         c.txtProjectTitle.Text = "unsaved"
-        WhenShown(Function(d) d.GetType().FullName.EndsWith("DialogForm"),
-                  Sub(d)
-                      d.Controls.OfType(Of ComboBox).First(Function(b) b.Text = "").Text = Path.Combine(data, "local", "PC3", "PC3_charter.xml")
-                      d.Controls.OfType(Of Button).First(Function(b) b.Text = "Open").PerformClick()
-                  End Sub)
+        AnswerFileDialog(Path.Combine(data, "local", "PC3", "PC3_charter.xml"))
         ClickCharter(c, c.tsRetrieve)
         Assert.Equal("Tunnel", c.gridCharter.Cell(1, 2).Text)
         Assert.Equal("Ferry", c.txtProjectTitle.Text)

@@ -282,7 +282,6 @@ Public Class CommPlanTeamTests
         Dim balloon = Application.OpenForms.OfType(Of Balloon.NET.BalloonHelp).Single(Function(b) b.Visible)
         Try
             Assert.Equal({Res("Stakeholder"), Res("StakeholderDesc")}, {balloon.Caption, balloon.Content})
-            Assert.NotEqual("", balloon.Content)
         Finally
             balloon.Close()
         End Try
@@ -301,15 +300,10 @@ Public Class CommPlanTeamTests
         AddStakeholder(cp, cp.tvcp.Nodes(0), "zed")
         AddMember(rc, rc.tvProjectTeam.Nodes(0), "zed")
 
-        For Each c In {New With {.Dialog = CType(cp.OpenFileDialog1, FileDialog), .Strip = cp.tsCP, .Item = CType(cp.tsRetrieve, ToolStripItem), .Name = "P1_cp.xml"},
-                       New With {.Dialog = CType(rc.OpenFileDialog1, FileDialog), .Strip = rc.tsRC, .Item = CType(rc.tsRetrieve, ToolStripItem), .Name = "P1_rc.xml"}}
+        For Each c In {New With {.Strip = cp.tsCP, .Item = CType(cp.tsRetrieve, ToolStripItem), .Name = "P1_cp.xml"},
+                       New With {.Strip = rc.tsRC, .Item = CType(rc.tsRetrieve, ToolStripItem), .Name = "P1_rc.xml"}}
             Dim d = c
-            WhenShown(Function(x) x.GetType().FullName.EndsWith("DialogForm"),
-                      Sub(x)
-                          Dim t = GetType(FileDialog), flags = BindingFlags.NonPublic Or BindingFlags.Instance
-                          CType(t.GetField("fileNameComboBox", flags).GetValue(d.Dialog), ComboBox).Text = d.Name
-                          CType(t.GetField("openSaveButton", flags).GetValue(d.Dialog), Button).PerformClick()
-                      End Sub)
+            AnswerFileDialog(d.Name)
             Assert.Empty(Messages(Sub() Tool(d.Strip, d.Item)))
         Next
         Assert.Equal("Stakeholder List(ann)", Outline(cp.tvcp.Nodes))

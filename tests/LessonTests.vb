@@ -120,11 +120,7 @@ Public Class LessonTests
         Fill(c, "Ferry open")
         ClickToolbar(f, f.tsSaveAll)
         c.txtReason.Text = "unsaved"
-        WhenShown(Function(d) d.GetType().FullName.EndsWith("DialogForm"),
-                  Sub(d)
-                      d.Controls.OfType(Of ComboBox).First(Function(b) b.Text = "").Text = Path.Combine(data, "local", "PL4", "PL4_lesson.xml")
-                      d.Controls.OfType(Of Button).First(Function(b) b.Text = "Open").PerformClick()
-                  End Sub)
+        AnswerFileDialog(Path.Combine(data, "local", "PL4", "PL4_lesson.xml"))
         ClickLesson(c, c.tsRetrieve)
         Assert.Equal({"Piling", "Ferry open"}, {c.gridLesson.Cell(1, 2).Text, c.txtReason.Text})
     End Sub

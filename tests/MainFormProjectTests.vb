@@ -281,13 +281,7 @@ Public Class MainFormProjectTests
         Dim f = NewMainForm()
         Dim skin As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".ssk")
         File.WriteAllText(skin, "")
-        ' Mono's file dialog: the file name typed in its box, then Open.
-        Dim part = Function(name As String) GetType(FileDialog).GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f.OpenFileDialog1)
-        WhenShown(Function(d) d.GetType().FullName.EndsWith("DialogForm"),
-                  Sub(d)
-                      CType(part("fileNameComboBox"), ComboBox).Text = skin
-                      CType(part("openSaveButton"), Button).PerformClick()
-                  End Sub)
+        AnswerFileDialog(skin)
         f.ChangeWindowsSkinsToolStripMenuItem.PerformClick()
         Assert.Equal(skin, f.SkinEngine1.SkinFile)
         Assert.Equal(skin, kpmslib.RegValue(RegistryHive.LocalMachine, "SOFTWARE\RealProject", "Skin", ""))

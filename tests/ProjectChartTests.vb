@@ -282,12 +282,7 @@ Public Class ProjectChartTests
         ' A new chart from the WBS, then Retrieve of the saved one.
         WhenShown(Of frmGenerateChart)(Sub(d) d.btGenerate.PerformClick())
         Click(c, c.tsGenerate)
-        WhenShown(Function(frm) frm.GetType().Name = "DialogForm",
-                  Sub(frm)
-                      Dim fd = GetType(FileDialog)
-                      CType(fd.GetField("fileNameComboBox", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(c.OpenFileDialog1), ComboBox).Text = chartFile
-                      CType(fd.GetField("openSaveButton", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(c.OpenFileDialog1), Button).PerformClick()
-                  End Sub)
+        AnswerFileDialog(chartFile)
         Click(c, c.tsRetrieve)
         ShowTab(c, 1)
         Assert.Equal({"Ann|||||", "|Sketch|10|15|395|Work", "|Review|10|15|40|Work", "Bob|||||", "|Review|20|30|80|Work", "|Build|20|30|500|Fixed"}, Rows(c.gdResourceSheet))

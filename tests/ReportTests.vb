@@ -83,22 +83,12 @@ Public Class ReportTests
         Return Enumerable.Range(1, g.Rows - 1).Select(Function(r) g.Cell(r, c).Text).Where(Function(t) t <> "").ToArray()
     End Function
 
-    ''' <summary>Answers the save dialog that the next export opens with this file.</summary>
-    Private Shared Sub SaveAs(dialog As FileDialog, file As String)
-        WhenShown(Function(frm) frm.GetType().Name = "DialogForm",
-                  Sub(frm)
-                      Dim flags = BindingFlags.NonPublic Or BindingFlags.Instance
-                      CType(GetType(FileDialog).GetField("fileNameComboBox", flags).GetValue(dialog), ComboBox).Text = file
-                      CType(GetType(FileDialog).GetField("openSaveButton", flags).GetValue(dialog), Button).PerformClick()
-                  End Sub)
-    End Sub
-
     ''' <summary>Runs an export to Excel and one to PDF; returns the workbook's rows and the PDF's text.</summary>
-    Private Shared Function Exports(dialog As FileDialog, excel As ToolStripItem, pdf As ToolStripItem) As Tuple(Of String(), String)
+    Private Shared Function Exports(excel As ToolStripItem, pdf As ToolStripItem) As Tuple(Of String(), String)
         Dim dir As String = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "jr" & Guid.NewGuid().ToString("N"))).FullName
-        SaveAs(dialog, Path.Combine(dir, "r.xls"))
+        AnswerFileDialog(Path.Combine(dir, "r.xls"))
         excel.PerformClick()
-        SaveAs(dialog, Path.Combine(dir, "r.pdf"))
+        AnswerFileDialog(Path.Combine(dir, "r.pdf"))
         pdf.PerformClick()
         Dim rows = MiniExcelLibs.MiniExcel.Query(Path.Combine(dir, "r.xls"), excelType:=MiniExcelLibs.ExcelType.XLSX).Cast(Of IDictionary(Of String, Object)) _
             .Select(Function(r) String.Join("|", r.Values)).ToArray()
@@ -155,7 +145,7 @@ Public Class ReportTests
             rpt.tsGenerate.PerformClick()
             Assert.Equal(row1, Texts(g, r1))
 
-            Dim files = Exports(rpt.SaveFile, rpt.ExcelToolStripMenuItem, rpt.AcrobatPdfToolStripMenuItem)
+            Dim files = Exports(rpt.ExcelToolStripMenuItem, rpt.AcrobatPdfToolStripMenuItem)
             Assert.StartsWith("Project Name|Status|Percentage|", files.Item1(0))
             Assert.Equal(row1, files.Item1(r1))
             Assert.Contains("Variance At Completion", files.Item2)
@@ -291,7 +281,7 @@ Public Class ReportTests
         Dim files As Tuple(Of String(), String) = Nothing
         Dim pages As Integer
         g = Report(f.TopLevelToolStripMenuItem, Sub(d)
-                                                     files = Exports(d.SaveFile, d.ExcelToolStripMenuItem, d.AcrobatPdfToolStripMenuItem)
+                                                     files = Exports(d.ExcelToolStripMenuItem, d.AcrobatPdfToolStripMenuItem)
                                                      pages = PreviewPages(Sub() d.tsPreview.PerformClick())
                                                  End Sub)
         Assert.Equal(names("Phase "), Column(g, 1))

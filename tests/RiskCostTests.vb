@@ -64,15 +64,6 @@ Public Class RiskCostTests
         CallPrivate(panel, strip.Name & "_ItemClicked", strip, New ToolStripItemClickedEventArgs(item))
     End Sub
 
-    ''' <summary>Answers the open-file dialog with the given file, as the user types it.</summary>
-    Private Shared Sub PickFile(file As String)
-        WhenShown(Function(d) d.GetType().Name = "DialogForm",
-                  Sub(d)
-                      d.Controls.OfType(Of ComboBox)().ElementAt(1).Text = file
-                      d.Controls.OfType(Of Button)().First(Function(b) b.Text = "Open").PerformClick()
-                  End Sub)
-    End Sub
-
     ''' <summary>An online project P1 on the server stand-in, opened through the picker.</summary>
     Private Shared Function OnlineProject(server As ServerStandIn) As jaltavan.frmMainForm
         NewDataDir()
@@ -116,7 +107,7 @@ Public Class RiskCostTests
         ClickToolbar(f, f.tsSaveAll)
         r.gridRisk.Cell(2, 1).Text = "changed"
         r.gridRisk.Cell(2, 7).Text = "0"
-        PickFile(Path.Combine(dir, "P1_risk.xml"))
+        AnswerFileDialog(Path.Combine(dir, "P1_risk.xml"))
         Toolbar(r, r.tsRisk, r.tsRetrieve)
         Assert.Equal({"R1", "2000"}, Texts(r.gridRisk, 2, 1, 2, 1).Concat(Texts(r.gridRisk, 2, 7, 2, 7)))
         Assert.Equal(975.0, r.GetRiskTotal())
@@ -227,7 +218,7 @@ Public Class RiskCostTests
         c.SaveData()
         ' An item added since the save moves the subtotal rows; Retrieve drops it again.
         AddItem(c, 10, "Bonus")
-        PickFile(Path.Combine(dir, "P1_cost.xml"))
+        AnswerFileDialog(Path.Combine(dir, "P1_cost.xml"))
         Toolbar(c, c.tsCost, c.tsRetrieve)
         g.Cell(9, 2).Text = "3001"
         Assert.Equal({"Benefits", "3501", "200", "100"}, Texts(g, 10, 1, 10, 1).Concat(Texts(g, 1, 2, 3, 2)))

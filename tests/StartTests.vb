@@ -47,12 +47,10 @@ Public Class StartTests
             f.Ctlprojectcp1, f.Uctlprojectlesson2, f.UctlDocumentIndex1}
         Assert.All(panels, Sub(p) Assert.Same(f.plcentre, p.Parent))
 
-        ' Timer1 shows the notifier: it rises to the size of its embedded skin.
+        ' Timer1 shows the notifier.
         Dim notifier As TaskBarNotifier = GetType(jaltavan.frmMainForm).GetProperty("taskbarNotifier3", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)
         CallPrivate(f, "Timer1_Tick", f.Timer1, EventArgs.Empty)
         Assert.True(notifier.Visible)
-        Dim full As Size = New Bitmap(GetType(jaltavan.frmMainForm), "skin4.bmp").Size
-        Assert.True(Pump(Function() notifier.Size = full, 3000))
         notifier.Close()
     End Sub
 

@@ -129,12 +129,7 @@ Public Class WbsTests
         AddChild(w, "Project - P1")
         ClickToolbar(f, f.tsSaveAll)
         w.mnuNewDiagram.PerformClick()
-        WhenShown(Function(d) d.GetType().FullName.EndsWith("DialogForm"),
-                  Sub(d)
-                      Dim flags = BindingFlags.NonPublic Or BindingFlags.Instance
-                      CType(GetType(FileDialog).GetField("fileNameComboBox", flags).GetValue(w.OpenFileDialog1), ComboBox).Text = Path.Combine(dir, "P1_wbs.xml")
-                      CType(GetType(FileDialog).GetField("openSaveButton", flags).GetValue(w.OpenFileDialog1), Button).PerformClick()
-                  End Sub)
+        AnswerFileDialog(Path.Combine(dir, "P1_wbs.xml"))
         Tool(w.tsWBS, w.tsRetrieve)
         Assert.Equal("Project - P1,Task - {1},Task - {2}", Texts(w))
         AddChild(w, "Project - P1")

@@ -324,11 +324,19 @@ Partial Public Class frmMainForm
                     UCtlProjectsummary2.blRefresh = blRefresh(0)
                     UCtlProjectsummary2.szProjectcharter = Uctlprojectcharter2.GetApproval
                     ' GetControl, GetIssues and GetTaskInfo add to the counts they are given.
-                    With UCtlProjectsummary2
-                        .nControlOpen = 0 : .nControlClose = 0 : .nControlResolve = 0 : .nControlPending = 0 : .nControlOther = 0
-                        .nIssueApprove = 0 : .nIssueDisapprove = 0 : .nIssueDefer = 0 : .nIssueAdditionalInfo = 0 : .nIssueOther = 0
-                        .nUnstartedTask = 0 : .nStartedTask = 0 : .nCompletedTask = 0
-                    End With
+                    UCtlProjectsummary2.nControlOpen = 0
+                    UCtlProjectsummary2.nControlClose = 0
+                    UCtlProjectsummary2.nControlResolve = 0
+                    UCtlProjectsummary2.nControlPending = 0
+                    UCtlProjectsummary2.nControlOther = 0
+                    UCtlProjectsummary2.nIssueApprove = 0
+                    UCtlProjectsummary2.nIssueDisapprove = 0
+                    UCtlProjectsummary2.nIssueDefer = 0
+                    UCtlProjectsummary2.nIssueAdditionalInfo = 0
+                    UCtlProjectsummary2.nIssueOther = 0
+                    UCtlProjectsummary2.nUnstartedTask = 0
+                    UCtlProjectsummary2.nStartedTask = 0
+                    UCtlProjectsummary2.nCompletedTask = 0
                     Uctlprojectcontrol2.GetControl(UCtlProjectsummary2.nControlOpen, UCtlProjectsummary2.nControlClose, UCtlProjectsummary2.nControlResolve, UCtlProjectsummary2.nControlPending, UCtlProjectsummary2.nControlOther)
                     UctlProjectChart1.GetIssues(UCtlProjectsummary2.nIssueApprove, UCtlProjectsummary2.nIssueDisapprove, UCtlProjectsummary2.nIssueDefer, UCtlProjectsummary2.nIssueAdditionalInfo, UCtlProjectsummary2.nIssueOther)
                     UCtlProjectsummary2.nSOW = Uctlprojectsow2.GetSOW

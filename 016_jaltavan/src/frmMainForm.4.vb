@@ -598,16 +598,6 @@ Partial Public Class frmMainForm
 
         Cursor.Current = Cursors.WaitCursor
 
-        ' Each panel also gets its row of the rights (as SelectedKnowledgeArea gives it), which
-        ' its online save checks even when the panel has not been shown.
-        Dim panels() As Object = {Uctlprojectcharter2, Uctlprojectsow2, Uctlprojectwbsm1, UctlProjectChart1, Uctlprojectcost2, UCtlProjectRisk2, Uctlprojectcontrol2, Uctlprojectrc2, Ctlprojectcp1, Uctlprojectlesson2}
-        For i As Integer = 0 To panels.Length - 1
-            Dim szRights() As String = panels(i).szAccessRights
-            For j As Integer = 0 To 3
-                szRights(j) = szAccessRights(i + 2, j + 1)
-            Next
-        Next
-
         Ctlprojectcp1.szProjectID = gtxt_ProjectID.Trim
         Ctlprojectcp1.szDocPath = gtxt_ProjectPath.Trim
         Ctlprojectcp1.szLoginID = gtxt_userid
@@ -617,6 +607,12 @@ Partial Public Class frmMainForm
         Ctlprojectcp1.resFile = g_resFile
         Ctlprojectcp1.culture1 = g_culture1
         Ctlprojectcp1.blRefresh = True
+        ' Each panel also gets its row of the rights (as SelectedKnowledgeArea gives it), which
+        ' its online save checks even when the panel has not been shown.
+        Ctlprojectcp1.szAccessRights(0) = szAccessRights(10, 1)
+        Ctlprojectcp1.szAccessRights(1) = szAccessRights(10, 2)
+        Ctlprojectcp1.szAccessRights(2) = szAccessRights(10, 3)
+        Ctlprojectcp1.szAccessRights(3) = szAccessRights(10, 4)
         Ctlprojectcp1.init()
 
         UctlProjectChart1.szProjectID = gtxt_ProjectID.Trim
@@ -629,6 +625,10 @@ Partial Public Class frmMainForm
         UctlProjectChart1.culture1 = g_culture1
         UctlProjectChart1.blRefresh = True
 
+        UctlProjectChart1.szAccessRights(0) = szAccessRights(5, 1)
+        UctlProjectChart1.szAccessRights(1) = szAccessRights(5, 2)
+        UctlProjectChart1.szAccessRights(2) = szAccessRights(5, 3)
+        UctlProjectChart1.szAccessRights(3) = szAccessRights(5, 4)
         UctlProjectChart1.init()
 
         Uctlprojectcharter2.szProjectID = gtxt_ProjectID.Trim
@@ -641,6 +641,10 @@ Partial Public Class frmMainForm
         Uctlprojectcharter2.culture1 = g_culture1
         Uctlprojectcharter2.blRefresh = True
 
+        Uctlprojectcharter2.szAccessRights(0) = szAccessRights(2, 1)
+        Uctlprojectcharter2.szAccessRights(1) = szAccessRights(2, 2)
+        Uctlprojectcharter2.szAccessRights(2) = szAccessRights(2, 3)
+        Uctlprojectcharter2.szAccessRights(3) = szAccessRights(2, 4)
         Uctlprojectcharter2.init()
 
         Uctlprojectcontrol2.szProjectID = gtxt_ProjectID.Trim
@@ -653,6 +657,10 @@ Partial Public Class frmMainForm
         Uctlprojectcontrol2.culture1 = g_culture1
         Uctlprojectcontrol2.blRefresh = True
 
+        Uctlprojectcontrol2.szAccessRights(0) = szAccessRights(8, 1)
+        Uctlprojectcontrol2.szAccessRights(1) = szAccessRights(8, 2)
+        Uctlprojectcontrol2.szAccessRights(2) = szAccessRights(8, 3)
+        Uctlprojectcontrol2.szAccessRights(3) = szAccessRights(8, 4)
         Uctlprojectcontrol2.init()
 
         UCtlProjectRisk2.szProjectID = gtxt_ProjectID.Trim
@@ -665,6 +673,10 @@ Partial Public Class frmMainForm
         UCtlProjectRisk2.culture1 = g_culture1
         UCtlProjectRisk2.blRefresh = True
 
+        UCtlProjectRisk2.szAccessRights(0) = szAccessRights(7, 1)
+        UCtlProjectRisk2.szAccessRights(1) = szAccessRights(7, 2)
+        UCtlProjectRisk2.szAccessRights(2) = szAccessRights(7, 3)
+        UCtlProjectRisk2.szAccessRights(3) = szAccessRights(7, 4)
         UCtlProjectRisk2.init()
 
         Uctlprojectcost2.szProjectID = gtxt_ProjectID.Trim
@@ -677,6 +689,10 @@ Partial Public Class frmMainForm
         Uctlprojectcost2.culture1 = g_culture1
         Uctlprojectcost2.blRefresh = True
 
+        Uctlprojectcost2.szAccessRights(0) = szAccessRights(6, 1)
+        Uctlprojectcost2.szAccessRights(1) = szAccessRights(6, 2)
+        Uctlprojectcost2.szAccessRights(2) = szAccessRights(6, 3)
+        Uctlprojectcost2.szAccessRights(3) = szAccessRights(6, 4)
         Uctlprojectcost2.init()
 
         Uctlprojectlesson2.szProjectID = gtxt_ProjectID.Trim
@@ -689,6 +705,10 @@ Partial Public Class frmMainForm
         Uctlprojectlesson2.culture1 = g_culture1
         Uctlprojectlesson2.blRefresh = True
 
+        Uctlprojectlesson2.szAccessRights(0) = szAccessRights(11, 1)
+        Uctlprojectlesson2.szAccessRights(1) = szAccessRights(11, 2)
+        Uctlprojectlesson2.szAccessRights(2) = szAccessRights(11, 3)
+        Uctlprojectlesson2.szAccessRights(3) = szAccessRights(11, 4)
         Uctlprojectlesson2.init()
 
         Uctlprojectrc2.szProjectID = gtxt_ProjectID.Trim
@@ -701,6 +721,10 @@ Partial Public Class frmMainForm
         Uctlprojectrc2.culture1 = g_culture1
         Uctlprojectrc2.blRefresh = True
 
+        Uctlprojectrc2.szAccessRights(0) = szAccessRights(9, 1)
+        Uctlprojectrc2.szAccessRights(1) = szAccessRights(9, 2)
+        Uctlprojectrc2.szAccessRights(2) = szAccessRights(9, 3)
+        Uctlprojectrc2.szAccessRights(3) = szAccessRights(9, 4)
         Uctlprojectrc2.init()
 
         Uctlprojectsow2.szProjectID = gtxt_ProjectID.Trim
@@ -713,6 +737,10 @@ Partial Public Class frmMainForm
         Uctlprojectsow2.culture1 = g_culture1
         Uctlprojectsow2.blRefresh = True
 
+        Uctlprojectsow2.szAccessRights(0) = szAccessRights(3, 1)
+        Uctlprojectsow2.szAccessRights(1) = szAccessRights(3, 2)
+        Uctlprojectsow2.szAccessRights(2) = szAccessRights(3, 3)
+        Uctlprojectsow2.szAccessRights(3) = szAccessRights(3, 4)
         Uctlprojectsow2.init()
 
         Uctlprojectwbsm1.szProjectID = gtxt_ProjectID.Trim
@@ -725,6 +753,10 @@ Partial Public Class frmMainForm
         Uctlprojectwbsm1.culture1 = g_culture1
         Uctlprojectwbsm1.blRefresh = True
 
+        Uctlprojectwbsm1.szAccessRights(0) = szAccessRights(4, 1)
+        Uctlprojectwbsm1.szAccessRights(1) = szAccessRights(4, 2)
+        Uctlprojectwbsm1.szAccessRights(2) = szAccessRights(4, 3)
+        Uctlprojectwbsm1.szAccessRights(3) = szAccessRights(4, 4)
         Uctlprojectwbsm1.init()
 
         Cursor.Current = Cursors.Default
