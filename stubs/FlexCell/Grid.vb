@@ -65,6 +65,7 @@ Public Class Grid
     Private mAutoRedraw As Boolean = True
     Private mScrollBars As ScrollBarsEnum = ScrollBarsEnum.Both
     Private mFont As Font = New Font("Tahoma", 8)
+    Private mCheckedImage, mUncheckedImage As Image
     Private ReadOnly mSelection As GridSelection
     Private ReadOnly mPageSetup As New GridPageSetup
 
@@ -78,8 +79,24 @@ Public Class Grid
     Public Property BackColorFixedSel As Color = SystemColors.ControlDark
     Public Shadows Property BorderStyle As BorderStyleEnum = BorderStyleEnum.FixedSingle
     Public Property CellBorderColorFixed As Color = SystemColors.ControlDark
+    ''' <summary>Blank placeholder art is kept as no image: the cell then draws its own check box.</summary>
     Public Property CheckedImage As Image
+        Get
+            Return mCheckedImage
+        End Get
+        Set(ByVal value As Image)
+            mCheckedImage = If(IsBlank(value), Nothing, value)
+        End Set
+    End Property
+
     Public Property UncheckedImage As Image
+        Get
+            Return mUncheckedImage
+        End Get
+        Set(ByVal value As Image)
+            mUncheckedImage = If(IsBlank(value), Nothing, value)
+        End Set
+    End Property
     Public Property DisplayFocusRect As Boolean = True
     Public Property DisplayRowNumber As Boolean
     Public Property DrawMode As DrawModeEnum

@@ -251,7 +251,7 @@ Partial Public Class Grid
         If fixedCell AndAlso c = 0 AndAlso r >= mFixedRows AndAlso DisplayRowNumber AndAlso text = "" Then text = r.ToString()
         If Not fixedCell AndAlso Column(c).CellType = CellTypeEnum.CheckBox Then
             Dim img As Image = If(text = "1", CheckedImage, UncheckedImage)
-            If img IsNot Nothing AndAlso Not IsBlank(img) Then
+            If img IsNot Nothing Then
                 g.DrawImage(img, rect.X + (rect.Width - img.Width) \ 2, rect.Y + (rect.Height - img.Height) \ 2, img.Width, img.Height)
             Else
                 Dim box As New Rectangle(rect.X + (rect.Width - 13) \ 2, rect.Y + (rect.Height - 13) \ 2, 13, 13)
