@@ -53,9 +53,9 @@ Public Class ReportTests
     End Sub
 
     ''' <summary>Three tasks of P1 from Monday 1 Jan 2024, and P2's two from 15 Jan.</summary>
-    Private Shared Sub TwoPlans(data As String, Optional mode As String = "local")
-        SavePlan(Path.Combine(data, mode, "P1", "P1_chart.xml"), #1/1/2024#, "Design|0|1|0|||", "Sketch|1|3|100|Ann||",
-                 "Review|1|2|50|Ann,Bob|Sketch|", "Build|0|4|0|Bob|Review|500")
+    Private Shared Sub TwoPlans(data As String, Optional mode As String = "local", Optional more As String = Nothing)
+        SavePlan(Path.Combine(data, mode, "P1", "P1_chart.xml"), #1/1/2024#, {"Design|0|1|0|||", "Sketch|1|3|100|Ann||",
+                 "Review|1|2|50|Ann,Bob|Sketch|", "Build|0|4|0|Bob|Review|500", more}.Where(Function(x) x IsNot Nothing).ToArray())
         SavePlan(Path.Combine(data, mode, "P2", "P2_chart.xml"), #1/15/2024#, "Test|0|2|0|Ann||", "Fix|0|1|0|Cy|Test|")
     End Sub
 
@@ -162,21 +162,25 @@ Public Class ReportTests
         Dim f = NewMainForm()
         CreateProject(f, "P1", #1/1/2024#, #6/30/2024#)
         CreateProject(f, "P2", #1/1/2024#, #6/30/2024#)
-        TwoPlans(data)
+        ' A zero-day milestone, reported as NaN% complete.
+        TwoPlans(data, more:="Handover|1|m|0|Ann|Review|")
         Dim order = PickProjects(f.ResourcesManagementReportsToolStripMenuItem, "P1", "P2")
         Dim rpt = Application.OpenForms.OfType(Of jaltavan.CurrentResourcesReport)().Single()
         Try
-            ' An end before the start is pushed forward to it: the report covers 5 Jan alone.
+            ' An end before the start is pushed forward to it.
             rpt.dtStartDate.Value = #1/5/2024#
             rpt.dtEndDate.Value = #1/3/2024#
             Assert.Equal(#1/5/2024#, rpt.dtEndDate.Value.Date)
+            ' To Monday 8 Jan: Sketch ends before it, Bob's Build starts after it, and so do P2's tasks.
+            rpt.dtEndDate.Value = #1/8/2024#
             rpt.tsGenerate.PerformClick()
             Dim g = rpt.gdCurrentReport
-            ' Sketch ends before the day, Bob's Build starts after it, and so do P2's tasks.
             Dim rows As New Dictionary(Of String, String()) From {
-                {"P1", {"Ann|P1|Review|50%|In Progress", "Bob|P1|Review|50%|In Progress"}},
+                {"P1", {"Ann|P1|Review|50%|In Progress", "||Handover|NaN%|Not Started", "Bob|P1|Review|50%|In Progress"}},
                 {"P2", {"Ann|P2|NIL||", "Cy|P2|NIL||"}}}
-            Assert.Equal(order.SelectMany(Function(id) rows(id)), Enumerable.Range(1, 4).Select(Function(r) Texts(g, r, 1, 5)))
+            Assert.Equal(order.SelectMany(Function(id) rows(id)), Enumerable.Range(1, 5).Select(Function(r) Texts(g, r, 1, 5)))
+            ' The grid paints every row; the milestone's bar is empty.
+            g.DrawToBitmap(New Bitmap(g.Width, g.Height), g.ClientRectangle)
             Dim review As Integer = Array.IndexOf(order.SelectMany(Function(id) rows(id)).ToArray(), "Bob|P1|Review|50%|In Progress") + 1
             Assert.Equal("2d|8h|240.00|8h|16h", Texts(g, review, 10, 14))
         Finally

@@ -426,6 +426,7 @@ Public Class Grid
         If pct Then s = s.TrimEnd("%"c).Trim()
         Dim d As Double
         If Not Double.TryParse(s, NumberStyles.Any, CultureInfo.CurrentCulture, d) Then Return 0
+        If Double.IsNaN(d) OrElse Double.IsInfinity(d) Then Return 0
         Return If(pct, d / 100, d)
     End Function
 End Class
