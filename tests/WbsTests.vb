@@ -1,5 +1,6 @@
 Imports System.IO
 Imports System.Reflection
+Imports System.Text.RegularExpressions
 Imports System.Xml
 Imports jaltavan.wbs
 Imports jaltavan.wbs2
@@ -182,6 +183,58 @@ Public Class WbsTests
         ' The boxes, lines and texts of the diagram are drawn in black between the header and footer.
         Assert.NotEmpty(Pixels(pages(0), Color.Black, 100, pages(0).Height - 100, 0, pages(0).Width))
         f.Dispose()
+    End Sub
+
+    ''' <summary>Print in the print form sends the page to the printer, the PDF queue, laid out as the preview.</summary>
+    <Fact>
+    Public Sub PrintPutsTheHeaderAndFooterOnThePrintedPage()
+        NewDataDir()
+        Dim f = ShownMainForm()
+        Dim w = PlanProject(f)
+        ' The queue's cups-pdf writes each job to ~/PDF.
+        Dim out As String = Path.Combine(Environment.GetEnvironmentVariable("HOME"), "PDF")
+        Dim before() As String = If(Directory.Exists(out), Directory.GetFiles(out), {})
+        Dim preview As Bitmap = Nothing
+        WhenShown(Of jaltavan.PrintControl.PrintDocumentForm)(
+            Sub(d)
+                preview = RenderPages(d.Controls.OfType(Of PrintPreviewControl)().Single().Document)(0)
+                d.Controls.OfType(Of ToolStrip)().Single().Items("tsbPrint").PerformClick()
+                d.Close()
+            End Sub)
+        Tool(w.tsWBS, w.tsPreview)
+        f.Dispose()
+        Dim text As String = "", file As String = Nothing
+        For i = 1 To 60
+            file = If(Directory.Exists(out), Directory.GetFiles(out).Except(before).FirstOrDefault(), Nothing)
+            If file IsNot Nothing Then
+                Using p As Process = Process.Start(New ProcessStartInfo("pdftotext", "-bbox """ & file & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+                    text = p.StandardOutput.ReadToEnd()
+                End Using
+                If text.Contains("</page>") Then Exit For
+            End If
+            Threading.Thread.Sleep(500)
+        Next
+        ' At 100 dots an inch the printed diagram stands where the preview's does.
+        Dim png As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"))
+        Process.Start("pdftoppm", "-r 100 -png -singlefile """ & file & """ " & png).WaitForExit()
+        Dim inkBox = Function(b As Bitmap)
+                         Dim ink = Pixels(b, Color.Black, 100, 1000, 0, 827)
+                         Return {ink.Min(Function(p) p.X), ink.Min(Function(p) p.Y), ink.Max(Function(p) p.X), ink.Max(Function(p) p.Y)}
+                     End Function
+        Dim shown() As Integer = inkBox(preview), printed() As Integer = inkBox(New Bitmap(png & ".png"))
+        Assert.All(Enumerable.Range(0, 4), Sub(i) Assert.InRange(printed(i), shown(i) - 5, shown(i) + 5))
+        Dim page = Regex.Match(text, "<page width=""([\d.]+)"" height=""([\d.]+)""")
+        Dim width As Double = CDbl(page.Groups(1).Value), height As Double = CDbl(page.Groups(2).Value)
+        Dim words = Regex.Matches(text, "xMin=""([\d.]+)"" yMin=""([\d.]+)"" xMax=""([\d.]+)"" yMax=""([\d.]+)"">([^<]*)<").Cast(Of Match).Select(
+            Function(m) New With {.Text = m.Groups(5).Value, .X1 = CDbl(m.Groups(1).Value), .Y1 = CDbl(m.Groups(2).Value), .X2 = CDbl(m.Groups(3).Value), .Y2 = CDbl(m.Groups(4).Value)}).ToList()
+        ' The header is centred at the top; the footer's page number is on the page, at its foot.
+        Dim header = words.First(Function(x) x.Text = "Document"), headerEnd = words.First(Function(x) x.Text = "header")
+        Assert.InRange((header.X1 + headerEnd.X2) / 2, width / 2 - 30, width / 2 + 30)
+        Assert.InRange(header.Y1, 0, height / 10)
+        Dim number = words.Last(Function(x) x.Text = "Page")
+        Assert.InRange(number.Y1, height * 0.9, height)
+        Assert.InRange(words(words.IndexOf(number) + 1).X2, 0, width)
+        Assert.Equal("1", words(words.IndexOf(number) + 1).Text)
     End Sub
 
     ''' <summary>

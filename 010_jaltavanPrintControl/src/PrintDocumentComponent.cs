@@ -183,6 +183,15 @@ namespace jaltavan.PrintControl
             Bitmap bitmap = new Bitmap(_width, _height);
             DrawControl(_controlToPrint, bitmap);
 
+            // Mono's printer graphics draw lines and images in the page unit (hundredths of an
+            // inch) but text in points; drawn in points, scaled from hundredths of an inch, the
+            // two agree. A preview is drawn as it is.
+            if (Type.GetType("Mono.Runtime") != null && !PrintController.IsPreview)
+            {
+                e.Graphics.PageUnit = GraphicsUnit.Point;
+                e.Graphics.ScaleTransform(0.72f, 0.72f);
+            }
+
             // The centre position is estimated from character count times 0.625 of the point size,
             // not from a measured string width, so long or wide text will be off centre.
             float fontSizeCorrector = _printDocumentSettings.HeaderFont.SizeInPoints * 0.625f;

@@ -558,6 +558,12 @@ Namespace DlhSoft.ProjectManagement.ControlLibrary
             Dim g As Graphics = e.Graphics, m As Rectangle = e.MarginBounds
             Dim tasks As TaskCollection = _project.Tasks
             Dim rowH As Integer = CInt(Font.GetHeight(g)) + 6
+            ' Mono's printer graphics draw text in points whatever the page unit: the page is
+            ' drawn in points, scaled from hundredths of an inch. A preview is drawn as it is.
+            If Type.GetType("Mono.Runtime") IsNot Nothing AndAlso Not _print.PrintController.IsPreview Then
+                g.PageUnit = GraphicsUnit.Point
+                g.ScaleTransform(0.72F, 0.72F)
+            End If
             Using title As New Font(Font.FontFamily, Font.Size + 3, FontStyle.Bold)
                 g.DrawString(_project.Name & "   " & _project.StartString & " - " & _project.FinishString, title, Brushes.Black, m.Left, m.Top)
             End Using
