@@ -52,7 +52,7 @@ Public Class ReportTests
         v.Save(file)
     End Sub
 
-    ''' <summary>Three tasks of P1 from Monday 1 Jan 2024, and P2's two from 15 Jan.</summary>
+    ''' <summary>Three tasks of P1 from Monday 1 Jan 2024 and any more given, and P2's two from 15 Jan.</summary>
     Private Shared Sub TwoPlans(data As String, Optional mode As String = "local", Optional more As String = Nothing)
         SavePlan(Path.Combine(data, mode, "P1", "P1_chart.xml"), #1/1/2024#, {"Design|0|1|0|||", "Sketch|1|3|100|Ann||",
                  "Review|1|2|50|Ann,Bob|Sketch|", "Build|0|4|0|Bob|Review|500", more}.Where(Function(x) x IsNot Nothing).ToArray())
@@ -179,7 +179,7 @@ Public Class ReportTests
                 {"P1", {"Ann|P1|Review|50%|In Progress", "||Handover|NaN%|Not Started", "Bob|P1|Review|50%|In Progress"}},
                 {"P2", {"Ann|P2|NIL||", "Cy|P2|NIL||"}}}
             Assert.Equal(order.SelectMany(Function(id) rows(id)), Enumerable.Range(1, 5).Select(Function(r) Texts(g, r, 1, 5)))
-            ' The grid paints every row; the milestone's bar is empty.
+            ' The grid paints every row, the milestone's NaN% too.
             g.DrawToBitmap(New Bitmap(g.Width, g.Height), g.ClientRectangle)
             Dim review As Integer = Array.IndexOf(order.SelectMany(Function(id) rows(id)).ToArray(), "Bob|P1|Review|50%|In Progress") + 1
             Assert.Equal("2d|8h|240.00|8h|16h", Texts(g, review, 10, 14))
