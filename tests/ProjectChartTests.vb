@@ -13,21 +13,6 @@ Imports Xunit
 ''' </summary>
 Public Class ProjectChartTests
 
-    Private Shared Function Node(expanded As Boolean, parent As Integer, note As String) As String
-        Return String.Format("<Node><Data key=""Expanded"">{0}</Data><Data key=""Note"">{1}</Data><Data key=""Text"">t</Data><Data key=""Parent"">{2}</Data></Node>", expanded, note, parent)
-    End Function
-
-    ''' <summary>A WBS task's Note as the WBS panel writes it.</summary>
-    Private Shared Function Wbs(no As String, desc As String, duration As String, Optional after As String = "", Optional person As String = "", Optional cost As String = "") As String
-        Dim pairs() As String = {"TaskNo", no, "PersonAssigned", person, "TaskDescription", desc, "Cost", cost, "Duration", duration,
-                                 "AfterTask", after, "CostType", If(cost = "", "W", "F")}
-        Dim note As String = ""
-        For i As Integer = 0 To pairs.Length - 1 Step 2
-            note &= kpmslib.GenXMLString(pairs(i), pairs(i + 1), "[", "]")
-        Next
-        Return note
-    End Function
-
     ''' <summary>
     ''' Project P1 from 1 Jan 2024 (a Monday), created unless it is open already, with a WBS:
     ''' Design (1) holds Sketch (1.1, Ann) and Review (1.2 after 1.1, Ann and Bob); Build (2 after
@@ -51,10 +36,10 @@ Public Class ProjectChartTests
             summary.DocumentElement.AppendChild(e)
         Next
         summary.Save(Path.Combine(dir, id & "_summary.xml"))
-        File.WriteAllText(Path.Combine(dir, id & "_wbs.xml"), "<NetronLightGraph>" & Node(True, -1, "Project - " & id) &
-            Node(True, 0, Wbs("1", "Design", "2")) & Node(False, 1, Wbs("1.1", "Sketch", "3", "", "Ann")) &
-            Node(False, 1, Wbs("1.2", "Review", "2", "1.1", "Ann,Bob")) & Node(False, 0, Wbs("2", "Build", "4", "1.2", "Bob", "500")) &
-            Node(False, 0, Wbs("3", "Ship", "1", "1")) & "</NetronLightGraph>")
+        File.WriteAllText(Path.Combine(dir, id & "_wbs.xml"), "<NetronLightGraph>" & WbsNode(True, -1, "Project - " & id) &
+            WbsNode(True, 0, WbsNote("1", "Design", "2")) & WbsNode(False, 1, WbsNote("1.1", "Sketch", "3", "", "Ann")) &
+            WbsNode(False, 1, WbsNote("1.2", "Review", "2", "1.1", "Ann,Bob")) & WbsNode(False, 0, WbsNote("2", "Build", "4", "1.2", "Bob", "500")) &
+            WbsNode(False, 0, WbsNote("3", "Ship", "1", "1")) & "</NetronLightGraph>")
         CallPrivate(f, "SelectedKnowledgeArea", "Chart", 0)
         Dim c As uctlProjectChart = f.UctlProjectChart1
         WhenShown(Of frmGenerateChart)(Sub(d)

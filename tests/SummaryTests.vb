@@ -8,22 +8,6 @@ Imports Xunit
 ''' </summary>
 Public Class SummaryTests
 
-    ''' <summary>A node of the WBS file; only the root has its tasks expanded.</summary>
-    Private Shared Function Node(parent As Integer, note As String) As String
-        Return String.Format("<Node><Data key=""Expanded"">{2}</Data><Data key=""Note"">{0}</Data><Data key=""Text"">t</Data><Data key=""Parent"">{1}</Data></Node>", note, parent, parent = -1)
-    End Function
-
-    ''' <summary>A WBS task's Note as the WBS panel writes it; a task with a fixed cost is Ann's.</summary>
-    Private Shared Function Wbs(no As String, desc As String, duration As String, after As String, cost As String) As String
-        Dim pairs() As String = {"TaskNo", no, "PersonAssigned", If(cost = "", "", "Ann"), "TaskDescription", desc, "Cost", cost,
-                                 "Duration", duration, "AfterTask", after, "CostType", "F"}
-        Dim note As String = ""
-        For i As Integer = 0 To pairs.Length - 1 Step 2
-            note &= kpmslib.GenXMLString(pairs(i), pairs(i + 1), "[", "]")
-        Next
-        Return note
-    End Function
-
     ''' <summary>
     ''' Project S1 from 14 days back, its chart generated from a WBS: Design (2 days, fixed cost
     ''' 600), Build (2 days after Design, fixed cost 400), Ship (1 day after Build, no cost).
@@ -32,8 +16,8 @@ Public Class SummaryTests
         NewDataDir()
         Dim dir As String = Nothing
         Messages(Sub() dir = CreateProject(f, "S1", Today.AddDays(-14), Today.AddDays(60)))
-        File.WriteAllText(Path.Combine(dir, "S1_wbs.xml"), "<NetronLightGraph>" & Node(-1, "Project - S1") & Node(0, Wbs("1", "Design", "2", "", "600")) &
-                          Node(0, Wbs("2", "Build", "2", "1", "400")) & Node(0, Wbs("3", "Ship", "1", "2", "")) & "</NetronLightGraph>")
+        File.WriteAllText(Path.Combine(dir, "S1_wbs.xml"), "<NetronLightGraph>" & WbsNode(True, -1, "Project - S1") & WbsNode(False, 0, WbsNote("1", "Design", "2", "", "Ann", "600", "F")) &
+                          WbsNode(False, 0, WbsNote("2", "Build", "2", "1", "Ann", "400", "F")) & WbsNode(False, 0, WbsNote("3", "Ship", "1", "2", "", "", "F")) & "</NetronLightGraph>")
         CallPrivate(f, "SelectedKnowledgeArea", "Chart", 0)
         Dim c As uctlProjectChart = f.UctlProjectChart1
         WhenShown(Of frmGenerateChart)(Sub(d) d.btGenerate.PerformClick())

@@ -285,6 +285,22 @@ Public Module MainFormUtil
     ''' <summary>
     ''' Toolbar Online: logs on through frmLogonForm to the server stand-in, as a user types it.
     ''' </summary>
+    ''' <summary>A node of the WBS file.</summary>
+    Public Function WbsNode(expanded As Boolean, parent As Integer, note As String) As String
+        Return String.Format("<Node><Data key=""Expanded"">{0}</Data><Data key=""Note"">{1}</Data><Data key=""Text"">t</Data><Data key=""Parent"">{2}</Data></Node>", expanded, note, parent)
+    End Function
+
+    ''' <summary>A WBS task's Note as the WBS panel writes it; its cost is fixed where it has one, unless costType says.</summary>
+    Public Function WbsNote(no As String, desc As String, duration As String, Optional after As String = "", Optional person As String = "", Optional cost As String = "", Optional costType As String = Nothing) As String
+        Dim pairs() As String = {"TaskNo", no, "PersonAssigned", person, "TaskDescription", desc, "Cost", cost, "Duration", duration,
+                                 "AfterTask", after, "CostType", If(costType, If(cost = "", "W", "F"))}
+        Dim note As String = ""
+        For i As Integer = 0 To pairs.Length - 1 Step 2
+            note &= kpmslib.GenXMLString(pairs(i), pairs(i + 1), "[", "]")
+        Next
+        Return note
+    End Function
+
     Public Sub Logon(f As jaltavan.frmMainForm, server As ServerStandIn, Optional user As String = "admin", Optional password As String = "pw")
         WhenShown(Of jaltavan.frmLogonForm)(
             Sub(d)
