@@ -101,4 +101,33 @@ Public Class PrintControlTests
             Close(p)
         End Try
     End Sub
+
+    ''' <summary>
+    ''' Printed (tsbPrint, to the default printer), each page has its header and its page
+    ''' number where the first page has them: each page is drawn at the first page's scale.
+    ''' </summary>
+    <Fact>
+    Public Sub PrintPutsEveryPagesHeaderAndNumberWhereTheFirstPageHasThem()
+        Dim p = OpenPreview()
+        Try
+            Dim before() As String = PrintedFiles()
+            p.Form.Show()
+            p.Form.Controls.OfType(Of ToolStrip)().Single().Items("tsbPrint").PerformClick()
+            Dim pages = PrintedPages(before)
+            Assert.Equal(4, pages.Count)
+            Dim first = pages(0).Words
+            For n = 1 To 4
+                Dim words = pages(n - 1).Words
+                For Each mark In {"Project", "Page"}
+                    Dim was = first.First(Function(w) w.Text = mark), word = words.First(Function(w) w.Text = mark)
+                    Assert.InRange(word.X1, was.X1 - 2, was.X1 + 2)
+                    Assert.InRange(word.Y1, was.Y1 - 2, was.Y1 + 2)
+                    Assert.InRange(word.Y2, was.Y2 - 2, was.Y2 + 2)
+                Next
+                Assert.Equal(CStr(n), words(words.FindIndex(Function(w) w.Text = "Page") + 1).Text)
+            Next
+        Finally
+            Close(p)
+        End Try
+    End Sub
 End Class

@@ -2,6 +2,7 @@ Imports System.IO
 Imports System.Net
 Imports System.Net.Sockets
 Imports System.Reflection
+Imports System.Text.RegularExpressions
 Imports Microsoft.Win32
 Imports Xunit
 
@@ -170,6 +171,37 @@ Public Module TestUtil
         Return controller.GetPreviewPageInfo().Select(Function(i) New Bitmap(i.Image)).ToArray()
     End Function
 
+    ''' <summary>The print jobs that the default printer (cups-pdf) has written to ~/PDF.</summary>
+    Public Function PrintedFiles() As String()
+        Dim out As String = Path.Combine(Environment.GetEnvironmentVariable("HOME"), "PDF")
+        Return If(Directory.Exists(out), Directory.GetFiles(out), {})
+    End Function
+
+    ''' <summary>
+    ''' Waits for a print job beside those before; returns its file and its pages' words, each
+    ''' with its box in points from the page's top left.
+    ''' </summary>
+    Public Function PrintedPages(before() As String, Optional ByRef file As String = Nothing) As List(Of PrintedPage)
+        Dim text As String = ""
+        For i = 1 To 60
+            file = PrintedFiles().Except(before).FirstOrDefault()
+            If file IsNot Nothing Then
+                Using p As Process = Process.Start(New ProcessStartInfo("pdftotext", "-bbox """ & file & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+                    text = p.StandardOutput.ReadToEnd()
+                End Using
+                If text.Contains("</doc>") Then Exit For
+            End If
+            Threading.Thread.Sleep(500)
+        Next
+        Return Regex.Split(text, "<page ").Skip(1).Select(
+            Function(page)
+                Dim size = Regex.Match(page, "^width=""([\d.]+)"" height=""([\d.]+)""")
+                Return New PrintedPage With {.Width = CDbl(size.Groups(1).Value), .Height = CDbl(size.Groups(2).Value),
+                    .Words = Regex.Matches(page, "xMin=""([\d.]+)"" yMin=""([\d.]+)"" xMax=""([\d.]+)"" yMax=""([\d.]+)"">([^<]*)<").Cast(Of Match).Select(
+                        Function(m) New PrintedWord With {.Text = m.Groups(5).Value, .X1 = CDbl(m.Groups(1).Value), .Y1 = CDbl(m.Groups(2).Value), .X2 = CDbl(m.Groups(3).Value), .Y2 = CDbl(m.Groups(4).Value)}).ToList()}
+            End Function).ToList()
+    End Function
+
     ''' <summary>Positions of the pixels of one colour inside the given rows and columns.</summary>
     Public Function Pixels(page As Bitmap, colour As Color, top As Integer, bottom As Integer, left As Integer, right As Integer) As List(Of Point)
         Dim found As New List(Of Point)
@@ -183,6 +215,17 @@ Public Module TestUtil
     End Function
 
 End Module
+
+''' <summary>A printed page, in points.</summary>
+Public Class PrintedPage
+    Public Width, Height As Double
+    Public Words As List(Of PrintedWord)
+End Class
+
+Public Class PrintedWord
+    Public Text As String
+    Public X1, Y1, X2, Y2 As Double
+End Class
 
 ''' <summary>
 ''' The project server stand-in (stubs/server) on a free port of 127.0.0.1 with its own data

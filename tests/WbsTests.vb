@@ -1,6 +1,5 @@
 Imports System.IO
 Imports System.Reflection
-Imports System.Text.RegularExpressions
 Imports System.Xml
 Imports jaltavan.wbs
 Imports jaltavan.wbs2
@@ -191,9 +190,7 @@ Public Class WbsTests
         NewDataDir()
         Dim f = ShownMainForm()
         Dim w = PlanProject(f)
-        ' The queue's cups-pdf writes each job to ~/PDF.
-        Dim out As String = Path.Combine(Environment.GetEnvironmentVariable("HOME"), "PDF")
-        Dim before() As String = If(Directory.Exists(out), Directory.GetFiles(out), {})
+        Dim before() As String = PrintedFiles()
         Dim preview As Bitmap = Nothing
         WhenShown(Of jaltavan.PrintControl.PrintDocumentForm)(
             Sub(d)
@@ -203,17 +200,8 @@ Public Class WbsTests
             End Sub)
         Tool(w.tsWBS, w.tsPreview)
         f.Dispose()
-        Dim text As String = "", file As String = Nothing
-        For i = 1 To 60
-            file = If(Directory.Exists(out), Directory.GetFiles(out).Except(before).FirstOrDefault(), Nothing)
-            If file IsNot Nothing Then
-                Using p As Process = Process.Start(New ProcessStartInfo("pdftotext", "-bbox """ & file & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True})
-                    text = p.StandardOutput.ReadToEnd()
-                End Using
-                If text.Contains("</page>") Then Exit For
-            End If
-            Threading.Thread.Sleep(500)
-        Next
+        Dim file As String = Nothing
+        Dim page As PrintedPage = PrintedPages(before, file).Single()
         ' At 100 dots an inch the printed diagram stands where the preview's does.
         Dim png As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"))
         Process.Start("pdftoppm", "-r 100 -png -singlefile """ & file & """ " & png).WaitForExit()
@@ -223,10 +211,7 @@ Public Class WbsTests
                      End Function
         Dim shown() As Integer = inkBox(preview), printed() As Integer = inkBox(New Bitmap(png & ".png"))
         Assert.All(Enumerable.Range(0, 4), Sub(i) Assert.InRange(printed(i), shown(i) - 5, shown(i) + 5))
-        Dim page = Regex.Match(text, "<page width=""([\d.]+)"" height=""([\d.]+)""")
-        Dim width As Double = CDbl(page.Groups(1).Value), height As Double = CDbl(page.Groups(2).Value)
-        Dim words = Regex.Matches(text, "xMin=""([\d.]+)"" yMin=""([\d.]+)"" xMax=""([\d.]+)"" yMax=""([\d.]+)"">([^<]*)<").Cast(Of Match).Select(
-            Function(m) New With {.Text = m.Groups(5).Value, .X1 = CDbl(m.Groups(1).Value), .Y1 = CDbl(m.Groups(2).Value), .X2 = CDbl(m.Groups(3).Value), .Y2 = CDbl(m.Groups(4).Value)}).ToList()
+        Dim width As Double = page.Width, height As Double = page.Height, words = page.Words
         ' The header is centred at the top; the footer's page number is on the page, at its foot.
         Dim header = words.First(Function(x) x.Text = "Document"), headerEnd = words.First(Function(x) x.Text = "header")
         Assert.InRange((header.X1 + headerEnd.X2) / 2, width / 2 - 30, width / 2 + 30)

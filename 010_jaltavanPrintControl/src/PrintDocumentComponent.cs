@@ -185,10 +185,12 @@ namespace jaltavan.PrintControl
 
             // Mono's printer graphics draw lines and images in the page unit (hundredths of an
             // inch) but text in points; drawn in points, scaled from hundredths of an inch, the
-            // two agree. A preview is drawn as it is.
+            // two agree. The transform stays from page to page: each page is scaled anew. A preview
+            // is drawn as it is.
             if (Type.GetType("Mono.Runtime") != null && !PrintController.IsPreview)
             {
                 e.Graphics.PageUnit = GraphicsUnit.Point;
+                e.Graphics.ResetTransform();
                 e.Graphics.ScaleTransform(0.72f, 0.72f);
             }
 

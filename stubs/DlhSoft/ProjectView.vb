@@ -559,9 +559,11 @@ Namespace DlhSoft.ProjectManagement.ControlLibrary
             Dim tasks As TaskCollection = _project.Tasks
             Dim rowH As Integer = CInt(Font.GetHeight(g)) + 6
             ' Mono's printer graphics draw text in points whatever the page unit: the page is
-            ' drawn in points, scaled from hundredths of an inch. A preview is drawn as it is.
+            ' drawn in points, scaled from hundredths of an inch, each page anew as the transform stays
+            ' from page to page. A preview is drawn as it is.
             If Type.GetType("Mono.Runtime") IsNot Nothing AndAlso Not _print.PrintController.IsPreview Then
                 g.PageUnit = GraphicsUnit.Point
+                g.ResetTransform()
                 g.ScaleTransform(0.72F, 0.72F)
             End If
             Using title As New Font(Font.FontFamily, Font.Size + 3, FontStyle.Bold)

@@ -236,9 +236,11 @@ Partial Public Class Grid
                     End If
                     Dim g As Graphics = e.Graphics
                     ' Mono's printer graphics draw text in points whatever the page unit: the page is
-                    ' drawn in points, scaled from hundredths of an inch. A preview is drawn as it is.
+                    ' drawn in points, scaled from hundredths of an inch, each page anew as the transform stays
+                    ' from page to page. A preview is drawn as it is.
                     If Type.GetType("Mono.Runtime") IsNot Nothing AndAlso Not doc.PrintController.IsPreview Then
                         g.PageUnit = GraphicsUnit.Point
+                        g.ResetTransform()
                         g.ScaleTransform(0.72F, 0.72F)
                     End If
                     DrawPage(pages(index), cols, New PointF(m.Left, m.Top), scale,
