@@ -121,6 +121,41 @@ Public Class RiskCostTests
         Assert.True(r.gridRisk.PageSetup.PrintFixedColumn)
     End Sub
 
+    ''' <summary>
+    ''' The register's Preview/Print, then the preview's own Print button (under Mono the first
+    ''' button of its tool bar), prints every page of the register on the default printer.
+    ''' </summary>
+    <Fact>
+    Public Sub RiskPreviewsPrintButtonPrintsEveryPage()
+        NewDataDir()
+        Dim f = ShownMainForm()
+        CreateProject(f, "P1", New Date(2024, 1, 1), New Date(2024, 6, 30))
+        CallPrivate(f, "SelectedKnowledgeArea", "Risk", 0)
+        Dim r As uCtlProjectRisk = f.UCtlProjectRisk2
+        ' Add Row on every row below the header, five times: 258 rows, two printed A4 pages.
+        For i = 1 To 5
+            r.gridRisk.SelectBlock(2, 1, r.gridRisk.Rows - 1, 1)
+            r.AddRowToolStripMenuItem.PerformClick()
+        Next
+        EnterRisks(r)
+        Dim before() As String = PrintedFiles()
+        WhenShown(Of PrintPreviewDialog)(Sub(d)
+                                             Dim bar As ToolBar = d.Controls.OfType(Of ToolBar)().Single()
+                                             CallPrivate(bar, "OnButtonClick", New ToolBarButtonClickEventArgs(bar.Buttons(0)))
+                                             d.Close()
+                                         End Sub)
+        Toolbar(r, r.tsRisk, r.tsPreview)
+        f.Dispose()
+        Dim pages = PrintedPages(before)
+        Assert.Equal(2, pages.Count)
+        Assert.Contains(pages(0).Words, Function(w) w.Text = "R1")
+        ' Page 2 begins as page 1 does, with the header rows, at the same place.
+        Dim first = pages(0).Words(0), second = pages(1).Words(0)
+        Assert.Equal(first.Text, second.Text)
+        Assert.InRange(second.X1, first.X1 - 2, first.X1 + 2)
+        Assert.InRange(second.Y1, first.Y1 - 2, first.Y1 + 2)
+    End Sub
+
     <Fact>
     Public Sub RiskSavesOnlineUnderItsLockAndDownloads()
         Using server As New ServerStandIn()

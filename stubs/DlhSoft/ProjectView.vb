@@ -237,6 +237,18 @@ Namespace DlhSoft.ProjectManagement.ControlLibrary
         Public Sub PrintPreview()
             Using dlg As New PrintPreviewDialog()
                 dlg.Document = _print
+                ' Mono's preview leaves the Print button, its tool bar's first, to do nothing: it
+                ' prints the chart on the default printer in place of the preview's controller.
+                If Type.GetType("Mono.Runtime") IsNot Nothing Then
+                    For Each bar As ToolBar In dlg.Controls.OfType(Of ToolBar)()
+                        AddHandler bar.ButtonClick,
+                            Sub(sender As Object, e As ToolBarButtonClickEventArgs)
+                                If e.Button IsNot bar.Buttons(0) Then Return
+                                _print.PrintController = New StandardPrintController
+                                _print.Print()
+                            End Sub
+                    Next
+                End If
                 dlg.ShowDialog(FindForm())
             End Using
         End Sub

@@ -262,6 +262,18 @@ Partial Public Class Grid
                     e.HasMorePages = index < pages.Count
                 End Sub
             dlg.Document = doc
+            ' Mono's preview leaves the Print button, its tool bar's first, to do nothing: it
+            ' prints the document on the default printer in place of the preview's controller.
+            If Type.GetType("Mono.Runtime") IsNot Nothing Then
+                For Each bar As ToolBar In dlg.Controls.OfType(Of ToolBar)()
+                    AddHandler bar.ButtonClick,
+                        Sub(sender As Object, e As ToolBarButtonClickEventArgs)
+                            If e.Button IsNot bar.Buttons(0) Then Return
+                            doc.PrintController = New Printing.StandardPrintController
+                            doc.Print()
+                        End Sub
+                Next
+            End If
             dlg.ShowDialog()
         End Using
     End Sub
