@@ -325,9 +325,6 @@ Public Module MainFormUtil
         f.mnuOpenProject.PerformClick()
     End Sub
 
-    ''' <summary>
-    ''' Toolbar Online: logs on through frmLogonForm to the server stand-in, as a user types it.
-    ''' </summary>
     ''' <summary>A node of the WBS file.</summary>
     Public Function WbsNode(expanded As Boolean, parent As Integer, note As String) As String
         Return String.Format("<Node><Data key=""Expanded"">{0}</Data><Data key=""Note"">{1}</Data><Data key=""Text"">t</Data><Data key=""Parent"">{2}</Data></Node>", expanded, note, parent)
@@ -344,6 +341,9 @@ Public Module MainFormUtil
         Return note
     End Function
 
+    ''' <summary>
+    ''' Toolbar Online: logs on through frmLogonForm to the server stand-in, as a user types it.
+    ''' </summary>
     Public Sub Logon(f As jaltavan.frmMainForm, server As ServerStandIn, Optional user As String = "admin", Optional password As String = "pw")
         WhenShown(Of jaltavan.frmLogonForm)(
             Sub(d)
