@@ -489,7 +489,11 @@ namespace jaltavan.PrintControl
                 if (element != null)
                 {
                     element.ExpandAllGridItems();
-                    // Throws if SelectedObject is null; height allows 15 units per public property
+                    if (element.SelectedObject == null)
+                    {
+                        return _defaultSize;
+                    }
+                    // Without a SelectedObject the default size is used; height allows 15 units per public property
                     // of the selected object, whether or not the grid shows it.
                     int properties = element.SelectedObject.GetType().GetProperties().Length;
                     return new Size(element.Right, properties * 15);
