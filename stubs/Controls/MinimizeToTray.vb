@@ -1,5 +1,5 @@
 ' Stand-in for the outside helper MinimizeToTray.clsMinToTray, which can't be had. Written from the
-' program's one call in 016_jaltavan (frmMainForm.2.vb): when the form is minimized it leaves the
+' program's one call in 016_jaltavan (frmMainForm.Construction.vb): when the form is minimized it leaves the
 ' task bar for a tray icon; a double click on the icon brings it back.
 
 Namespace MinimizeToTray
