@@ -3,7 +3,7 @@ Imports System.Net
 Imports System.Reflection
 Imports Xunit
 
-' Issue 13: the change control (001) and scope of work (002) registers, as the main form hosts
+' The change control (001) and scope of work (002) registers, as the main form hosts
 ' them: their grids, grid menus and toolbars, offline and online through the server stand-in.
 Public Class ChangeControlSowTests
 
@@ -166,11 +166,11 @@ Public Class ChangeControlSowTests
         Dim f = NewMainForm()
         NewProject(f)
         Dim ctl = f.Uctlprojectcontrol2.gridControl
-        Dim rows = {"Open", "Close", "Pending", "Resolved", "Open", "Rejected", ""}
+        Dim statuses = {"Open", "Close", "Pending", "Resolved", "Open", "Rejected", ""}
         ctl.Rows = 10
-        For i = 0 To rows.Length - 1
+        For i = 0 To statuses.Length - 1
             ctl.Cell(i + 1, 1).Text = "CR" & i
-            ctl.Cell(i + 1, 11).Text = rows(i)
+            ctl.Cell(i + 1, 11).Text = statuses(i)
         Next
         ' A row without a request number isn't counted.
         ctl.Cell(8, 11).Text = "Open"

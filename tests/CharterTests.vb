@@ -245,10 +245,9 @@ Public Class CharterTests
         ' Every right but the charter's fourth (ACL row 2, column 4).
         Dim acl = New String("1"c, 7) & "0" & New String("1"c, 52)
         Using server As New ServerStandIn("--user bob --password pw --role Writer --acl " & acl)
-            Dim msgs As List(Of String) = Nothing
             NewDataDir()
             Dim f = NewMainForm()
-            msgs = Saving(f, Sub()
+            Dim msgs = Saving(f, Sub()
                                  Logon(f, server, "bob")
                                  CreateProject(f, "PO3", #1/8/2024#, #6/28/2024#)
                              End Sub)

@@ -6,7 +6,7 @@ Imports jaltavan.rc
 Imports Xunit
 
 ''' <summary>
-''' Issue 15: the Communication Plan (004) and Team (011) panels as the main form hosts them.
+''' The Communication Plan (004) and Team (011) panels as the main form hosts them.
 ''' The main form is never shown (its Load holds the licence check), so its controls have no
 ''' window: a tree gets one through Live to raise its selection events, and buttons and tool
 ''' strips are clicked through their own OnClick and OnItemClicked.
@@ -300,11 +300,10 @@ Public Class CommPlanTeamTests
         AddStakeholder(cp, cp.tvcp.Nodes(0), "zed")
         AddMember(rc, rc.tvProjectTeam.Nodes(0), "zed")
 
-        For Each c In {New With {.Strip = cp.tsCP, .Item = CType(cp.tsRetrieve, ToolStripItem), .Name = "P1_cp.xml"},
-                       New With {.Strip = rc.tsRC, .Item = CType(rc.tsRetrieve, ToolStripItem), .Name = "P1_rc.xml"}}
-            Dim d = c
-            AnswerFileDialog(d.Name)
-            Assert.Empty(Messages(Sub() Tool(d.Strip, d.Item)))
+        For Each c In {New With {.Strip = cp.tsCP, .Item = cp.tsRetrieve, .Name = "P1_cp.xml"},
+                       New With {.Strip = rc.tsRC, .Item = rc.tsRetrieve, .Name = "P1_rc.xml"}}
+            AnswerFileDialog(c.Name)
+            Assert.Empty(Messages(Sub() Tool(c.Strip, c.Item)))
         Next
         Assert.Equal("Stakeholder List(ann)", Outline(cp.tvcp.Nodes))
         Assert.Equal("Project Team(bob)", Outline(rc.tvProjectTeam.Nodes))
@@ -315,8 +314,8 @@ Public Class CommPlanTeamTests
         Dim f = OfflineProject()
         Dim cp = CommPlan(f)
         Dim rc = Team(f)
-        For Each c In {New With {.Strip = cp.tsCP, .Item = CType(cp.tsPreview, ToolStripItem), .Tree = cp.tvcp},
-                       New With {.Strip = rc.tsRC, .Item = CType(rc.tsPreview, ToolStripItem), .Tree = rc.tvProjectTeam}}
+        For Each c In {New With {.Strip = cp.tsCP, .Item = cp.tsPreview, .Tree = cp.tvcp},
+                       New With {.Strip = rc.tsRC, .Item = rc.tsPreview, .Tree = rc.tvProjectTeam}}
             Dim pages() As Bitmap = Nothing, printed As Object = Nothing
             Assert.Empty(Messages(Sub() pages = PrintFormPages(Sub() Tool(c.Strip, c.Item), printed)))
             Assert.Same(c.Tree, printed)

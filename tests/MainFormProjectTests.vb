@@ -101,7 +101,7 @@ Public Class MainFormProjectTests
         Assert.False(Directory.Exists(Path.Combine(dataDir, "local", "P3")))
         Assert.Equal({R("ProjectIDExist")}, RefusedCreate(f, "P2", #1/1/2024#, #3/1/2024#))
         ' P1 stays open and is kept in its own folder, not in the taken one.
-        Assert.Equal(dataDir & "\local\P1", CObj(f.Uctlprojectcharter2).szDocPath)
+        Assert.Equal(dataDir & "\local\P1", f.Uctlprojectcharter2.szDocPath)
         Assert.Empty(Directory.GetFiles(dataDir & "\local\P2", "P1*"))
     End Sub
 
@@ -129,7 +129,7 @@ Public Class MainFormProjectTests
         Assert.True(Shown(f.Uctlprojectcharter2))
 
         OpenProject(f, "P2")
-        Assert.Equal(dataDir & "\local\P2", CObj(f.UctlProjectChart1).szDocPath)
+        Assert.Equal(dataDir & "\local\P2", f.UctlProjectChart1.szDocPath)
     End Sub
 
     <Fact>

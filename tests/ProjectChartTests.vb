@@ -359,7 +359,7 @@ Public Class ProjectChartTests
             Dim onServer As String = Path.Combine(server.DataDir, "projects", "P1", "P1_")
             Assert.Contains("[cost]500[/cost]", XDocument.Load(onServer & "chart.xml").Root.Attribute("Notes").Value)
             Assert.Contains("Defer", File.ReadAllText(onServer & "issue.xml"))
-            Assert.Null(XDocument.Load(Path.Combine(server.DataDir, "data.xml")).Descendants("lockTable").FirstOrDefault(Function(x) CStr(x.@table) = "issue"))
+            Assert.Null(XDocument.Load(Path.Combine(server.DataDir, "data.xml")).Descendants("lockTable").FirstOrDefault(Function(x) x.@table = "issue"))
 
             File.Delete(Path.Combine(c.szDocPath, "P1_issue.xml"))
             c.gridIssue.Cell(2, 14).Text = ""

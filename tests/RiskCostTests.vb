@@ -5,7 +5,7 @@ Imports jaltavan.ProjectRisk
 Imports Xunit
 
 ''' <summary>
-''' Issue 14: the risk register (003) with its contingency columns and totals, and the cost
+''' The risk register (003) with its contingency columns and totals, and the cost
 ''' workbook (007) with its subtotals, totals, risk contingency and variance; each saved offline
 ''' and online, retrieved, downloaded and previewed as the main form joins them.
 ''' </summary>
@@ -231,10 +231,10 @@ Public Class RiskCostTests
         EnterRisks(f.UCtlProjectRisk2)
         EnterCosts(f.Uctlprojectcost2)
         ClickToolbar(f, f.tsSaveAll)
-        Dim x As New XmlDocument
-        x.Load(Path.Combine(dir, "P1_summary.xml"))
-        Dim t As XmlElement = x.SelectSingleNode("/ProjectRoot/CostTable")
-        Assert.Equal({"7800", "3800", "10000", "50000"}, {"TotalProjectCost", "ActualCost", "MonthlyBudget", "BudgetAtCompletion"}.Select(Function(a) t.GetAttribute(a)))
+        Dim summary As New XmlDocument
+        summary.Load(Path.Combine(dir, "P1_summary.xml"))
+        Dim costTable As XmlElement = summary.SelectSingleNode("/ProjectRoot/CostTable")
+        Assert.Equal({"7800", "3800", "10000", "50000"}, {"TotalProjectCost", "ActualCost", "MonthlyBudget", "BudgetAtCompletion"}.Select(Function(a) costTable.GetAttribute(a)))
         ' Opened again, the grids come from the files and the risk contingency from P1_risk.xml.
         Dim f2 As jaltavan.frmMainForm = NewMainForm()
         OpenProject(f2, "P1")

@@ -3,7 +3,7 @@ Imports projectchart
 Imports Xunit
 
 ''' <summary>
-''' Issue 19: the summary panel (012) as the main form shows it: the counts it pulls from the other
+''' The summary panel (012) as the main form shows it: the counts it pulls from the other
 ''' panels, the plan's dates and the earned-value figures, on every visit; and its print preview.
 ''' </summary>
 Public Class SummaryTests

@@ -6,8 +6,8 @@ Imports jaltavan.wbs2
 Imports Xunit
 
 ''' <summary>
-''' Issue 17: the WBS panel (013) as the main form hosts it, its PERT entry and weights, and the
-''' PERT Gantt. The main form is never shown; a shape is clicked through the diagram's own
+''' The WBS panel (013) as the main form hosts it, its PERT entry and weights, and the
+''' PERT Gantt. Most tests leave the main form unshown; a shape is clicked through the diagram's own
 ''' OnMouseDown, and tool strips through the panels' own ItemClicked handlers.
 ''' </summary>
 Public Class WbsTests
@@ -243,7 +243,7 @@ Public Class WbsTests
         Dim chart = f.UctlProjectChart1
         Dim generate = Sub()
                            CallPrivate(f, "SelectedKnowledgeArea", "Chart", 0)
-                           Tool(chart.tsChart, chart.tsChart.Items(3))
+                           Tool(chart.tsChart, chart.tsGenerate)
                        End Sub
         generate()
         Assert.Equal({"Task 1", "Design", "Build"}, chart.Project1.Project.Tasks.Select(Function(t) t.Name))
