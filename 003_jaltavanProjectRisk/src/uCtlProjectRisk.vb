@@ -291,7 +291,7 @@ Public Class uCtlProjectRisk
                 .Cell(0, 5).WrapText = True
                 Dim intRow As Integer
 
-                For intRow = 2 To .Rows - 1
+                For intRow = cntHdrRows To .Rows - 1
                     .Cell(intRow, 1).Text = ""
                     .Cell(intRow, 2).Text = ""
                     .Cell(intRow, 3).Text = ""

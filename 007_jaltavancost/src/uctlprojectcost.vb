@@ -68,7 +68,7 @@ Public Class uctlprojectcost
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
         Dim bResult As Boolean
         Dim szFileName, szFileName2, szFileName3, szZipFile, szMpppErrMsg, szLockErrMsg As String
-        If ws.State = 2 Or ws.State = 3 Then
+        If ws.State = jaltavan.UploadFile.UploadState.Complete Or ws.State = jaltavan.UploadFile.UploadState.Failed Then
             ' The timer is stopped first, so a later tick cannot repeat the server-side steps.
             Timer1.Enabled = False
             szFileName = szProjectID & szExtension
@@ -100,7 +100,7 @@ Public Class uctlprojectcost
             ' release succeeds.
             bResult = LockRecord("cost", "0", szHttpPath, szProjectID, szLockErrMsg)
             If bResult = True Then
-                System.Windows.Forms.MessageBox.Show(IIf(ws.State = 2, "Success", "Failure"))
+                System.Windows.Forms.MessageBox.Show(IIf(ws.State = jaltavan.UploadFile.UploadState.Complete, "Success", "Failure"))
             End If
         End If
     End Sub
@@ -895,7 +895,7 @@ Public Class uctlprojectcost
     ''' </summary>
     Private Sub gridRunningCost_CellChange(ByVal Sender As Object, ByVal e As FlexCell.Grid.CellChangeEventArgs) Handles gridRunningCost.CellChange
         Try
-            If e.Row > 8 And e.Col > 1 Then
+            If e.Row > nPointer And e.Col > 1 Then
                 If e.Row >= nTop1 And e.Row < nIndex1 Then
                     gridRunningCost.Cell(nIndex1, e.Col).Refresh()
                     gridRunningCost.Cell(1, 2).Refresh()

@@ -407,7 +407,7 @@ Public Class uctlprojectwbsm
         Dim blretValue As Boolean
         Dim szFile As String
         Dim szRetMsg, szErr As String
-        If ws.State = 2 Or ws.State = 3 Then     'completed
+        If ws.State = jaltavan.UploadFile.UploadState.Complete Or ws.State = jaltavan.UploadFile.UploadState.Failed Then     'completed
             szRetMsg = ""
             Timer1.Enabled = False
             szFile = szProjectID & szExtension
@@ -423,7 +423,7 @@ Public Class uctlprojectwbsm
             ' unlock succeeds.
             blretValue = kpmslib.LockRecord("wbs", "0", szHttpPath, szProjectID, szErr)
             If blretValue = True Then
-                MessageBox.Show(IIf(ws.State = 2, "Success", "Failure"))
+                MessageBox.Show(IIf(ws.State = jaltavan.UploadFile.UploadState.Complete, "Success", "Failure"))
             End If
             Return
         End If

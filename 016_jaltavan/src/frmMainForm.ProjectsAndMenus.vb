@@ -361,7 +361,7 @@ Partial Public Class frmMainForm
     Protected Overrides Sub WndProc(ByRef m As System.Windows.Forms.Message)
         ' Intercepting here means the title-bar close button and Alt+F4 only minimize the window.
         ' ExitCheck, through the Exit menu item, is the path that ends the program.
-        If m.Msg() = &H10 Then        ' the WM_CLOSE message
+        If m.Msg = WM_CLOSE Then
             ' Deal with the WM_CLOSE message here.
             Me.WindowState = FormWindowState.Minimized
         Else

@@ -79,7 +79,7 @@ Partial Public Class Grid
         Dim needV, needH As Boolean
         For pass As Integer = 1 To 2
             Dim aw As Integer = w - If(needV, mV.Width, 0), ah As Integer = h - If(needH, mH.Height, 0)
-            needV = (mScrollBars And 2) <> 0 AndAlso Rows * mRowHeight > ah
+            needV = (mScrollBars And ScrollBarsEnum.Vertical) <> 0 AndAlso Rows * mRowHeight > ah
             needH = (mScrollBars And 1) <> 0 AndAlso totalW > aw
         Next
         Dim fit As Integer = ScrollRowsFit(h - If(needH, mH.Height, 0))
