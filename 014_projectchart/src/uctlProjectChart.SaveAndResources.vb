@@ -48,23 +48,23 @@ Partial Public Class uctlProjectChart
         Try
             Dim bIssue As Boolean
             Dim szError As String
-            Dim szChartPath As String
             Dim szIssuePath As String
+            Dim szChartPath As String
             Dim szZipFile As String
             Dim szFiles(1) As String
-            szChartPath = szDocPath.Trim + "\" + szProjectID + szExtension
-            szIssuePath = szDocPath.Trim + "\" + szProjectID + szExtension2
+            szIssuePath = szDocPath.Trim + "\" + szProjectID + szExtension
+            szChartPath = szDocPath.Trim + "\" + szProjectID + szExtension2
             szZipFile = szProjectID + "_chart.zip"
-            szFiles(0) = szChartPath
-            szFiles(1) = szIssuePath
+            szFiles(0) = szIssuePath
+            szFiles(1) = szChartPath
 
             ' Offline mode writes both files and refreshes the summary; any other mode value takes
             ' the upload path.
             If szCurrentMode = "Offline" Then
-                ' The issue grid is exported to szChartPath and the project to szIssuePath. Online
+                ' The issue grid is exported to szIssuePath and the project to szChartPath. Online
                 ' mode uses the same pairing, and szFiles is built from these paths, so the zip
                 ' contents depend on it.
-                bIssue = Me.gridIssue.ExportToXML(szChartPath)
+                bIssue = Me.gridIssue.ExportToXML(szIssuePath)
                 If bIssue = False Then
                     MessageBox.Show(res.GetString("IssueFileNotExist", culture1))
                 End If
@@ -72,7 +72,7 @@ Partial Public Class uctlProjectChart
                 ' Fixed costs are written into the project before Save, so the saved file contains
                 ' them.
                 WriteFixedCost(Project1.Project)
-                bIssue = Project1.Save(szIssuePath)
+                bIssue = Project1.Save(szChartPath)
                 If bIssue = False Then
                     MessageBox.Show(res.GetString("ChartFileNotExist", culture1))
                 End If
@@ -126,13 +126,13 @@ Partial Public Class uctlProjectChart
                     xmldoc.Save(szSummaryFile)
                 End If
             Else
-                ' An existing local chart file selects the full save: both files are written,
+                ' An existing local issue file selects the full save: both files are written,
                 ' zipped and uploaded. Otherwise only the issue export is uploaded, and only with
                 ' the matching access right.
-                If System.IO.File.Exists(szChartPath) = True Then
-                    bIssue = gridIssue.ExportToXML(szChartPath)
+                If System.IO.File.Exists(szIssuePath) = True Then
+                    bIssue = gridIssue.ExportToXML(szIssuePath)
                     WriteFixedCost(Project1.Project)
-                    bIssue = Project1.Save(szIssuePath)
+                    bIssue = Project1.Save(szChartPath)
                     Try
                         Dim CompressionHelper As CompressionHelper
                         Dim zipFileArray() As Byte
@@ -156,7 +156,7 @@ Partial Public Class uctlProjectChart
                             Exit Function
                         End If
 
-                        bIssue = UploadDataFile(szHttpPath, szProjectID, szChartPath, szError)
+                        bIssue = UploadDataFile(szHttpPath, szProjectID, szIssuePath, szError)
 
                         ws = New BufferedUpload
                         ws.ServiceURL = szHttpPath + "UploadFile.asmx"
@@ -175,12 +175,12 @@ Partial Public Class uctlProjectChart
                         ' Element 3 of szAccessRights gates this save. A shorter array throws
                         ' here, and the Catch below logs it.
                         If szAccessRights(3) = "1" Then
-                            bIssue = gridIssue.ExportToXML(szChartPath)
-                            bIssue = UploadDataFile(szHttpPath, szProjectID, szChartPath, szError)
+                            bIssue = gridIssue.ExportToXML(szIssuePath)
+                            bIssue = UploadDataFile(szHttpPath, szProjectID, szIssuePath, szError)
                             ws = New BufferedUpload
                             ws.ServiceURL = szHttpPath + "UploadFile.asmx"
                             ws.ChunkSize = 64000
-                            ws.BeginUploadChunks(szChartPath)
+                            ws.BeginUploadChunks(szIssuePath)
                             Cursor.Current = Cursors.WaitCursor
                             Timer1.Enabled = True
                         Else
