@@ -63,16 +63,16 @@ Public Class uctlprojectcontrol
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
         Dim status As Boolean
         Dim sz As String
-        Dim save_ctl_filename As String
+        Dim szMsg As String
         Dim szerrBuff As String
         If (ws.State = UploadState.Complete) Or (ws.State = UploadState.Failed) Then
             Timer1.Enabled = False
             sz = szProjectID & szExtension
             Try
-                ' Mode 2 runs after either upload outcome. On False, save_ctl_filename holds the
+                ' Mode 2 runs after either upload outcome. On False, szMsg holds the
                 ' text shown to the user.
-                If CopyFileToFolder(szHttpPath, 2, sz, save_ctl_filename) = False Then
-                    MessageBox.Show(save_ctl_filename)
+                If CopyFileToFolder(szHttpPath, 2, sz, szMsg) = False Then
+                    MessageBox.Show(szMsg)
                 End If
             Catch ex As Exception
                 SendPCInfo(bConnected, ex.ToString)

@@ -299,7 +299,7 @@ Public Class ctlprojectcp
         If ws.State = UploadState.Complete Or ws.State = UploadState.Error Then
             Timer1.Enabled = False
             Dim szFile As String = szProjectID & szExtension
-            Dim res As Object
+            Dim blUnlocked As Object
             Dim szMsg As String
             Dim szLockMsg As String
             Try
@@ -312,8 +312,8 @@ Public Class ctlprojectcp
             Cursor.Current = Cursors.Default
             ' The "0" call here pairs with the "1" call that SaveData makes before uploading an
             ' existing file. The result message appears only when this call returns true.
-            res = LockRecord("cp", "0", szHttpPath, szProjectID, szLockMsg)
-            If res Then
+            blUnlocked = LockRecord("cp", "0", szHttpPath, szProjectID, szLockMsg)
+            If blUnlocked Then
                 MessageBox.Show(IIf(ws.State = UploadState.Complete, "Success", "Failure"))
             End If
         End If

@@ -1131,7 +1131,7 @@ Public Class uctlprojectcost
     ''' is Download.
     ''' </summary>
     Private Sub tsCost_ItemClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs) Handles tsCost.ItemClicked
-        Dim filename As Integer
+        Dim nIndex As Integer
         Dim sFilename(2) As String
         Dim szFileName, szFileName2, szFileName3, szZipFile As String
         szFileName = szDocPath.Trim & "\" & szProjectID & szExtension
@@ -1141,9 +1141,9 @@ Public Class uctlprojectcost
         sFilename(1) = szFileName2
         sFilename(2) = szFileName3
         szZipFile = szProjectID & "_cost.zip"
-        filename = tsCost.Items.IndexOf(e.ClickedItem)
+        nIndex = tsCost.Items.IndexOf(e.ClickedItem)
 
-        Select Case filename
+        Select Case nIndex
             Case 0
                 'Preview/Print
                 Select Case JaltavanTabControl1.SelectedIndex

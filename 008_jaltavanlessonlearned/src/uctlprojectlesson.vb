@@ -428,16 +428,16 @@ Public Class uctlprojectlesson
     End Sub
 
     Private Sub tsLesson_ItemClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs) Handles tsLesson.ItemClicked
-        Dim szCharterFile As String
+        Dim szLessonFile As String
         Dim index As Integer
 
         Dim szFilename As String
         Dim szFilelist(1) As String
         Dim szZipFile As String
 
-        szCharterFile = szDocPath.Trim & "\" & szProjectID & szExtension
+        szLessonFile = szDocPath.Trim & "\" & szProjectID & szExtension
         szFilename = szDocPath.Trim & "\" & szProjectID & szExtension2
-        szFilelist(0) = szCharterFile
+        szFilelist(0) = szLessonFile
         szFilelist(1) = szFilename
 
         szZipFile = szProjectID & "_Lesson.zip"
@@ -467,9 +467,9 @@ Public Class uctlprojectlesson
                 OpenFileDialog1.Filter = "(*_lesson.xml)|*_lesson.xml"
                 OpenFileDialog1.InitialDirectory = szDocPath
                 If OpenFileDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
-                    szCharterFile = OpenFileDialog1.FileName
-                    If File.Exists(szCharterFile) Then
-                        gridLesson.LoadFromXML(szCharterFile)
+                    szLessonFile = OpenFileDialog1.FileName
+                    If File.Exists(szLessonFile) Then
+                        gridLesson.LoadFromXML(szLessonFile)
                         LoadLesson(szFilename)
                     Else
                         MessageBox.Show(res.GetString("CharterFileNotExist", culture1))
@@ -487,7 +487,7 @@ Public Class uctlprojectlesson
                         MessageBox.Show(szNewFilePath)
                     End If
                     szDstFilename = szHttpPath & "Uploads/" & szNewFilePath
-                    myWebClient.DownloadFile(szDstFilename, szCharterFile)
+                    myWebClient.DownloadFile(szDstFilename, szLessonFile)
                     kpmslib.CopyFileToFolder(szHttpPath, 5, szNewFilePath, szNewFilePath)
 
                     If Not kpmslib.CopyFileToFolder(szHttpPath, 4, szProjectID & szExtension2, szNewFilePath) Then
@@ -501,8 +501,8 @@ Public Class uctlprojectlesson
                 End Try
                 ' Runs even when the download threw. In that case any earlier local copy is what
                 ' gets loaded.
-                If File.Exists(szCharterFile) Then
-                    gridLesson.LoadFromXML(szCharterFile)
+                If File.Exists(szLessonFile) Then
+                    gridLesson.LoadFromXML(szLessonFile)
                     LoadLesson(szFilename)
                 Else
                     MessageBox.Show(res.GetString("CharterFileNotExist", culture1))
@@ -519,28 +519,28 @@ Public Class uctlprojectlesson
     ''' returns before the server has the data.
     ''' </summary>
     Public Function SaveData() As Object
-        Dim szCharterFile As String
+        Dim szLessonFile As String
         Dim szFilename As String
         Dim szFilelist(1) As String
         Dim szZipFile As String
         Dim bRet As Boolean
         Dim szErrMsg As String = Nothing
 
-        szCharterFile = szDocPath.Trim & "\" & szProjectID & szExtension
+        szLessonFile = szDocPath.Trim & "\" & szProjectID & szExtension
         szFilename = szDocPath.Trim & "\" & szProjectID & szExtension2
-        szFilelist(0) = szCharterFile
+        szFilelist(0) = szLessonFile
         szFilelist(1) = szFilename
         szZipFile = szProjectID & "_Lesson.zip"
         Try
             If szCurrentMode = "Offline" Then
                 ' bRet is reassigned later by LockRecord and UploadDataFile. So the check at the
                 ' end of SaveData reports the last of these calls, not the export.
-                bRet = gridLesson.ExportToXML(szCharterFile)
+                bRet = gridLesson.ExportToXML(szLessonFile)
                 WriteLesson(szFilename)
 
             Else
-                If File.Exists(szCharterFile) Then
-                    bRet = gridLesson.ExportToXML(szCharterFile)
+                If File.Exists(szLessonFile) Then
+                    bRet = gridLesson.ExportToXML(szLessonFile)
                     WriteLesson(szFilename)
                     Try
                         Dim uzip As New CompressionHelper
@@ -567,7 +567,7 @@ Public Class uctlprojectlesson
                         End If
 
                         ' The grid file is sent on its own here, as well as inside the zip.
-                        bRet = kpmslib.UploadDataFile(szHttpPath, szProjectID, szCharterFile, szErrMsg)
+                        bRet = kpmslib.UploadDataFile(szHttpPath, szProjectID, szLessonFile, szErrMsg)
                         ws = New BufferedUpload
                         ws.ServiceURL = szHttpPath & "UploadFile.asmx"
                         ws.ChunkSize = 64000
@@ -584,7 +584,7 @@ Public Class uctlprojectlesson
                     Try
                         ' Access right index 3 governs saving when no local grid file exists yet.
                         If szAccessRights(3) = "1" Then
-                            bRet = gridLesson.ExportToXML(szCharterFile)
+                            bRet = gridLesson.ExportToXML(szLessonFile)
                             WriteLesson(szFilename)
                             Try
                                 Dim uzip As New CompressionHelper
@@ -597,7 +597,7 @@ Public Class uctlprojectlesson
                                 kpmslib.SendPCInfo(bConnected, ex.ToString)
                             End Try
 
-                            bRet = kpmslib.UploadDataFile(szHttpPath, szProjectID, szCharterFile, szErrMsg)
+                            bRet = kpmslib.UploadDataFile(szHttpPath, szProjectID, szLessonFile, szErrMsg)
                             ws = New BufferedUpload
                             ws.ServiceURL = szHttpPath & "UploadFile.asmx"
                             ws.ChunkSize = 64000

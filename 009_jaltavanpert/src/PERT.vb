@@ -208,7 +208,7 @@ Public Class PERT
             nCountY = 0
             bMerge = False
             bFirst = False
-            ' CalculateCriticalPath replaces this through its ByRef parameter before it is read.
+            ' FindStartAndFinishTasks replaces this through its ByRef parameter before it is read.
             StartDate = Now()
             nMergeX = 0
             ' An upper bound of Tasks.Count gives one more slot than there are tasks. The extra
@@ -220,7 +220,7 @@ Public Class PERT
                 ' cleared, so the canvas is empty.
                 Exit Sub
             End If
-            CalculateCriticalPath(nStart, nFinish, StartDate)
+            FindStartAndFinishTasks(nStart, nFinish, StartDate)
             m_CurrentForeColor = Color.Black
             ' This first pass gives each task a grid column and row. Task 0 sits at column 0, row
             ' 0. Child tasks step one column right, and a later summary child opens a new row at
@@ -450,7 +450,7 @@ Public Class PERT
         GenPERT2()
     End Sub
 
-    Private Sub CalculateCriticalPath(ByRef nStart As Integer, ByRef nFinish As Integer, ByRef dStart As DateTime)
+    Private Sub FindStartAndFinishTasks(ByRef nStart As Integer, ByRef nFinish As Integer, ByRef dStart As DateTime)
         Dim nCount As Integer = 0
         dStart = Project1.Tasks.Item(0).Start
         For nCount = 0 To Project1.Tasks.Count - 1

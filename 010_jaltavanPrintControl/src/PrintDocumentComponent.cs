@@ -421,7 +421,7 @@ namespace jaltavan.PrintControl
                     }
 
                     int maxRight = 0;
-                    int nodeCount = 0;
+                    int totalHeight = 0;
                     // Only nodes whose parent is expanded count, so the height reflects what is
                     // currently shown; collapsed children are excluded.
                     _nodes = new List<TreeNode>();
@@ -440,9 +440,9 @@ namespace jaltavan.PrintControl
 
                     // Height assumes every visible node takes exactly ItemHeight; the 30 added on
                     // each side is a margin.
-                    nodeCount = _nodes.Count * element.ItemHeight;
+                    totalHeight = _nodes.Count * element.ItemHeight;
 
-                    return new Size(maxRight + 30, nodeCount + 30);
+                    return new Size(maxRight + 30, totalHeight + 30);
                 }
                 return _defaultSize;
             }
@@ -458,7 +458,7 @@ namespace jaltavan.PrintControl
                         // the list.
                         element.Items[0].EnsureVisible();
                         int maxRight = element.Items[0].Bounds.Width;
-                        int nodeCount = element.Items[element.Items.Count - 1].Bounds.Bottom;
+                        int maxBottom = element.Items[element.Items.Count - 1].Bounds.Bottom;
 
                         foreach (ListViewItem item in element.Items)
                         {
@@ -467,13 +467,13 @@ namespace jaltavan.PrintControl
                                 maxRight = item.Bounds.Right;
                             }
 
-                            if (nodeCount < item.Bounds.Bottom)
+                            if (maxBottom < item.Bounds.Bottom)
                             {
-                                nodeCount = item.Bounds.Bottom;
+                                maxBottom = item.Bounds.Bottom;
                             }
                         }
 
-                        return new Size(maxRight + 30, nodeCount + 30);
+                        return new Size(maxRight + 30, maxBottom + 30);
                     }
                     else
                     {

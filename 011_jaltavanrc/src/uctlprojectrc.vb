@@ -493,15 +493,15 @@ Partial Public Class uctlprojectrc
             Case 0
                 Dim bmImage As New Bitmap(tvProjectTeam.Width, tvProjectTeam.Height, System.Drawing.Imaging.PixelFormat.Format24bppRgb)
 
-                Dim pdf As New jaltavan.PrintControl.PrintDocumentForm(tvProjectTeam)
-                pdf.DrawToBitmap(bmImage, New Rectangle(0, 0, tvProjectTeam.Width, tvProjectTeam.Height))
+                Dim frmPreview As New jaltavan.PrintControl.PrintDocumentForm(tvProjectTeam)
+                frmPreview.DrawToBitmap(bmImage, New Rectangle(0, 0, tvProjectTeam.Width, tvProjectTeam.Height))
                 Me.Cursor = System.Windows.Forms.Cursors.Default
                 '----------------------------------------------------------------------
                 'Reactivate the form.
                 '----------------------------------------------------------------------
-                pdf.ShowDialog()
-                pdf.Activate()
-                pdf.BringToFront()
+                frmPreview.ShowDialog()
+                frmPreview.Activate()
+                frmPreview.BringToFront()
                 bmImage.Dispose()
             Case 1
                 OpenFileDialog1.Filter = "(*_rc.xml)|*_rc.xml"
@@ -668,9 +668,9 @@ Partial Public Class uctlprojectrc
         nSize = i
     End Sub
 
-    Private Sub PrintRecursive(ByRef n As TreeNode, ByRef szTmp() As String, ByRef nSize As Integer, ByVal bChecked As Boolean)
+    Private Sub PrintRecursive(ByRef n As TreeNode, ByRef szTmp() As String, ByRef nSize As Integer, ByVal bFill As Boolean)
         ' Print the node.
-        If bChecked Then
+        If bFill Then
             szTmp(nSize) = n.Text
         Else
             ' The counting pass adds 2 per node (here and below), so 3 nodes size the array to
@@ -683,15 +683,15 @@ Partial Public Class uctlprojectrc
         ' Print each node recursively.
         Dim tn As TreeNode
         For Each tn In n.Nodes
-            PrintRecursive(tn, szTmp, nSize, bChecked)
+            PrintRecursive(tn, szTmp, nSize, bFill)
         Next
     End Sub
 
-    Private Sub CallRecursive(ByRef aTreeView As TreeView, ByRef szTmp() As String, ByRef nSize As Integer, ByVal bChecked As Boolean)
+    Private Sub CallRecursive(ByRef aTreeView As TreeView, ByRef szTmp() As String, ByRef nSize As Integer, ByVal bFill As Boolean)
         ' Print each node recursively.
         Dim n As TreeNode
         For Each n In aTreeView.Nodes
-            PrintRecursive(n, szTmp, nSize, bChecked)
+            PrintRecursive(n, szTmp, nSize, bFill)
         Next
     End Sub
 End Class

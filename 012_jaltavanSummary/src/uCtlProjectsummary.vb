@@ -95,17 +95,17 @@ Public Class uCtlProjectsummary
             ' Budget 1000 with 10 of 30 days gone gives a planned value of 333, not 333.33. The
             ' CPI, EAC, ETC and VAC expressions use "/" and are formatted directly, so they keep
             ' their fractions.
-            Dim expectedFinish, ActualStart As Date, lngPlannedWorkDays, lngOriginalWorkDays, lngBudgetCost, lngActualCost, lngEarnedValue, lngPlannedValue As Long
+            Dim expectedFinish, expectedStart As Date, lngPlannedWorkDays, lngOriginalWorkDays, lngBudgetCost, lngActualCost, lngEarnedValue, lngPlannedValue As Long
             If szStart <> "" Then
                 ' A trailing "?" is removed before parsing. A Nothing or empty date falls back to
                 ' Now.
                 If szStart.Substring(szStart.Length() - 1, 1) <> "?" Then
-                    ActualStart = Convert.ToDateTime(szStart)
+                    expectedStart = Convert.ToDateTime(szStart)
                 Else
-                    ActualStart = Convert.ToDateTime(szStart.Substring(0, szStart.Length - 1))
+                    expectedStart = Convert.ToDateTime(szStart.Substring(0, szStart.Length - 1))
                 End If
             Else
-                ActualStart = Now
+                expectedStart = Now
             End If
             If szFinish <> "" Then
                 If szFinish.Substring(szFinish.Length() - 1, 1) <> "?" Then
@@ -118,10 +118,10 @@ Public Class uCtlProjectsummary
             End If
             ' If the finish is on or before the start, the count is zero or negative. The planned
             ' value then stays 0 and SPI shows NIL.
-            lngOriginalWorkDays = DateDiff(DateInterval.Day, ActualStart, expectedFinish)
+            lngOriginalWorkDays = DateDiff(DateInterval.Day, expectedStart, expectedFinish)
             ' Elapsed days keep growing after the planned finish, so the planned value can exceed
             ' the budget. If the start is in the future, the count is negative.
-            lngPlannedWorkDays = DateDiff(DateInterval.Day, ActualStart, Date.Now)
+            lngPlannedWorkDays = DateDiff(DateInterval.Day, expectedStart, Date.Now)
 
             txtPercentageofCompletion.Text = szPercentage
             If txtPercentageofCompletion.Text <> "" Then

@@ -110,7 +110,7 @@ Public Class frmPERTChart
             Dim Task1() As Task
             Dim Resource1 As Resource
             Dim szNewResource As String
-            Dim bNew As Boolean
+            Dim bFound As Boolean
 
             xmlDoc1 = XmlHelper.CreateXmlDocument
             ReDim szProjectInfo(1)
@@ -195,20 +195,20 @@ Public Class frmPERTChart
                     nDot = 1
                     nCount = 0
                     ' Splits "A,B,C" on commas without trimming, so "A, B" yields " B".
-                    ' Resources are shared by name across the project. When bNew is True, j
+                    ' Resources are shared by name across the project. When bFound is True, j
                     ' still holds the index of the match.
                     Do While (nDot > 0)
                         nDot = Str2.IndexOf(",")
                         If nDot > 0 Then
                             szNewResource = Str2.Substring(0, nDot)
-                            bNew = False
+                            bFound = False
                             For j = 0 To PV1.Resources.Count - 1
                                 If PV1.Resources(j).Name = szNewResource Then
-                                    bNew = True
+                                    bFound = True
                                     Exit For
                                 End If
                             Next
-                            If bNew Then
+                            If bFound Then
                                 Task1(i - 1).Assignments.Add(New Assignment(PV1.Resources(j)))
                             Else
 
@@ -225,14 +225,14 @@ Public Class frmPERTChart
                                 Exit Do
                             End If
                             szNewResource = Str2.Substring(0, Str2.Length)
-                            bNew = False
+                            bFound = False
                             For j = 0 To PV1.Resources.Count - 1
                                 If PV1.Resources(j).Name = szNewResource Then
-                                    bNew = True
+                                    bFound = True
                                     Exit For
                                 End If
                             Next
-                            If bNew Then
+                            If bFound Then
                                 Task1(i - 1).Assignments.Add(New Assignment(PV1.Resources(j)))
                             Else
                                 Resource1 = New Resource(szNewResource)

@@ -205,7 +205,7 @@ Public Class uctlprojectwbsm
     ''' used. Otherwise the size is only applied when the container is at least 315 wide, so the
     ''' distance never goes negative.
     ''' </summary>
-    Private Sub uctlprojectteam_SizeChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.SizeChanged
+    Private Sub uctlprojectwbsm_SizeChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.SizeChanged
         If Me.Width = Screen.PrimaryScreen.Bounds.Width Then
             SplitContainer1.SplitterDistance = Screen.PrimaryScreen.Bounds.Width - 315
         ElseIf SplitContainer1.Width >= 315 Then
@@ -800,28 +800,28 @@ Public Class uctlprojectwbsm
     ''' uploading.
     ''' </summary>
     Public Function SaveData()
-        Dim nRetValue As Boolean
+        Dim blRetValue As Boolean
         Dim szFile As String = szDocPath.Trim & "\" & szProjectID & szExtension
         Dim szMsg, szWSMsg As String
         Try
             If szCurrentMode = "Offline" Then
                 CheckNode()
                 wbscontrol.SaveGraphAs(szFile)
-                nRetValue = True
+                blRetValue = True
             Else
                 'if file exists then save it first
                 If IO.File.Exists(szFile) Then
                     CheckNode()
                     wbscontrol.SaveGraphAs(szFile)
-                    nRetValue = True
+                    blRetValue = True
                     Try
-                        nRetValue = kpmslib.LockRecord("wbs", "1", szHttpPath, szProjectID, szMsg)
-                        If nRetValue = False And szMsg = "Lock" Then
+                        blRetValue = kpmslib.LockRecord("wbs", "1", szHttpPath, szProjectID, szMsg)
+                        If blRetValue = False And szMsg = "Lock" Then
                             'record is being used by someone else
                             MessageBox.Show(res.GetString("WBSRecordLock", culture1))
                             Exit Function
                         End If
-                        nRetValue = kpmslib.UploadDataFile(szHttpPath, szProjectID, szFile, szMsg)
+                        blRetValue = kpmslib.UploadDataFile(szHttpPath, szProjectID, szFile, szMsg)
                         ws = New jaltavan.UploadFile.BufferedUpload
                         ws.ServiceURL = szHttpPath & "UploadFile.asmx"            'need to connect to enterprise website to use
                         ws.ChunkSize = 64000
@@ -838,7 +838,7 @@ Public Class uctlprojectwbsm
                             'if not yet exists, create a new file to save
                             CheckNode()
                             wbscontrol.SaveGraphAs(szFile)
-                            nRetValue = kpmslib.UploadDataFile(szHttpPath, szProjectID, szFile, szWSMsg)
+                            blRetValue = kpmslib.UploadDataFile(szHttpPath, szProjectID, szFile, szWSMsg)
                             ws = New jaltavan.UploadFile.BufferedUpload
                             ws.ServiceURL = szHttpPath & "UploadFile.asmx"            'need to connect to enterprise website to use
                             ws.ChunkSize = 64000
@@ -855,9 +855,9 @@ Public Class uctlprojectwbsm
                     End Try
                 End If
             End If
-            ' nRetValue here reflects only the save, lock or UploadDataFile step. The outcome of
+            ' blRetValue here reflects only the save, lock or UploadDataFile step. The outcome of
             ' the chunked upload is shown later by Timer1.
-            If nRetValue = False Then   'save failed
+            If blRetValue = False Then   'save failed
                 MessageBox.Show(res.GetString("UnableSaveWBS", culture1))
             End If
         Catch

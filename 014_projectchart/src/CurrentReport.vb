@@ -284,7 +284,7 @@ Public Class CurrentReport
     ''' sets for szReportType. Type "R" has no layout case, so it fills the grid at its current
     ''' size.
     ''' </summary>
-    Private Sub CurrentResourcesReport_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub CurrentReport_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         initReport()
 
@@ -423,19 +423,19 @@ Public Class CurrentReport
         Dim szProjectManager() As String
         Dim szStatus() As String
         Dim nBudget, nScheduled As Long
-        Dim sczzFilePath As String
+        Dim szFilePath As String
 
         With gdCurrentReport
             For nRow = 0 To nReport - 1
 
                 If szMode = "Online" Then
-                    sczzFilePath = szProjectPath + "\remote\" + szReport(nRow) + "\" + szReport(nRow) + "_summary.xml"
+                    szFilePath = szProjectPath + "\remote\" + szReport(nRow) + "\" + szReport(nRow) + "_summary.xml"
                 Else
-                    sczzFilePath = szProjectPath + "\local\" + szReport(nRow) + "\" + szReport(nRow) + "_summary.xml"
+                    szFilePath = szProjectPath + "\local\" + szReport(nRow) + "\" + szReport(nRow) + "_summary.xml"
                 End If
 
-                If System.IO.File.Exists(sczzFilePath) Then
-                    xmlDoc.Load(sczzFilePath)
+                If System.IO.File.Exists(szFilePath) Then
+                    xmlDoc.Load(szFilePath)
 
                     xmlNodelist = xmlDoc.SelectNodes("/ProjectRoot/ProjectTable")
                     If xmlNodelist.Count > 0 Then
@@ -1381,11 +1381,11 @@ Public Class CurrentReport
     Private Sub LoadWorkTime(ByRef tmpProject As Project, ByRef tmpTask As Task)
         Dim xmlDoc, doc As XmlDocument
         Dim nodes As XmlNodeList
-        Dim szCost, szWorkDate, szOwner, szName As String()
+        Dim szOverTime, szWorkDate, szWbsCode, szName As String()
 
         Dim workDate As DateSchedule
         Dim nCol As Integer
-        Dim key As Object
+        Dim dOverTime As Object
 
 
         Try
@@ -1401,12 +1401,12 @@ Public Class CurrentReport
             nodes = doc.SelectNodes("/OtherCost/WorkTime")
             If nodes.Count > 0 Then
                 szName = XmlHelper.GetAttributeArray(nodes, "TaskName")
-                szOwner = XmlHelper.GetAttributeArray(nodes, "WbsCode")
+                szWbsCode = XmlHelper.GetAttributeArray(nodes, "WbsCode")
                 szWorkDate = XmlHelper.GetAttributeArray(nodes, "WorkDate")
-                szCost = XmlHelper.GetAttributeArray(nodes, "OverTime")
+                szOverTime = XmlHelper.GetAttributeArray(nodes, "OverTime")
 
                 For nCol = 0 To nodes.Count - 1
-                    If szOwner(nCol) = tmpTask.WbsCode Then
+                    If szWbsCode(nCol) = tmpTask.WbsCode Then
                         For Each workDate In tmpTask.WorkTime
                             ' The comparison is on text, so WorkDate must match Date.ToString in
                             ' the current culture exactly, including its time part.
@@ -1415,7 +1415,7 @@ Public Class CurrentReport
                                 ' OverTime must parse as a number. A blank or bad value throws,
                                 ' which is reported below, and no more intervals are added for
                                 ' this task.
-                                key = Convert.ToDouble(szCost(nCol))
+                                dOverTime = Convert.ToDouble(szOverTime(nCol))
                                 Select Case workDate.TimeIntervalCollection.Count
                                     Case 1
                                         ' A day with one interval gets a zero-length second
@@ -1424,14 +1424,14 @@ Public Class CurrentReport
                                         ' and AssignmentReport charges index 2 at the overtime
                                         ' rate.
                                         workDate.TimeIntervalCollection.Add(New TimeInterval(13, 0))
-                                        workDate.TimeIntervalCollection.Add(New TimeInterval(18, key))
+                                        workDate.TimeIntervalCollection.Add(New TimeInterval(18, dOverTime))
                                     Case 2
-                                        workDate.TimeIntervalCollection.Add(New TimeInterval(18, key))
+                                        workDate.TimeIntervalCollection.Add(New TimeInterval(18, dOverTime))
                                     ' A day that already has three intervals only has its overtime
                                     ' length replaced. Running this again for the same task, as
                                     ' Generate does, therefore leaves the interval count at three.
                                     Case 3
-                                        workDate.TimeIntervalCollection((2)).Duration = key
+                                        workDate.TimeIntervalCollection((2)).Duration = dOverTime
                                 End Select
                             End If
                         Next

@@ -71,7 +71,7 @@ Partial Public Class uctlProjectChart
     ''' <summary>
     ''' Handles gridIssue.CellChange: column 1 holds the level and column 2 the description.
     ''' </summary>
-    Private Sub gridWBS_CellChange(ByVal Sender As Object, ByVal e As FlexCell.Grid.CellChangeEventArgs) Handles gridIssue.CellChange
+    Private Sub gridIssue_CellChange(ByVal Sender As Object, ByVal e As FlexCell.Grid.CellChangeEventArgs) Handles gridIssue.CellChange
 
         Dim i As Integer
         Dim Space As String

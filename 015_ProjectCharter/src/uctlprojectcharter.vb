@@ -252,15 +252,15 @@ Public Class uctlprojectcharter
         Dim blResult As Boolean
         Dim szOutput As String
         Dim szError1 As String
-        Dim hshFiles(1) As String
+        Dim szFiles(1) As String
         Dim szFileName As String
         Dim szFileName1 As String
         Dim szFileName2 As String
         szFileName1 = szDocPath.Trim() & "\" & szProjectID + szExtension
         szFileName2 = szDocPath.Trim() & "\" & szProjectID + szExtension2
         ' The zip holds the grid file first and the text file second.
-        hshFiles(0) = szFileName1
-        hshFiles(1) = szFileName2
+        szFiles(0) = szFileName1
+        szFiles(1) = szFileName2
         szFileName = szDocPath.Trim() & "\" & szProjectID & "_charter.zip"
         Try
             If szCurrentMode = "Offline" Then
@@ -274,7 +274,7 @@ Public Class uctlprojectcharter
                     Try
                         Dim cmpHelper As New CompressionHelper()
                         Dim arrBits As Byte()
-                        arrBits = cmpHelper.CompressFiles(hshFiles)
+                        arrBits = cmpHelper.CompressFiles(szFiles)
                         Dim fs As New FileStream(szFileName, FileMode.Create)
                         fs.Write(arrBits, 0, arrBits.Length)
                         fs.Close()
@@ -311,7 +311,7 @@ Public Class uctlprojectcharter
                             Try
                                 Dim cmpHelper As New CompressionHelper()
                                 Dim arrBits As Byte()
-                                arrBits = cmpHelper.CompressFiles(hshFiles)
+                                arrBits = cmpHelper.CompressFiles(szFiles)
                                 Dim fs As New FileStream(szFileName, FileMode.Create)
                                 fs.Write(arrBits, 0, arrBits.Length)
                                 fs.Close()
@@ -354,13 +354,13 @@ Public Class uctlprojectcharter
 
     Private Sub tsCharter_ItemClicked_1(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs) Handles tsCharter.ItemClicked
         Dim nIndex As Integer
-        Dim hshFiles(1) As String
+        Dim szFiles(1) As String
         Dim szFileName1 As String
         Dim szFileName2 As String
         szFileName1 = szDocPath.Trim() & "\" & szProjectID + szExtension
         szFileName2 = szDocPath.Trim() & "\" & szProjectID + szExtension2
-        hshFiles(0) = szFileName1
-        hshFiles(1) = szFileName2
+        szFiles(0) = szFileName1
+        szFiles(1) = szFileName2
         Dim szFileName As String
         szFileName = szProjectID & "_charter.zip"
         ' Actions are chosen by position in tsCharter. Reordering its items changes which button

@@ -296,8 +296,8 @@ Public Class CurrentResourcesReport
     ''' </summary>
     Private Sub GetStatusReport()
         Dim xmlDoc As XmlDocument = XmlHelper.CreateXmlDocument
-        Dim dtBCWS As Date
-        Dim dtBCWP As Date
+        Dim dtExpectedStart As Date
+        Dim dtExpectedCompletion As Date
         Dim nDayDiff As Long
         Dim nTimeGap As Long
         Dim ndx As Integer
@@ -307,21 +307,21 @@ Public Class CurrentResourcesReport
         Dim szPercentCompleted, szEstimatedDelay, szStatus, szActualStartDate, szFinishDate, szRemainingWork As String()
 
         For ndx = 0 To nReport - 1
-            Dim szChartPath As String
+            Dim szSummaryPath As String
 
             ' Path layout is <DataPath>\remote or \local\<name>\<name>_summary.xml, depending
             ' on App.gtxt_CurrentMode.
             If App.gtxt_CurrentMode = "Online" Then
-                szChartPath = szDataPath + "\remote\" + szReport(ndx) + "\" + szReport(ndx) + "_summary.xml"
+                szSummaryPath = szDataPath + "\remote\" + szReport(ndx) + "\" + szReport(ndx) + "_summary.xml"
             Else
-                szChartPath = szDataPath + "\local\" + szReport(ndx) + "\" + szReport(ndx) + "_summary.xml"
+                szSummaryPath = szDataPath + "\local\" + szReport(ndx) + "\" + szReport(ndx) + "_summary.xml"
             End If
 
-            If IO.File.Exists(szChartPath) Then
+            If IO.File.Exists(szSummaryPath) Then
 
                 ' The same XmlDocument is reused for every project, and Load replaces its previous
                 ' content.
-                xmlDoc.Load(szChartPath)
+                xmlDoc.Load(szSummaryPath)
                 coNodes = xmlDoc.SelectNodes("/ProjectRoot/ProjectTable")
 
                 If coNodes.Count > 0 Then
@@ -339,15 +339,15 @@ Public Class CurrentResourcesReport
                     gdCurrentReport.Cell(ndx + 1, 5).Text = szExpectedCompletionDate(0)
 
                     ''calculate 
-                    dtBCWS = Convert.ToDateTime(szExpectedStartDate(0))
+                    dtExpectedStart = Convert.ToDateTime(szExpectedStartDate(0))
                     ' Both expected dates must parse under the current culture.
-                    dtBCWP = Convert.ToDateTime(szExpectedCompletionDate(0))
+                    dtExpectedCompletion = Convert.ToDateTime(szExpectedCompletionDate(0))
 
                     ' nDayDiff is the planned length in days and nTimeGap is the days elapsed
                     ' since the expected start. They are set only when ProjectTable exists, so
                     ' otherwise they keep the previous project's values.
-                    nDayDiff = DateDiff(DateInterval.Day, dtBCWS, dtBCWP)
-                    nTimeGap = DateDiff(DateInterval.Day, dtBCWS, Date.Now)
+                    nDayDiff = DateDiff(DateInterval.Day, dtExpectedStart, dtExpectedCompletion)
+                    nTimeGap = DateDiff(DateInterval.Day, dtExpectedStart, Date.Now)
 
 
                 End If
@@ -399,7 +399,7 @@ Public Class CurrentResourcesReport
 
                     ' These are Long, so every cost figure and the planned value are rounded to
                     ' whole numbers on assignment.
-                    Dim coDouble, coPlannedWorkAtDate, coTotalCost, coActualCost As Long
+                    Dim coEarnedValue, coPlannedWorkAtDate, coTotalCost, coActualCost As Long
                     szTotalCost = XmlHelper.GetAttributeArray(coNodes, "TotalProjectCost")
                     szActualCost = XmlHelper.GetAttributeArray(coNodes, "ActualCost")
                     szMonthlyBudget = XmlHelper.GetAttributeArray(coNodes, "MonthlyBudget")
@@ -424,10 +424,10 @@ Public Class CurrentResourcesReport
                     coPlannedWorkAtDate = (nTimeGap * coTotalCost) / Math.Max(nDayDiff, 1)
                     ' This is the budget times the stripped percentage figure over 100. For
                     ' example, 1000 and "40" give 400, and an empty percentage gives 0.
-                    coDouble = coTotalCost * IIf(szPercentCompleted(0) <> "", szPercentCompleted(0), 0) / 100
+                    coEarnedValue = coTotalCost * IIf(szPercentCompleted(0) <> "", szPercentCompleted(0), 0) / 100
                     coActualCost = Convert.ToDouble(szActualCost(0))
-                    gdCurrentReport.Cell(ndx + 1, 12).Text = String.Format("{0:f}", coDouble - coActualCost)
-                    gdCurrentReport.Cell(ndx + 1, 13).Text = String.Format("{0:f}", coDouble - coPlannedWorkAtDate)
+                    gdCurrentReport.Cell(ndx + 1, 12).Text = String.Format("{0:f}", coEarnedValue - coActualCost)
+                    gdCurrentReport.Cell(ndx + 1, 13).Text = String.Format("{0:f}", coEarnedValue - coPlannedWorkAtDate)
 
 
                     ' A zero actual cost or zero earned value would make the divisions below
@@ -438,7 +438,7 @@ Public Class CurrentResourcesReport
                         gdCurrentReport.Cell(ndx + 1, 15).Text = "NIL"
                         gdCurrentReport.Cell(ndx + 1, 14).Text = "NIL"
                     Else
-                        If coDouble = 0 Then
+                        If coEarnedValue = 0 Then
                             gdCurrentReport.Cell(ndx + 1, 10).Text = "NIL"
                             gdCurrentReport.Cell(ndx + 1, 16).Text = "NIL"
                             gdCurrentReport.Cell(ndx + 1, 15).Text = "NIL"
@@ -448,11 +448,11 @@ Public Class CurrentResourcesReport
                             ' 1000, earned value 500 and actual cost 400 give 1.25. Column 14 then
                             ' gets 1000 / 1.25 = 800, column 15 gets 800 - 400 = 400, and column
                             ' 16 gets 1000 - 800 = 200.
-                            gdCurrentReport.Cell(ndx + 1, 10).Text = String.Format("{0:f}", coDouble / coActualCost)
+                            gdCurrentReport.Cell(ndx + 1, 10).Text = String.Format("{0:f}", coEarnedValue / coActualCost)
 
-                            gdCurrentReport.Cell(ndx + 1, 14).Text = String.Format("{0:f}", coTotalCost / (coDouble / coActualCost))
-                            gdCurrentReport.Cell(ndx + 1, 15).Text = String.Format("{0:f}", (coTotalCost / (coDouble / coActualCost)) - coActualCost)
-                            gdCurrentReport.Cell(ndx + 1, 16).Text = String.Format("{0:f}", coTotalCost - (coTotalCost / (coDouble / coActualCost)))
+                            gdCurrentReport.Cell(ndx + 1, 14).Text = String.Format("{0:f}", coTotalCost / (coEarnedValue / coActualCost))
+                            gdCurrentReport.Cell(ndx + 1, 15).Text = String.Format("{0:f}", (coTotalCost / (coEarnedValue / coActualCost)) - coActualCost)
+                            gdCurrentReport.Cell(ndx + 1, 16).Text = String.Format("{0:f}", coTotalCost - (coTotalCost / (coEarnedValue / coActualCost)))
 
 
                         End If
@@ -461,7 +461,7 @@ Public Class CurrentResourcesReport
                     If coPlannedWorkAtDate = 0 Then
                         gdCurrentReport.Cell(ndx + 1, 11).Text = "NIL"
                     Else
-                        gdCurrentReport.Cell(ndx + 1, 11).Text = String.Format("{0:f}", (coDouble / coPlannedWorkAtDate))
+                        gdCurrentReport.Cell(ndx + 1, 11).Text = String.Format("{0:f}", (coEarnedValue / coPlannedWorkAtDate))
                     End If
 
 

@@ -116,20 +116,20 @@ Public Class frmLogonForm
     End Sub
 
     Private Sub login_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim szURL, szTarget As String
+        Dim szRegError, szTarget As String
         Dim i As Integer
         Dim REgExisted As Boolean
 
-        szURL = ""
+        szRegError = ""
         szTarget = ""
         i = 0
         REgExisted = False
         Me.CenterToScreen()
         Me.Height = 200
         gtxt_MainExist = False
-        gtxt_httpsite = kpmslib.RegValue(Microsoft.Win32.RegistryHive.LocalMachine, "SOFTWARE\LanleRen", "URL", szURL)
+        gtxt_httpsite = kpmslib.RegValue(Microsoft.Win32.RegistryHive.LocalMachine, "SOFTWARE\LanleRen", "URL", szRegError)
         txtServer.Text = gtxt_httpsite
-        szTarget = kpmslib.RegValue(Microsoft.Win32.RegistryHive.LocalMachine, "SOFTWARE\LanleRen", "Language", szURL)
+        szTarget = kpmslib.RegValue(Microsoft.Win32.RegistryHive.LocalMachine, "SOFTWARE\LanleRen", "Language", szRegError)
 
         g_culture1 = System.Globalization.CultureInfo.CurrentCulture
         If szTarget <> "" Then
@@ -174,17 +174,17 @@ Public Class frmLogonForm
                 Dim xmlRet As Xml.XmlDocument
                 xmlRet = XmlHelper.CreateXmlDocument
                 Dim result(5) As String
-                Dim str_role(5) As String
+                Dim szDisabled(5) As String
                 Dim lock_temp(5) As String
                 result(0) = ""
                 xmlRet.LoadXml(retStr)
                 result = XmlHelper.QueryField(xmlRet, "/userRoot/userTable", "userid")
-                str_role = XmlHelper.QueryField(xmlRet, "/userRoot/userTable", "disable")
+                szDisabled = XmlHelper.QueryField(xmlRet, "/userRoot/userTable", "disable")
 
                 If Not result Is Nothing Then
                     result(0) = result(0).Trim
                     If result(0).CompareTo(Me.txtUserID.Text) = 0 Then
-                        If str_role(0).CompareTo("1") <> 0 Then
+                        If szDisabled(0).CompareTo("1") <> 0 Then
                             szRole = XmlHelper.QueryField(xmlRet, "/userRoot/userTable", "role")(0)
                         Else
                             Return 2

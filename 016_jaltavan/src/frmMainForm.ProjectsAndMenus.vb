@@ -790,7 +790,7 @@ Partial Public Class frmMainForm
 
     Private Sub ExitCheck()
         Dim pResult As System.Windows.Forms.DialogResult
-        Dim iDate As Long
+        Dim nSecondsSinceChange As Long
         Dim pszPMBUfile As String
         Dim Restore As System.Windows.Forms.Shortcut
         Dim pszMsg As String
@@ -800,8 +800,8 @@ Partial Public Class frmMainForm
             ' Prompts only while a project is open and at least 10 seconds have passed since the
             ' last create, open or save. For example, exiting 9 seconds after opening quits with
             ' no prompt. Edits in the controls do not move dLastModifiedTime.
-            iDate = DateDiff(DateInterval.Second, dLastModifiedTime, Now)
-            If iDate >= 10 Then
+            nSecondsSinceChange = DateDiff(DateInterval.Second, dLastModifiedTime, Now)
+            If nSecondsSinceChange >= 10 Then
 
                 pszMsg = g_res.GetString("QuitSaveMessage", g_culture1)
 

@@ -335,7 +335,7 @@ Partial Public Class frmMainForm
         Dim frm As New frmSubProject
         Dim nSize As Integer
         Dim szProjects() As String
-        Dim bReturn As Boolean
+        Dim bDetails As Boolean
         Dim i As Integer
 
         nSize = frm.GetSubProjects(gtxt_ProjectID, App.gtxt_ProjectPath, szProjects)
@@ -347,10 +347,10 @@ Partial Public Class frmMainForm
         frm.ShowDialog()
 
         If frm.nProjectSize > 0 Then
-            bReturn = frm.bReturn
+            bDetails = frm.bDetails
             For i = 0 To frm.nProjectSize - 1
                 If UctlProjectChart1.CheckProjectExist(frm.szProjects(i)) = False Then
-                    UctlProjectChart1.AddSubProject(frm.szProjects(i), bReturn)
+                    UctlProjectChart1.AddSubProject(frm.szProjects(i), bDetails)
                 End If
             Next
 

@@ -94,7 +94,7 @@ Public Class frmRole
         Try
             Dim myForm As New jaltavan.frmSelectRole
             Dim szTemp As String = ""
-            Dim i, j, nLen As Integer
+            Dim i, j, nPos As Integer
             myForm.szHttpPath = kpmslib.gtxt_httpsite
             myForm.szUserID = kpmslib.gtxt_userid
             myForm.szProjectID = kpmslib.gtxt_ProjectID
@@ -108,10 +108,10 @@ Public Class frmRole
                 ' index (3-1)*4+2 = 10.
                 For i = 1 To 15
                     For j = 1 To 4
-                        ' nLen starts at 0. A shorter ACL makes Substring throw, the catch below
+                        ' nPos starts at 0. A shorter ACL makes Substring throw, the catch below
                         ' reports it, and the rows already filled stay.
-                        gdAccessControl.Cell(i, j + 1).Text = szTemp.Substring(nLen, 1)
-                        nLen = nLen + 1
+                        gdAccessControl.Cell(i, j + 1).Text = szTemp.Substring(nPos, 1)
+                        nPos = nPos + 1
                     Next
                 Next
             End If

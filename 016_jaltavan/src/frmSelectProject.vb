@@ -49,10 +49,10 @@ Public Class frmSelectProject
                 chProjectOwner.Text = "Your Project Role"
             End If
 
-            Dim szRegDataDir As String = ""
+            Dim szRegError As String = ""
 
             ' check default path
-            szDataDirectory = RegValue(RegistryHive.LocalMachine, "SOFTWARE\RealProject", "DataPath", szRegDataDir)
+            szDataDirectory = RegValue(RegistryHive.LocalMachine, "SOFTWARE\RealProject", "DataPath", szRegError)
             ' This resets the global path to the base folder each time the dialog loads.
             ' SelectProject then appends to it.
             gtxt_ProjectPath = szDataDirectory

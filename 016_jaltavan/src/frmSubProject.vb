@@ -6,7 +6,7 @@ Public Class frmSubProject
 
     Dim szProjectIDV As String
     Dim szDataPathV As String
-    Public bReturn As Boolean = False
+    Public bDetails As Boolean = False
     Public bLink As Boolean = False
     Public szProjects() As String
     Public nProjectSize As Integer
@@ -189,7 +189,7 @@ Public Class frmSubProject
 
             nProjectSize = ListSelected.Items.Count
             ' True means details, False means summary.
-            bReturn = rbDetails.Checked
+            bDetails = rbDetails.Checked
             bLink = ckLinkProject.Checked
 
             Me.Close()

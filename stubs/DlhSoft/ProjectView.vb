@@ -439,8 +439,8 @@ Namespace DlhSoft.ProjectManagement.ControlLibrary
             If row < 0 Then Return
             Dim t As Task = _project.Tasks(row)
             SelectedTask = t
-            Dim x0 As Date = Origin().AddDays(_scroll.Value)
-            Dim x1 As Double = (t.Start - x0).TotalDays * PixelsPerDay, x2 As Double = (t.Finish - x0).TotalDays * PixelsPerDay
+            Dim shownFrom As Date = Origin().AddDays(_scroll.Value)
+            Dim x1 As Double = (t.Start - shownFrom).TotalDays * PixelsPerDay, x2 As Double = (t.Finish - shownFrom).TotalDays * PixelsPerDay
             If AllowGanttChartTaskDrag AndAlso e.Button = MouseButtons.Left AndAlso Not t.HasSubTasks AndAlso e.X >= x1 - 3 AndAlso e.X <= x2 + 3 Then
                 _dragTask = t
                 _dragX = e.X

@@ -301,10 +301,10 @@ Namespace jaltavan.wbs
             Dim size As Size = Root.Bounds.Size
             Dim loaded As New List(Of ShapeBase)
             For Each node As XmlNode In nodes
-                Dim parentNode As XmlNode = node.SelectSingleNode("Data[@key='Parent']")
+                Dim parentData As XmlNode = node.SelectSingleNode("Data[@key='Parent']")
                 Dim parent As ShapeBase = Nothing
-                If parentNode IsNot Nothing AndAlso CInt(parentNode.InnerText) >= 0 AndAlso loaded.Count > 0 Then
-                    parent = loaded(CInt(parentNode.InnerText))
+                If parentData IsNot Nothing AndAlso CInt(parentData.InnerText) >= 0 AndAlso loaded.Count > 0 Then
+                    parent = loaded(CInt(parentData.InnerText))
                 End If
                 Dim s As New ShapeBase(parent, size)
                 s.Text = DataValue(node, "Text")
