@@ -174,7 +174,7 @@ Public Class ctlprojectcp
             Dim selectedTreeview As TreeView = CType(sender, TreeView)
             'As the mouse moves over nodes, provide feedback to the user 
             'by highlighting the node that is the current drop target
-            Dim targetPoint As Point = CType(sender, TreeView).PointToClient(New Point(e.X, e.Y))
+            Dim targetPoint As Point = selectedTreeview.PointToClient(New Point(e.X, e.Y))
             Dim targetNode As TreeNode = selectedTreeview.GetNodeAt(targetPoint)
             If Not selectedTreeview Is targetNode Then
                 'Select the node currently under the cursor

@@ -543,7 +543,6 @@ Public Class uctlprojectlesson
                     bRet = gridLesson.ExportToXML(szLessonFile)
                     WriteLesson(szFilename)
                     Try
-                        Dim uzip As New CompressionHelper
                         ' Both project files go into one zip. szZipFile is a bare name, so the zip
                         ' is written relative to the current working directory, not szDocPath.
                         ' BeginUploadChunks reads it from the same place.
@@ -587,7 +586,6 @@ Public Class uctlprojectlesson
                             bRet = gridLesson.ExportToXML(szLessonFile)
                             WriteLesson(szFilename)
                             Try
-                                Dim uzip As New CompressionHelper
                                 Dim content As Byte() = CompressionHelper.CompressFiles(szFilelist)
                                 'write out compressed file
                                 Dim fss As New System.IO.FileStream(szZipFile, System.IO.FileMode.Create)

@@ -562,14 +562,12 @@ Public Class PERT
     Private Shared Function WalkListAhead(ByVal list As Activity()) As Activity()
         list(0).Eet = list(0).Est + list(0).Duration
         Dim p As Integer = 0
-        Dim actTemp As New Activity
         For p = 1 To na - 1
             If list(p).Predecessors IsNot Nothing Then
                 Dim act As Activity
                 For Each act In list(p).Predecessors
-                    actTemp = act
-                    If list(p).Est < actTemp.Eet Then
-                        list(p).Est = actTemp.Eet
+                    If list(p).Est < act.Eet Then
+                        list(p).Est = act.Eet
                     End If
                 Next
                 list(p).Eet = list(p).Est + list(p).Duration
@@ -590,13 +588,11 @@ Public Class PERT
             If list(p).Successors IsNot Nothing Then
                 Dim act As Activity
                 For Each act In list(p).Successors
-                    Dim actTemp As Activity
-                    actTemp = act
                     If list(p).Let = 0 Then
-                        list(p).Let = actTemp.Lst
+                        list(p).Let = act.Lst
                     Else
-                        If list(p).Let > actTemp.Lst Then
-                            list(p).Let = actTemp.Lst
+                        If list(p).Let > act.Lst Then
+                            list(p).Let = act.Lst
                         End If
                     End If
                 Next

@@ -305,7 +305,7 @@ namespace jaltavan.PrintControl
                     originalHeight = e.MarginBounds.Height;
                 }
                 // cut the section out of the original bitmap that is to be printed
-                Rectangle rectangle = new Rectangle(0, (int)((float)_printedheight * (float)scaleFactor), bitmap.Width, (int)((float)originalHeight * (float)scaleFactor));
+                Rectangle rectangle = new Rectangle(0, (int)((float)_printedheight * scaleFactor), bitmap.Width, (int)((float)originalHeight * scaleFactor));
                 Bitmap section = bitmap.Clone(rectangle, PixelFormat.Undefined);
                 // draw the bitmap
                 e.Graphics.DrawImage(section, new Rectangle(e.PageBounds.Width / 2 - originalWidth / 2, e.MarginBounds.Top, originalWidth, originalHeight));

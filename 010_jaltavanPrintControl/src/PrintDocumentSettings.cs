@@ -373,7 +373,7 @@ namespace jaltavan.PrintControl
                     // The Duplex name is parsed with Enum.Parse, which throws ArgumentException
                     // for an unknown name. A null value is ignored and keeps the previous duplex
                     // option.
-                    _duplex = (Duplex)Enum.Parse(typeof(Duplex), value.ToString());
+                    _duplex = (Duplex)Enum.Parse(typeof(Duplex), value);
                     _printerSettings.Duplex = _duplex;
                 }
             }
@@ -728,7 +728,7 @@ namespace jaltavan.PrintControl
                 {
                     // Enum.Parse throws ArgumentException for a name that is not a PaperKind
                     // member. A null value leaves both the field and PageSettings untouched.
-                    _paperKind = (PaperKind)Enum.Parse(typeof(PaperKind), value.ToString());
+                    _paperKind = (PaperKind)Enum.Parse(typeof(PaperKind), value);
                     // When the printer has no size of this kind, SetPaperSize returns the
                     // printer's default size, and that is what PageSettings receives.
                     _pageSettings.PaperSize = SetPaperSize(_paperKind);
@@ -760,7 +760,7 @@ namespace jaltavan.PrintControl
                 {
                     // This follows the same pattern as PaperKind: an unknown name throws, null is
                     // ignored, and a source the printer lacks becomes a new PaperSource.
-                    _paperSourceKind = (PaperSourceKind)Enum.Parse(typeof(PaperSourceKind), value.ToString());
+                    _paperSourceKind = (PaperSourceKind)Enum.Parse(typeof(PaperSourceKind), value);
                     _pageSettings.PaperSource = SetPaperSource(_paperSourceKind);
                 }
             }
@@ -787,7 +787,7 @@ namespace jaltavan.PrintControl
                     // ignored, and a resolution the printer lacks becomes its default resolution.
                     _printerResolutionKind =
                         (PrinterResolutionKind)
-                        Enum.Parse(typeof(PrinterResolutionKind), value.ToString());
+                        Enum.Parse(typeof(PrinterResolutionKind), value);
                     _pageSettings.PrinterResolution = SetPrinterResolution(_printerResolutionKind);
                 }
             }
@@ -1118,12 +1118,11 @@ namespace jaltavan.PrintControl
             // three-letter English abbreviation whatever the culture. Day 5 of month 3 at 14:07
             // gives "05-MAR-" followed by the year and " 14:07". The year uses D2, so a four-digit
             // year prints in full.
-            string dtg = string.Format("{0:D2}", dateTime.Day) + "-" +
+            return string.Format("{0:D2}", dateTime.Day) + "-" +
                         GetDtgMonth(dateTime.Month) + "-" +
                         string.Format("{0:D2}", dateTime.Year) + " " +
                         string.Format("{0:D2}", dateTime.Hour) + ":" +
                         string.Format("{0:D2}", dateTime.Minute);
-            return dtg;
         }
 
         /// <summary>
@@ -1305,10 +1304,9 @@ namespace jaltavan.PrintControl
             GetStandardValues(ITypeDescriptorContext context)
         {
             var items = new Collection<PrinterResolutionKind>();
-            object contextInstance = context.Instance;
             // The list is filled only when the grid shows a single PrintDocumentSettings. For any
             // other instance the drop-down is empty.
-            var printDocumentSettings = contextInstance as PrintDocumentSettings;
+            var printDocumentSettings = context.Instance as PrintDocumentSettings;
             if (printDocumentSettings != null)
             {
                 foreach (

@@ -1394,7 +1394,7 @@ Public Class CurrentReport
 
             ' Empty or missing Notes leave the task's WorkTime as it is, and its cost uses only
             ' the regular intervals.
-            If tmpProject.Notes Is Nothing OrElse tmpProject.Notes.ToString = "" Then
+            If tmpProject.Notes Is Nothing OrElse tmpProject.Notes = "" Then
                 Exit Sub
             End If
             doc.LoadXml(tmpProject.Notes)

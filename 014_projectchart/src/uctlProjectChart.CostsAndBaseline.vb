@@ -253,16 +253,13 @@ Partial Public Class uctlProjectChart
     Private Sub WriteFixedCost(ByRef tmpProject As Project)
         Dim xmlDoc As XmlDocument
         Dim i As Integer
-        Dim exportString As String
         Dim ValueArray, WorkTimeArray, BaseNode As XmlNode
         Dim xmlNodeList, xmlNodeList1 As XmlNodeList
-        exportString = tmpProject.Notes
         xmlDoc = CreateXmlDocument()
         ' Notes are rebuilt from an empty OtherCost root. Anything previously stored in Notes is
         ' replaced by the Value and WorkTime entries written below.
-        exportString = "<OtherCost> </OtherCost>"
         Try
-            xmlDoc.LoadXml(exportString)
+            xmlDoc.LoadXml("<OtherCost> </OtherCost>")
             BaseNode = xmlDoc.SelectSingleNode("/OtherCost")
             xmlNodeList = xmlDoc.SelectNodes("/OtherCost/Value")
             If xmlNodeList.Count > 0 Then
@@ -319,7 +316,7 @@ Partial Public Class uctlProjectChart
         Dim TaskName(), WbsCode(), OverTime(), WorkDate() As String
 
         Dim d As DateSchedule
-        Dim h As Object
+        Dim dOverTime As Double
         Try
             xmlDocTmp = CreateXmlDocument()
             xmlDoc = CreateXmlDocument()
@@ -345,7 +342,7 @@ Partial Public Class uctlProjectChart
                             If WorkDate(i) = d.Date.ToString Then
                                 ' Convert throws on a non-numeric overtime value, and the outer
                                 ' handler then skips the remaining entries.
-                                h = Convert.ToDouble(OverTime(i))
+                                dOverTime = Convert.ToDouble(OverTime(i))
                                 ' Overtime always goes to index 2, so a day with one interval
                                 ' first gets an empty 13:00 interval. A day that already has three
                                 ' is overwritten, so calling this on every reload does not stack
@@ -353,11 +350,11 @@ Partial Public Class uctlProjectChart
                                 Select Case d.TimeIntervalCollection.Count
                                     Case 1
                                         d.TimeIntervalCollection.Add(New TimeInterval(13, 0))
-                                        d.TimeIntervalCollection.Add(New TimeInterval(18, CType(h, Double)))
+                                        d.TimeIntervalCollection.Add(New TimeInterval(18, dOverTime))
                                     Case 2
-                                        d.TimeIntervalCollection.Add(New TimeInterval(18, CType(h, Double)))
+                                        d.TimeIntervalCollection.Add(New TimeInterval(18, dOverTime))
                                     Case 3
-                                        d.TimeIntervalCollection(2).Duration = CType(h, Double)
+                                        d.TimeIntervalCollection(2).Duration = dOverTime
                                 End Select
                             End If
                         Next

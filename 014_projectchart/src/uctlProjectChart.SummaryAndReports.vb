@@ -61,7 +61,7 @@ Partial Public Class uctlProjectChart
 
                 XmlHelper.CreateAttribute(xmlDeptNode, "Status", Me.Project1.Project.StatusString)
                 XmlHelper.CreateAttribute(xmlDeptNode, "Task", Me.Project1.Project.Tasks.Count.ToString)
-                XmlHelper.CreateAttribute(xmlDeptNode, "Duration", Me.Project1.Project.DurationString.ToString)
+                XmlHelper.CreateAttribute(xmlDeptNode, "Duration", Me.Project1.Project.DurationString)
                 XmlHelper.CreateAttribute(xmlDeptNode, "Resources", Me.Project1.Project.Resources.Count.ToString)
                 XmlHelper.CreateAttribute(xmlDeptNode, "Budget", Me.Project1.Project.Tag)
                 XmlHelper.CreateAttribute(xmlDeptNode, "EstimatedDelay", Me.Project1.Project.EstimatedDelayString)
@@ -124,17 +124,17 @@ Partial Public Class uctlProjectChart
                                                 ' at a rate of 50 with 2 assignments adds 200. Only
                                                 ' interval counts of 1, 2 or 3 are costed; any other
                                                 ' count adds nothing.
-                                                nWCost = nWCost + (daSched.TimeIntervalCollection.Item(0).Duration * Me.Project1.Project.Resources(nPos).WorkHourCost / CInt(asTask.Assignments.Count))
+                                                nWCost = nWCost + (daSched.TimeIntervalCollection.Item(0).Duration * Me.Project1.Project.Resources(nPos).WorkHourCost / asTask.Assignments.Count)
                                             Case 2
-                                                nWCost = nWCost + (daSched.TimeIntervalCollection.Item(0).Duration * Me.Project1.Project.Resources(nPos).WorkHourCost / CInt(asTask.Assignments.Count))
-                                                nWCost = nWCost + (daSched.TimeIntervalCollection.Item(1).Duration * Me.Project1.Project.Resources(nPos).WorkHourCost / CInt(asTask.Assignments.Count))
+                                                nWCost = nWCost + (daSched.TimeIntervalCollection.Item(0).Duration * Me.Project1.Project.Resources(nPos).WorkHourCost / asTask.Assignments.Count)
+                                                nWCost = nWCost + (daSched.TimeIntervalCollection.Item(1).Duration * Me.Project1.Project.Resources(nPos).WorkHourCost / asTask.Assignments.Count)
                                             Case 3
-                                                nWCost = nWCost + (daSched.TimeIntervalCollection.Item(0).Duration * Me.Project1.Project.Resources(nPos).WorkHourCost / CInt(asTask.Assignments.Count))
-                                                nWCost = nWCost + (daSched.TimeIntervalCollection.Item(1).Duration * Me.Project1.Project.Resources(nPos).WorkHourCost / CInt(asTask.Assignments.Count))
+                                                nWCost = nWCost + (daSched.TimeIntervalCollection.Item(0).Duration * Me.Project1.Project.Resources(nPos).WorkHourCost / asTask.Assignments.Count)
+                                                nWCost = nWCost + (daSched.TimeIntervalCollection.Item(1).Duration * Me.Project1.Project.Resources(nPos).WorkHourCost / asTask.Assignments.Count)
                                                 ' The third interval is priced at the overtime
                                                 ' supplemental rate instead of the normal work-hour
                                                 ' rate.
-                                                nWCost = nWCost + (daSched.TimeIntervalCollection.Item(2).Duration * Me.Project1.Project.Resources(nPos).OvertimeWorkSupplementalHourCost / CInt(asTask.Assignments.Count))
+                                                nWCost = nWCost + (daSched.TimeIntervalCollection.Item(2).Duration * Me.Project1.Project.Resources(nPos).OvertimeWorkSupplementalHourCost / asTask.Assignments.Count)
                                         End Select
                                     Next
                                     ' Each matching resource's share is added to the total, and
@@ -193,14 +193,14 @@ Partial Public Class uctlProjectChart
                                             Select Case daSched.TimeIntervalCollection.Count
 
                                                 Case 1
-                                                    nJCost = nJCost + (daSched.TimeIntervalCollection.Item(0).Duration * Me.Project1.Project.Resources(nPos).WorkHourCost / CInt(asTask.Assignments.Count))
+                                                    nJCost = nJCost + (daSched.TimeIntervalCollection.Item(0).Duration * Me.Project1.Project.Resources(nPos).WorkHourCost / asTask.Assignments.Count)
                                                 Case 2
-                                                    nJCost = nJCost + (daSched.TimeIntervalCollection.Item(0).Duration * Me.Project1.Project.Resources(nPos).WorkHourCost / CInt(asTask.Assignments.Count))
-                                                    nJCost = nJCost + (daSched.TimeIntervalCollection.Item(1).Duration * Me.Project1.Project.Resources(nPos).WorkHourCost / CInt(asTask.Assignments.Count))
+                                                    nJCost = nJCost + (daSched.TimeIntervalCollection.Item(0).Duration * Me.Project1.Project.Resources(nPos).WorkHourCost / asTask.Assignments.Count)
+                                                    nJCost = nJCost + (daSched.TimeIntervalCollection.Item(1).Duration * Me.Project1.Project.Resources(nPos).WorkHourCost / asTask.Assignments.Count)
                                                 Case 3
-                                                    nJCost = nJCost + (daSched.TimeIntervalCollection.Item(0).Duration * Me.Project1.Project.Resources(nPos).WorkHourCost / CInt(asTask.Assignments.Count))
-                                                    nJCost = nJCost + (daSched.TimeIntervalCollection.Item(1).Duration * Me.Project1.Project.Resources(nPos).WorkHourCost / CInt(asTask.Assignments.Count))
-                                                    nJCost = nJCost + (daSched.TimeIntervalCollection.Item(2).Duration * Me.Project1.Project.Resources(nPos).OvertimeWorkSupplementalHourCost / CInt(asTask.Assignments.Count))
+                                                    nJCost = nJCost + (daSched.TimeIntervalCollection.Item(0).Duration * Me.Project1.Project.Resources(nPos).WorkHourCost / asTask.Assignments.Count)
+                                                    nJCost = nJCost + (daSched.TimeIntervalCollection.Item(1).Duration * Me.Project1.Project.Resources(nPos).WorkHourCost / asTask.Assignments.Count)
+                                                    nJCost = nJCost + (daSched.TimeIntervalCollection.Item(2).Duration * Me.Project1.Project.Resources(nPos).OvertimeWorkSupplementalHourCost / asTask.Assignments.Count)
                                             End Select
                                         Next
                                         ' nJCost is not reset between resources, so each later

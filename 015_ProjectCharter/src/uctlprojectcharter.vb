@@ -482,7 +482,7 @@ Public Class uctlprojectcharter
             gfx.DrawRectangle(XBrushes.SeaShell, r)
             tf.Alignment = XParagraphAlignment.Left
             tf.DrawString(szOutput, font, XBrushes.Black, r, XStringFormats.TopLeft)
-            szOutput = "Approved By: " & txtApprovedBy.Text & vbNewLine & "Date of approval: " & dtApproveddate.Text.ToString() & vbNewLine & "Project Owner: " & txtProjectOwner.Text
+            szOutput = "Approved By: " & txtApprovedBy.Text & vbNewLine & "Date of approval: " & dtApproveddate.Text & vbNewLine & "Project Owner: " & txtProjectOwner.Text
             ' The footer box spans y=650 to 830 and is twice a box's width.
             r = New XRect(20, 650, 500, 180)
             gfx.DrawRectangle(XBrushes.SeaShell, r)

@@ -53,10 +53,7 @@ Public Class frmLogonForm
         End If
 
         If bt_count < 3 Then
-            Dim ret2 As Integer
-            ret2 = ValidUser()
-
-            Select Case ret2
+            Select Case ValidUser()
                 Case 0
                     Dim b As Boolean
                     b = kpmslib.WriteToRegistry(Microsoft.Win32.RegistryHive.LocalMachine, "SOFTWARE\LanleRen", "URL", txtServer.Text)

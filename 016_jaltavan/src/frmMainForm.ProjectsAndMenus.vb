@@ -298,8 +298,6 @@ Partial Public Class frmMainForm
 
     Private Sub AdjustCulture(ByVal szCountry As String)
 
-        Dim tmpClass As Type
-
         ' Any country name not listed falls back to the English resources. Matching is exact, so
         ' callers must pass these strings character for character.
         g_resFile = "jaltavan.jaltavan"
@@ -311,11 +309,10 @@ Partial Public Class frmMainForm
             Case "Simplied Chinese"
                 g_resFile = "jaltavan.jaltavan-cn"
         End Select
-        tmpClass = Me.GetType
         Try
             ' If the lookup fails, gtxt_Title keeps its previous value, while g_res has already
             ' been replaced.
-            g_res = New System.Resources.ResourceManager(g_resFile, tmpClass.Assembly)
+            g_res = New System.Resources.ResourceManager(g_resFile, Me.GetType().Assembly)
             gtxt_Title = g_res.GetString("title", g_culture1)
         Catch ex As Exception
             SendPCInfo(bConnected, ex.ToString)
@@ -334,28 +331,14 @@ Partial Public Class frmMainForm
     End Sub
 
     Private Sub OnlineHelpToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles OnlineHelpToolStripMenuItem.Click
-        Dim linkName As String
-        Dim szCurHTMLAddress As String
-
-        linkName = "www.vendor-site.example"
-
-        szCurHTMLAddress = linkName
-
         ' Process.Start hands the string to the shell, which opens it with the default associated
         ' program.
-        System.Diagnostics.Process.Start(szCurHTMLAddress)
+        System.Diagnostics.Process.Start("www.vendor-site.example")
 
     End Sub
 
     Private Sub TechnicalSupportToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles TechnicalSupportToolStripMenuItem.Click
-        Dim linkName As String
-        Dim szCurHTMLAddress As String
-
-        linkName = "www.vendor-site.example/FAQ.html"
-
-        szCurHTMLAddress = linkName
-
-        System.Diagnostics.Process.Start(szCurHTMLAddress)
+        System.Diagnostics.Process.Start("www.vendor-site.example/FAQ.html")
     End Sub
 
     Protected Overrides Sub WndProc(ByRef m As System.Windows.Forms.Message)
@@ -413,16 +396,9 @@ Partial Public Class frmMainForm
 
     Private Sub Notifier_TitleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles taskbarNotifier3.TitleClick
         Dim obj As TaskBarNotifier = CType(sender, TaskBarNotifier)
-        Dim linkName As String
-        Dim szCurHTMLAddress As String
 
         If obj.Equals(Me.taskbarNotifier3) Then
-            linkName = "www.vendor-site.example"
-
-            szCurHTMLAddress = linkName
-
-            System.Diagnostics.Process.Start(szCurHTMLAddress)
-
+            System.Diagnostics.Process.Start("www.vendor-site.example")
         End If
     End Sub
 

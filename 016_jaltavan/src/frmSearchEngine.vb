@@ -8,7 +8,6 @@ Public Class frmSearchEngine
 
     Private Sub blSearch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles blSearch.Click
         Dim wc As New System.Net.WebClient()
-        Dim ret As Boolean
         Dim szResult As String = Nothing
         lvSearchDoc.Items.Clear()
 
@@ -16,8 +15,7 @@ Public Class frmSearchEngine
         If txtCriteria.Text.Trim = "" Then Exit Sub
         Me.Cursor = Cursors.WaitCursor
         wc.QueryString.Add("query", txtCriteria.Text)
-        ret = kpmslib.FireHTTP(wc, szHttpPath, "SearchKey", szResult)
-        If ret = True Then
+        If kpmslib.FireHTTP(wc, szHttpPath, "SearchKey", szResult) Then
             Dim xmlDOCReader As XmlDocument = XmlHelper.CreateXmlDocument()
 
             xmlDOCReader.LoadXml(szResult)

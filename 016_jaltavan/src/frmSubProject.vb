@@ -32,14 +32,12 @@ Public Class frmSubProject
             ' Only "Offline" fills the lists; any other mode leaves both empty.
             If szMode = "Offline" Then
 
-                With nSize
-                    ' szSubProject must hold at least nSize entries.
-                    For nII = 0 To CInt(nSize) - 1
+                ' szSubProject must hold at least nSize entries.
+                For nII = 0 To nSize - 1
 
-                        ListSelected.Items.Add(szSubProject(nII))
+                    ListSelected.Items.Add(szSubProject(nII))
 
-                    Next
-                End With
+                Next
 
 
                 ' Cut the project ID off the path to reach the folder holding all projects, e.g.
