@@ -259,17 +259,17 @@ Public Class uctlprojectcontrol
             Case 2
 
                 Dim clt As New WebClient()
-                Dim szFile, filepath As String
+                Dim szFile, szUrl As String
                 Try
                     ' Mode 4 returns, in szFile, the name that is then fetched from "Uploads/" and
                     ' passed to mode 5.
                     If CopyFileToFolder(szHttpPath, 4, szProjectID & szExtension, szFile) = False Then
                         MessageBox.Show(szFile)
                     End If
-                    filepath = szHttpPath & "Uploads/" & szFile
+                    szUrl = szHttpPath & "Uploads/" & szFile
                     ' Overwrites the local log. If the download throws, the error is logged and
                     ' any existing local file is loaded instead.
-                    clt.DownloadFile(filepath, saveas)
+                    clt.DownloadFile(szUrl, saveas)
                     CopyFileToFolder(szHttpPath, 5, szFile, szFile)
                 Catch ex As Exception
                     SendPCInfo(bConnected, ex.ToString)

@@ -44,11 +44,11 @@ Public Class uctlprojectsow
         ' later ticks do nothing once the upload has ended, whether it succeeded or failed.
         If ws.State = UploadState.Succeeded Or ws.State = UploadState.Failed Then
             Timer1.Enabled = False
-            Dim szLocalFilePath As String
-            Dim szRemoteFileName As String
-            szLocalFilePath = szProjectID + szExtension
+            Dim szFileName As String
+            Dim szMsg As String
+            szFileName = szProjectID + szExtension
             Try
-                If Not kpmslib.CopyFileToFolder(szHttpPath, 2, szLocalFilePath, szRemoteFileName) Then MessageBox.Show(szRemoteFileName)
+                If Not kpmslib.CopyFileToFolder(szHttpPath, 2, szFileName, szMsg) Then MessageBox.Show(szMsg)
             Catch ex As Exception
                 kpmslib.SendPCInfo(bConnected, ex.ToString)
             End Try

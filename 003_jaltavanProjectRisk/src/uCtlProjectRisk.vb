@@ -63,7 +63,7 @@ Public Class uCtlProjectRisk
         Dim blret As Boolean
         Dim szFile As String
         Dim szOutput As String
-        Dim szID As String
+        Dim szLockMsg As String
         ' Polls the chunked upload started by SaveData, so ws is always assigned before the timer
         ' runs. Completed and Aborted both end the wait, so the server copy step and the unlock
         ' below run whether or not the upload succeeded.
@@ -82,7 +82,7 @@ Public Class uCtlProjectRisk
             ' Mode "0" releases the "risk" lock that SaveData takes with "1" before uploading. It
             ' runs after both success and abort, so a failed upload does not leave the record
             ' locked.
-            blret = kpmslib.LockRecord("risk", "0", szHttpPath, szProjectID, szID)
+            blret = kpmslib.LockRecord("risk", "0", szHttpPath, szProjectID, szLockMsg)
             If blret = True Then
                 ' The upload result is reported only when the unlock call returns True.
                 MessageBox.Show(IIf(ws.State = UploadState.Completed, "Success", "Failure"))
@@ -375,7 +375,7 @@ Public Class uCtlProjectRisk
                     End If
                 End If
             Case 2
-                Dim szParam As String
+                Dim szUrl As String
                 Dim myWebClient As System.Net.WebClient
 
                 Try
@@ -387,9 +387,9 @@ Public Class uCtlProjectRisk
                     If kpmslib.CopyFileToFolder(szHttpPath, 4, szProjectID & szExtension, szOutput) = False Then
                         MessageBox.Show(szOutput)
                     End If
-                    szParam = szHttpPath & "Uploads/" & szOutput
+                    szUrl = szHttpPath & "Uploads/" & szOutput
                     ' The download overwrites the project's local risk file at szFile.
-                    myWebClient.DownloadFile(szParam, szFile)
+                    myWebClient.DownloadFile(szUrl, szFile)
                     kpmslib.CopyFileToFolder(szHttpPath, 5, szOutput, szOutput)
                 Catch ex As Exception
                     kpmslib.SendPCInfo(bConnected, ex.ToString)

@@ -458,17 +458,17 @@ Public Class ctlprojectcp
             Case 2
                 Try
                     Dim fileReader As WebClient = New WebClient()
-                    Dim szRemoteName As String
-                    Dim szLocalName As String
+                    Dim szUrl As String
+                    Dim szStagedName As String
 
-                    If Not CopyFileToFolder(szHttpPath, 4, szProjectID & szExtension, szLocalName) Then
-                        MessageBox.Show(szLocalName)
+                    If Not CopyFileToFolder(szHttpPath, 4, szProjectID & szExtension, szStagedName) Then
+                        MessageBox.Show(szStagedName)
                     End If
                     ' The name returned by CopyFileToFolder is looked up under the "Uploads/"
                     ' folder of the web path, and the download overwrites the local project file.
-                    szRemoteName = szHttpPath & "Uploads/" & szLocalName
-                    fileReader.DownloadFile(szRemoteName, szFname)
-                    CopyFileToFolder(szHttpPath, 5, szLocalName, szLocalName)
+                    szUrl = szHttpPath & "Uploads/" & szStagedName
+                    fileReader.DownloadFile(szUrl, szFname)
+                    CopyFileToFolder(szHttpPath, 5, szStagedName, szStagedName)
                 Catch ex As Exception
                     SendPCInfo(bConnected, ex.ToString)
                 End Try

@@ -124,7 +124,7 @@ Partial Public Class uctlDocumentIndex
                     Next
                     Dim a As Boolean
                     Dim aFiles(0) As String
-                    Dim szFolderPath As String
+                    Dim szZipPath As String
                     'create doc record first
                     a = kpmslib.CreateDocument(szProjectID, szLoginID, szHttpPath, 5, txtDocumentName.Text, Me.txtCategory.Text, rtKeywords.Text, fname, SharedAccess, DocumentID)
                     'copy file to projectid folder under document
@@ -132,7 +132,7 @@ Partial Public Class uctlDocumentIndex
                     ' The zip goes next to the source file and is named projectID_fileName.zip.
                     ' For project "P7" and "C:\docs\plan.doc" it is "C:\docs\P7_plan.doc.zip".
                     ' Timer1_Tick rebuilds this name on its own, so both must change together.
-                    szFolderPath = txtFileName.Text.Substring(0, txtFileName.Text.LastIndexOf(IO.Path.DirectorySeparatorChar) + 1) + szProjectID + "_" + fname + ".zip"
+                    szZipPath = txtFileName.Text.Substring(0, txtFileName.Text.LastIndexOf(IO.Path.DirectorySeparatorChar) + 1) + szProjectID + "_" + fname + ".zip"
                     Try
                         Dim objCompress As CompressionHelper
                         Dim zipdata() As Byte
@@ -140,7 +140,7 @@ Partial Public Class uctlDocumentIndex
                         zipdata = objCompress.CompressFiles(aFiles)
                         ' FileMode.Create replaces any zip of the same name that is left over from
                         ' an earlier save.
-                        Dim fs As FileStream = New FileStream(szFolderPath, FileMode.Create)
+                        Dim fs As FileStream = New FileStream(szZipPath, FileMode.Create)
                         fs.Write(zipdata, 0, zipdata.Length)
                         fs.Close()
                     Catch ex As Exception
@@ -164,7 +164,7 @@ Partial Public Class uctlDocumentIndex
                     ws.ServiceURL = szHttpPath + "UploadFile.asmx"
                     ' The upload is sent in chunks of 64000 bytes.
                     ws.ChunkSize = 64000
-                    ws.BeginUploadChunks(szFolderPath)
+                    ws.BeginUploadChunks(szZipPath)
                     Cursor.Current = Cursors.WaitCursor
                     ' From here Timer1_Tick finishes the job: it unpacks on the server, tells the
                     ' user the result and restores the cursor.
@@ -333,7 +333,7 @@ Partial Public Class uctlDocumentIndex
     End Sub
 
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
-        Dim szDocID As String
+        Dim szLockMsg As String
         Dim s As String
         ' Runs once the upload ends either way. The timer is disabled first so this block does not
         ' run again on the next tick.
@@ -363,7 +363,7 @@ Partial Public Class uctlDocumentIndex
             End Try
             Cursor.Current = Cursors.Default
             'unlock current record
-            a = kpmslib.LockRecord("document", "0", szHttpPath, szProjectID, szDocID)
+            a = kpmslib.LockRecord("document", "0", szHttpPath, szProjectID, szLockMsg)
             ' The Success or Failure result is shown only when LockRecord returns True. Otherwise
             ' the user sees nothing.
             If a Then

@@ -67,7 +67,7 @@ Public Class uctlprojectcost
     ''' </summary>
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
         Dim bResult As Boolean
-        Dim szFileName, szFileName2, szFileName3, szZipFile, szMpppErrMsg, szLockErrMsg As String
+        Dim szFileName, szFileName2, szFileName3, szZipFile, szErrMsg, szLockErrMsg As String
         If ws.State = jaltavan.UploadFile.UploadState.Complete Or ws.State = jaltavan.UploadFile.UploadState.Failed Then
             ' The timer is stopped first, so a later tick cannot repeat the server-side steps.
             Timer1.Enabled = False
@@ -78,15 +78,15 @@ Public Class uctlprojectcost
             Try
                 ' The archive is unpacked on the server, and then each of the three cost files
                 ' is copied with mode 2. A failed copy is shown but does not stop the others.
-                If UnCompressFile(szHttpPath, szZipFile, szMpppErrMsg) = True Then
-                    If CopyFileToFolder(szHttpPath, 2, szFileName, szMpppErrMsg) = False Then
-                        MessageBox.Show(szMpppErrMsg)
+                If UnCompressFile(szHttpPath, szZipFile, szErrMsg) = True Then
+                    If CopyFileToFolder(szHttpPath, 2, szFileName, szErrMsg) = False Then
+                        MessageBox.Show(szErrMsg)
                     End If
-                    If CopyFileToFolder(szHttpPath, 2, szFileName2, szMpppErrMsg) = False Then
-                        MessageBox.Show(szMpppErrMsg)
+                    If CopyFileToFolder(szHttpPath, 2, szFileName2, szErrMsg) = False Then
+                        MessageBox.Show(szErrMsg)
                     End If
-                    If CopyFileToFolder(szHttpPath, 2, szFileName3, szMpppErrMsg) = False Then
-                        MessageBox.Show(szMpppErrMsg)
+                    If CopyFileToFolder(szHttpPath, 2, szFileName3, szErrMsg) = False Then
+                        MessageBox.Show(szErrMsg)
                     End If
                 End If
             Catch ex As Exception
@@ -1186,32 +1186,32 @@ Public Class uctlprojectcost
                 'download
                 Try
                     Dim wcDownFile As New WebClient
-                    Dim sFiles, sMpppErrMsg As String
+                    Dim sFiles, szStagedName As String
                     Dim szHttpPath2, szHttpPath3 As String
-                    sMpppErrMsg = ""
+                    szStagedName = ""
                     ' Mode 4 returns, through its message argument, the file name used under
                     ' Uploads/. That name is then downloaded and passed to mode 5. The same
                     ' variable is reused for each of the three files.
-                    If CopyFileToFolder(szHttpPath, 4, szProjectID & szExtension, sMpppErrMsg) = False Then
-                        MessageBox.Show(sMpppErrMsg)
+                    If CopyFileToFolder(szHttpPath, 4, szProjectID & szExtension, szStagedName) = False Then
+                        MessageBox.Show(szStagedName)
                     End If
-                    sFiles = szHttpPath & "Uploads/" & sMpppErrMsg
+                    sFiles = szHttpPath & "Uploads/" & szStagedName
                     wcDownFile.DownloadFile(sFiles, szFileName)
-                    CopyFileToFolder(szHttpPath, 5, sMpppErrMsg, sMpppErrMsg)
+                    CopyFileToFolder(szHttpPath, 5, szStagedName, szStagedName)
 
-                    If CopyFileToFolder(szHttpPath, 4, szProjectID & szExtension2, sMpppErrMsg) = False Then
-                        MessageBox.Show(sMpppErrMsg)
+                    If CopyFileToFolder(szHttpPath, 4, szProjectID & szExtension2, szStagedName) = False Then
+                        MessageBox.Show(szStagedName)
                     End If
-                    szHttpPath2 = szHttpPath & "Uploads/" & sMpppErrMsg
+                    szHttpPath2 = szHttpPath & "Uploads/" & szStagedName
                     wcDownFile.DownloadFile(szHttpPath2, szFileName2)
-                    CopyFileToFolder(szHttpPath, 5, sMpppErrMsg, sMpppErrMsg)
+                    CopyFileToFolder(szHttpPath, 5, szStagedName, szStagedName)
 
-                    If CopyFileToFolder(szHttpPath, 4, szProjectID & szExtension3, sMpppErrMsg) = False Then
-                        MessageBox.Show(sMpppErrMsg)
+                    If CopyFileToFolder(szHttpPath, 4, szProjectID & szExtension3, szStagedName) = False Then
+                        MessageBox.Show(szStagedName)
                     End If
-                    szHttpPath3 = szHttpPath & "Uploads/" & sMpppErrMsg
+                    szHttpPath3 = szHttpPath & "Uploads/" & szStagedName
                     wcDownFile.DownloadFile(szHttpPath3, szFileName3)
-                    CopyFileToFolder(szHttpPath, 5, sMpppErrMsg, sMpppErrMsg)
+                    CopyFileToFolder(szHttpPath, 5, szStagedName, szStagedName)
                 Catch ex As Exception
                     SendPCInfo(bConnected, ex.ToString)
                 End Try
@@ -1299,20 +1299,20 @@ Public Class uctlprojectcost
                         SendPCInfo(bConnected, ex.ToString)
                     End Try
 
-                    Dim szMpppErrMsg As String = ""
+                    Dim szErrMsg As String = ""
 
                     Try
                         ' Takes the cost record lock ("1"), which Timer1_Tick releases with
                         ' "0". Only a failure reported as "Lock" stops the save here; any
                         ' other result goes on to the upload.
-                        bResult = LockRecord("cost", "1", szHttpPath, szProjectID, szMpppErrMsg)
-                        If bResult = False And szMpppErrMsg = "Lock" Then
+                        bResult = LockRecord("cost", "1", szHttpPath, szProjectID, szErrMsg)
+                        If bResult = False And szErrMsg = "Lock" Then
                             System.Windows.Forms.MessageBox.Show(res.GetString("CostRecordLock", culture1))
                             Exit Function
                         Else
                             ' This result is what the final bResult check reports. The outcome
                             ' of the chunked upload is shown later by Timer1_Tick.
-                            bResult = UploadDataFile(szHttpPath, szProjectID, szFileName, szMpppErrMsg)
+                            bResult = UploadDataFile(szHttpPath, szProjectID, szFileName, szErrMsg)
 
                             ws = New jaltavan.UploadFile.BufferedUpload
                             ws.ServiceURL = szHttpPath & "UploadFile.asmx"

@@ -446,7 +446,7 @@ Public Class uctlprojectlesson
         ' Reordering the toolstrip items changes which action runs.
         index = tsLesson.Items.IndexOf(e.ClickedItem)
 
-        Dim szDstFilename As String
+        Dim szUrl As String
         Dim szNewFilePath As String = Nothing
         Select Case index
         Case 0  'Preview
@@ -486,15 +486,15 @@ Public Class uctlprojectlesson
                     If Not kpmslib.CopyFileToFolder(szHttpPath, 4, szProjectID & szExtension, szNewFilePath) Then
                         MessageBox.Show(szNewFilePath)
                     End If
-                    szDstFilename = szHttpPath & "Uploads/" & szNewFilePath
-                    myWebClient.DownloadFile(szDstFilename, szLessonFile)
+                    szUrl = szHttpPath & "Uploads/" & szNewFilePath
+                    myWebClient.DownloadFile(szUrl, szLessonFile)
                     kpmslib.CopyFileToFolder(szHttpPath, 5, szNewFilePath, szNewFilePath)
 
                     If Not kpmslib.CopyFileToFolder(szHttpPath, 4, szProjectID & szExtension2, szNewFilePath) Then
                         MessageBox.Show(szNewFilePath)
                     End If
-                    szDstFilename = szHttpPath & "Uploads/" & szNewFilePath
-                    myWebClient.DownloadFile(szDstFilename, szFilename)
+                    szUrl = szHttpPath & "Uploads/" & szNewFilePath
+                    myWebClient.DownloadFile(szUrl, szFilename)
                     kpmslib.CopyFileToFolder(szHttpPath, 5, szNewFilePath, szNewFilePath)
                 Catch ex As Exception
                     kpmslib.SendPCInfo(bConnected, ex.ToString)
@@ -748,26 +748,26 @@ Public Class uctlprojectlesson
     ''' Returns the label of the first checked button in Poor-to-Excellence order, or "" when none
     ''' is checked.
     ''' </summary>
-    Private Function GetResult(ByRef rbTmp1 As jaltavan.SkinControls.SkinRadioButton, _
-                               ByRef rbTmp2 As jaltavan.SkinControls.SkinRadioButton, _
-                               ByRef rbTmp3 As jaltavan.SkinControls.SkinRadioButton, _
-                               ByRef rbTmp4 As jaltavan.SkinControls.SkinRadioButton, _
-                               ByRef rbTmp5 As jaltavan.SkinControls.SkinRadioButton _
+    Private Function GetResult(ByRef rbPoor As jaltavan.SkinControls.SkinRadioButton, _
+                               ByRef rbFair As jaltavan.SkinControls.SkinRadioButton, _
+                               ByRef rbGood As jaltavan.SkinControls.SkinRadioButton, _
+                               ByRef rbVeryGood As jaltavan.SkinControls.SkinRadioButton, _
+                               ByRef rbExcellence As jaltavan.SkinControls.SkinRadioButton _
                                ) As String
         Try
-            If rbTmp1.Checked Then
+            If rbPoor.Checked Then
                 Return "Poor"
             End If
-            If rbTmp2.Checked Then
+            If rbFair.Checked Then
                 Return "Fair"
             End If
-            If rbTmp3.Checked Then
+            If rbGood.Checked Then
                 Return "Good"
             End If
-            If rbTmp4.Checked Then
+            If rbVeryGood.Checked Then
                 Return "Very Good"
             End If
-            If rbTmp5.Checked Then
+            If rbExcellence.Checked Then
                 Return "Excellence"
             End If
         Catch ex As Exception

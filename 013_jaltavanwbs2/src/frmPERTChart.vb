@@ -102,7 +102,7 @@ Public Class frmPERTChart
             Dim nodeList1 As XmlNodeList
             Dim PV1 As Project
             Dim szProjectInfo() As String
-            Dim szStartDate As String
+            Dim szTaskNumber As String
             Dim garray1, garray2, Str3 As String()
             Dim szThisTask As String
             Dim tempStr1, Str2 As String
@@ -250,16 +250,16 @@ Public Class frmPERTChart
             Project1.Project = PV1
             i = 1
             For i = 1 To nodeList1.Count - 1
-                szStartDate = garray2(i)
+                szTaskNumber = garray2(i)
                 nDot = 1
                 nCount = 0
                 ' The indent level is the number of dots in the task number; for example,
                 ' "2.1.3" has two dots and is indented twice.
                 Do While (nDot > 0)
-                    nDot = szStartDate.IndexOf(".")
+                    nDot = szTaskNumber.IndexOf(".")
                     If nDot > 0 Then
                         nCount = nCount + 1
-                        szStartDate = szStartDate.Substring(nDot + 1, szStartDate.Length - nDot - 1)
+                        szTaskNumber = szTaskNumber.Substring(nDot + 1, szTaskNumber.Length - nDot - 1)
                     Else
                         Exit Do
                     End If
@@ -271,11 +271,11 @@ Public Class frmPERTChart
                 End If
                 ' The first sorted task has no predecessor, so it is given no dependencies.
                 If i > 1 Then
-                    szStartDate = RetrieveXMLString("AfterTask", garray1(i), "[", "]")
+                    szTaskNumber = RetrieveXMLString("AfterTask", garray1(i), "[", "]")
 
                     For m = 1 To nodeList1.Count - 1
 
-                        If garray2(m) = szStartDate Then
+                        If garray2(m) = szTaskNumber Then
 
                             ' Strips the "<task number>-" prefix. A dependency is added only
                             ' when the remaining value is "False".

@@ -115,7 +115,7 @@ Partial Public Class uctlProjectChart
         Dim arrTo(), arrToTaskNo(), arrFrom(), arrFromTaskNo() As String
         Dim nodeTask As String
         Dim sTasks() As Task
-        Dim lsaos As Integer
+        Dim nPos As Integer
         Dim szField As String, nLevel As Integer, subindex As Integer
         Dim assignedPerson As String, haveTaskDue As Boolean
         Dim arrTaskNo() As String
@@ -186,16 +186,16 @@ Partial Public Class uctlProjectChart
                 ' runs to the next "</Data>".
                 lsfound = nodeTask.IndexOf("Expanded")     'the XML data from Netron does not have attribute,so get it from Data
                 nodeTask = nodeTask.Substring(lsfound + 10)
-                lsaos = nodeTask.IndexOf("</Data>")
-                arrTaskNo(i - 1) = nodeTask.Substring(0, lsaos)  'store the parent status to decide which task is parnet task
+                nPos = nodeTask.IndexOf("</Data>")
+                arrTaskNo(i - 1) = nodeTask.Substring(0, nPos)  'store the parent status to decide which task is parnet task
                 lsfound = nodeTask.IndexOf("Note")
                 nodeTask = nodeTask.Substring(lsfound + 5)
-                lsaos = nodeTask.IndexOf("</Data>")
+                nPos = nodeTask.IndexOf("</Data>")
                 arrFromTaskNo(i - 1) = kpmslib.RetrieveXMLString("TaskNo", nodeTask, "[", "]")
-                arrFrom(i - 1) = arrFromTaskNo(i - 1) + "                " + nodeTask.Substring(0, lsaos)
+                arrFrom(i - 1) = arrFromTaskNo(i - 1) + "                " + nodeTask.Substring(0, nPos)
                 lsfound = nodeTask.IndexOf("Expanded")
                 nodeTask = nodeTask.Substring(lsfound + 10)
-                lsaos = nodeTask.IndexOf("</Data>")
+                nPos = nodeTask.IndexOf("</Data>")
                 ' Each entry becomes task number, "-", Expanded flag, e.g. "1.2-False". It then
                 ' sorts with the other arrays, and the flag can be split off after the first "-".
                 arrTaskNo(i - 1) = arrFromTaskNo(i - 1) & "-" & arrTaskNo(i - 1)
@@ -215,9 +215,9 @@ Partial Public Class uctlProjectChart
                 pro.Tasks.Add(sTasks(i - 1))
                 bFound = False
                 If bGenerate And nValue <= 3 Then
-                    For lsaos = 0 To lefound - 1
-                        If arrFromTaskNo(i) = arrToTaskNo(lsaos) And Not arrFromTaskNo(i) Is Nothing And arrFromTaskNo(i) <> "" Then
-                            szDue = arrTo(lsaos)
+                    For nPos = 0 To lefound - 1
+                        If arrFromTaskNo(i) = arrToTaskNo(nPos) And Not arrFromTaskNo(i) Is Nothing And arrFromTaskNo(i) <> "" Then
+                            szDue = arrTo(nPos)
                             bFound = True
                             Exit For
                         End If

@@ -216,19 +216,19 @@ Partial Public Class uctlProjectChart
     Public Sub DownloadFile(ByVal szFile As String, Optional ByVal blDisplay As Boolean = True)
         Dim webClient As New WebClient()
         Dim szSourceFile As String
-        Dim szZipFile As String
+        Dim szStagedName As String
         Try
-            ' When the call returns False, szZipFile holds the text to show. The download below is
+            ' When the call returns False, szStagedName holds the text to show. The download below is
             ' still attempted with that value.
-            If CopyFileToFolder(szHttpPath, 4, szProjectID + szExtension, szZipFile) = False Then
+            If CopyFileToFolder(szHttpPath, 4, szProjectID + szExtension, szStagedName) = False Then
                 If blDisplay = True Then
-                    MessageBox.Show(szZipFile)
+                    MessageBox.Show(szStagedName)
                 End If
             End If
-            szSourceFile = szHttpPath + "Uploads/" + szZipFile
+            szSourceFile = szHttpPath + "Uploads/" + szStagedName
             ' WebClient.DownloadFile overwrites szFile if it already exists.
             webClient.DownloadFile(szSourceFile, szFile)
-            CopyFileToFolder(szHttpPath, 5, szZipFile, szZipFile)
+            CopyFileToFolder(szHttpPath, 5, szStagedName, szStagedName)
         Catch ex As Exception
             If blDisplay = True Then
                 SendPCInfo(bConnected, ex.ToString)
