@@ -19,7 +19,7 @@ Public Class ProjectChartTests
     ''' 1.2, Bob, fixed cost 500); Ship (3 after the summary task 1). The PERT table gives expected
     ''' durations for 1.1, 1.2 and 2. The chart is generated with the expected durations.
     ''' </summary>
-    Private Shared Function GeneratedChart(f As jaltavan.frmMainForm, Optional create As Boolean = True) As uctlProjectChart
+    Friend Shared Function GeneratedChart(f As jaltavan.frmMainForm, Optional create As Boolean = True) As uctlProjectChart
         Const id As String = "P1"
         If create Then
             NewDataDir()
@@ -56,7 +56,7 @@ Public Class ProjectChartTests
         CallPrivate(c, "tsChart_ItemClicked", c.tsChart, New ToolStripItemClickedEventArgs(item))
     End Sub
 
-    Private Shared Sub ShowTab(c As uctlProjectChart, index As Integer)
+    Friend Shared Sub ShowTab(c As uctlProjectChart, index As Integer)
         c.JaltavanTabControl1.SelectTab(index)
         CallPrivate(c, "JaltavanTabControl1_Selected", c.JaltavanTabControl1, New TabControlEventArgs(c.JaltavanTabControl1.TabPages(index), index, TabControlAction.Selected))
     End Sub

@@ -45,6 +45,7 @@ Public Class PERT
     Private nWidth As Integer = 70
     Private nHeight As Integer = 50
     Private nCurrentItem As Integer
+    Private tMenuPoint As Point
     Private bStart As Boolean = False
     Private szTmp() As String
     Private nSize As Integer = 0
@@ -103,6 +104,11 @@ Public Class PERT
                 SendPCInfo(bConnected, ex.ToString())
             End Try
         End If
+    End Sub
+
+    Private Sub picCanvas_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles picCanvas.MouseDown
+        ' Edit Task in the right-click menu edits the box clicked here.
+        tMenuPoint = e.Location
     End Sub
 
     Private Sub picCanvas_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles picCanvas.MouseMove
@@ -211,6 +217,8 @@ Public Class PERT
             ' FindStartAndFinishTasks replaces this through its ByRef parameter before it is read.
             StartDate = Now()
             nMergeX = 0
+            ' The hover starts afresh with each drawing: the old index may name a deleted task.
+            nCurrentItem = 0
             ' An upper bound of Tasks.Count gives one more slot than there are tasks. The extra
             ' slot stays at location 0,0, which is why callers also require nItem < Tasks.Count.
             ReDim nTmpLoc(Project1.Tasks.Count)
@@ -250,10 +258,13 @@ Public Class PERT
                 If Not (nIndex = 0) And bStartX = True Then
                     If Project1.Tasks.Item(nIndex).Dependencies.Count > 0 Then
                         nTmpX = Project1.Tasks.Item(nIndex).Dependencies.Item(0).DependentOfTask.Index
-                        ' A top-level task goes one column right of its first predecessor. The
-                        ' predecessor must come earlier in task order; otherwise its slot is still
-                        ' zero and the task lands in column 1.
+                        ' A top-level task goes one column right of its first predecessor, on a
+                        ' new row if an earlier task holds that slot. The predecessor must come
+                        ' earlier in task order; otherwise its slot is still zero and the task
+                        ' lands in column 1.
                         nCountX = nTmpLoc(nTmpX).nX + 1
+                        If nTmpLoc.Take(nIndex).Any(Function(l) l.nX = nCountX And l.nY = nCountY) Then nCountY += 1
+                        If nCountX > nMergeX Then nMergeX = nCountX
                     Else
                         nCountY += 1
                         bFirst = False
@@ -407,8 +418,7 @@ Public Class PERT
             Dim nItem As Integer
             Dim frm As TaskView
             Try
-                Dim tPoint As Point = PointToClient(Cursor.Position)
-                nItem = GetObject(tPoint.X, tPoint.Y)
+                nItem = GetObject(tMenuPoint.X, tMenuPoint.Y)
                 If (nItem <> -1 And nItem < Project1.Tasks.Count) Then
                     If Project1.Tasks.Item(nItem).Parent IsNot Nothing Then
                         frm = New TaskView
@@ -577,27 +587,23 @@ Public Class PERT
     End Function
 
     ''' <summary>
-    ''' This backward pass starts from the last activity in list order, whose Let is set to its own
-    ''' Eet. A Let of 0 counts as unset, so the first successor's Lst seeds it and later successors
-    ''' can only lower it. Continuing the example: B gets Let 5, Lst 3, and A gets Let 3, Lst 0.
+    ''' This backward pass seeds each activity's Let with the project end, the largest Eet, and
+    ''' lowers it to the smallest Lst among its successors, so an activity without successors
+    ''' keeps the project end. Continuing the example: B gets Let 5, Lst 3, and A gets Let 3, Lst 0.
     ''' </summary>
     Private Shared Function WalkListAback(ByVal list As Activity()) As Activity()
-        list(na - 1).Let = list(na - 1).Eet
-        list(na - 1).Lst = list(na - 1).Let - list(na - 1).Duration
-        For p As Integer = na - 2 To 0 Step -1
+        Dim nEnd As Double = list.Max(Function(x) x.Eet)
+        For p As Integer = na - 1 To 0 Step -1
+            list(p).Let = nEnd
             If list(p).Successors IsNot Nothing Then
                 Dim act As Activity
                 For Each act In list(p).Successors
-                    If list(p).Let = 0 Then
+                    If list(p).Let > act.Lst Then
                         list(p).Let = act.Lst
-                    Else
-                        If list(p).Let > act.Lst Then
-                            list(p).Let = act.Lst
-                        End If
                     End If
                 Next
-                list(p).Lst = list(p).Let - list(p).Duration
             End If
+            list(p).Lst = list(p).Let - list(p).Duration
         Next
         Return list
     End Function
