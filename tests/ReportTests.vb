@@ -123,10 +123,13 @@ Public Class ReportTests
         Dim f = NewMainForm()
         Dim p1 As String = CreateProject(f, "P1", Date.Today.AddDays(-10), Date.Today.AddDays(30))
         SetFigures(p1, "P1", {"40%", "3d", "In Progress", "01/02/2024", "02/20/2024?", "60h"}, {"1200", "500", "100", "1000"})
+        ' Planned 1 to 31 March 2024 and finished on plan.
+        Dim p3 As String = CreateProject(f, "P3", #3/1/2024#, #3/31/2024#)
+        SetFigures(p3, "P3", {"100%", "0d", "Completed", "03/01/2024", "03/31/2024?", "0h"}, {"1000", "1000", "100", "1000"})
         ' Planned in zero days, a day ago.
         Dim p2 As String = CreateProject(f, "P2", Date.Today.AddDays(-1), Date.Today.AddDays(-1))
         SetFigures(p2, "P2", {"50%", "0d", "In Progress", "01/03/2024", "01/04/2024", "8h"}, {"300", "200", "100", "1000"})
-        PickProjects(f.ProjectStatusReportsToolStripMenuItem, "P1", "P2")
+        PickProjects(f.ProjectStatusReportsToolStripMenuItem, "P1", "P2", "P3")
         Assert.Equal(p2, jaltavan.App.gtxt_ProjectPath)
         Dim rpt = Application.OpenForms.OfType(Of jaltavan.CurrentResourcesReport)().Single()
         Try
@@ -138,9 +141,12 @@ Public Class ReportTests
                 "02/20/2024", "3d", "60h", n(0.8), n(1.6), n(-100), n(150), n(1250), n(750), n(-250)})
             ' EV = 500, PV = the whole 1000 a day after the zero-day plan, AC = 200; no finish shown.
             Dim row2 As String = String.Join("|", {n(2.5), n(0.5), n(300), n(-500), n(400), n(200), n(600)})
-            Dim r1 As Integer = If(g.Cell(1, 1).Text = "P1", 1, 2), r2 As Integer = 3 - r1
+            Dim row = Function(id As String) Array.IndexOf(Column(g, 1), id) + 1
+            Dim r1 As Integer = row("P1"), r2 As Integer = row("P2")
             Assert.Equal(row1, Texts(g, r1))
             Assert.Equal(row2, Texts(g, r2, 10))
+            ' P3's PV is the whole budget long after its planned finish, so SPI 1 and SV 0.
+            Assert.Equal(String.Join("|", {n(1), n(1), n(0), n(0), n(1000), n(0), n(0)}), Texts(g, row("P3"), 10))
             Assert.Equal("", g.Cell(r2, 7).Text)
             rpt.tsGenerate.PerformClick()
             Assert.Equal(row1, Texts(g, r1))

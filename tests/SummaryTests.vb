@@ -94,17 +94,15 @@ Public Class SummaryTests
         g.Cell(1, 11).Text = "Resolved"
         Assert.Contains("No. of Change Requests=Opened : 0    Closed : 1     Pending : 2     Resolved : 1     Other : 1", Visit(f))
 
-        ' The chart's dates (its finish "?" dropped): of the budget 1000 the planned value is the
-        ' share of the days gone; earned 600, costs 1200.
+        ' The chart's dates; its planned finish is past, so the planned value is the whole budget
+        ' 1000; earned 600, costs 1200.
         Dim s = f.UCtlProjectsummary2, proj = c.Project1.Project
-        Dim start = CDate(proj.StartString.TrimEnd("?"c)), finish = CDate(proj.FinishString.TrimEnd("?"c))
-        Dim pv As Long = DateDiff(DateInterval.Day, start, Now) * 1000 / DateDiff(DateInterval.Day, start, finish)
         Assert.Equal({proj.StartString, proj.FinishString, "60%", "1000", "1200", "In Progress"},
                      {s.txtExpectedStartDate.Text, s.txtExpectedCompletionDate.Text, s.txtPercentageofCompletion.Text, s.txtPlannedCost.Text, s.txtActualCost.Text, s.txtStatus.Text})
-        Assert.Equal({"-600.00", String.Format("{0:f}", 600 - pv), "0.50", String.Format("{0:f}", 600 / pv), "2000.00", "800.00", "-1000.00"},
+        Assert.Equal({"-600.00", "-400.00", "0.50", "0.60", "2000.00", "800.00", "-1000.00"},
                      {s.txtCostVariance.Text, s.txtScheduleVariance.Text, s.txtCPI.Text, s.txtSPI.Text, s.txtEAC.Text, s.txtETC.Text, s.txtVAC.Text})
-        ' Warnings beside the negative CV, SV and VAC only.
-        Assert.Equal({False, False, True, True, False, False, True},
+        ' Warnings beside the CPI and SPI below 1 and the negative CV, SV and VAC.
+        Assert.Equal({True, True, True, True, False, False, True},
                      {s.pb1, s.pb2, s.pb3, s.pb4, s.pb5, s.pb6, s.pb7}.Select(Function(p) p.Image IsNot Nothing AndAlso p.Image Is p.InitialImage).ToArray())
         ' The performance bar shows the percentage and can't be dragged away from it.
         Assert.Equal(60, s.tbPerformance.Value)

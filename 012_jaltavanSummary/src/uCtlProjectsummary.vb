@@ -119,9 +119,9 @@ Public Class uCtlProjectsummary
             ' If the finish is on or before the start, the count is zero or negative. The planned
             ' value then stays 0 and SPI shows NIL.
             lngOriginalWorkDays = DateDiff(DateInterval.Day, expectedStart, expectedFinish)
-            ' Elapsed days keep growing after the planned finish, so the planned value can exceed
-            ' the budget. If the start is in the future, the count is negative.
-            lngPlannedWorkDays = DateDiff(DateInterval.Day, expectedStart, Date.Now)
+            ' Elapsed days are held between 0 and the planned length, so the planned value stays
+            ' between 0 and the budget.
+            lngPlannedWorkDays = Math.Max(Math.Min(DateDiff(DateInterval.Day, expectedStart, Date.Now), lngOriginalWorkDays), 0)
 
             txtPercentageofCompletion.Text = szPercentage
             If txtPercentageofCompletion.Text <> "" Then
@@ -212,12 +212,12 @@ Public Class uCtlProjectsummary
             txtExpectedStartDate.Enabled = False
             txtEstimatedDelay.Enabled = False
             txtRemainingWork.Enabled = False
-            ' A negative value shows the InitialImage icon. A non-negative value or NIL shows
-            ' ErrorImage, which the designer sets to Nothing, so the box is blank. The text was
-            ' written with "{0:f}" in the current culture, and Double.Parse reads it back in the
-            ' same culture.
+            ' A CPI or SPI below 1, or any other negative value, shows the InitialImage icon. Any
+            ' other value or NIL shows ErrorImage, which the designer sets to Nothing, so the box
+            ' is blank. The text was written with "{0:f}" in the current culture, and Double.Parse
+            ' reads it back in the same culture.
             If txtCPI.Text <> "" And txtCPI.Text <> "NIL" Then
-                If Double.Parse(txtCPI.Text) < 0 Then
+                If Double.Parse(txtCPI.Text) < 1 Then
                     pb1.Image = pb1.InitialImage
                 Else
                     pb1.Image = pb1.ErrorImage
@@ -227,7 +227,7 @@ Public Class uCtlProjectsummary
             End If
             pb1.Update()
             If txtSPI.Text <> "" And txtSPI.Text <> "NIL" Then
-                If Double.Parse(txtSPI.Text) < 0 Then
+                If Double.Parse(txtSPI.Text) < 1 Then
                     pb2.Image = pb2.InitialImage
                 Else
                     pb2.Image = pb2.ErrorImage

@@ -344,10 +344,11 @@ Public Class CurrentResourcesReport
                     dtExpectedCompletion = Convert.ToDateTime(szExpectedCompletionDate(0))
 
                     ' nDayDiff is the planned length in days and nTimeGap is the days elapsed
-                    ' since the expected start. They are set only when ProjectTable exists, so
-                    ' otherwise they keep the previous project's values.
+                    ' since the expected start, held between 0 and that length (at least one
+                    ' day). They are set only when ProjectTable exists, so otherwise they keep
+                    ' the previous project's values.
                     nDayDiff = DateDiff(DateInterval.Day, dtExpectedStart, dtExpectedCompletion)
-                    nTimeGap = DateDiff(DateInterval.Day, dtExpectedStart, Date.Now)
+                    nTimeGap = Math.Max(Math.Min(DateDiff(DateInterval.Day, dtExpectedStart, Date.Now), Math.Max(nDayDiff, 1)), 0)
 
 
                 End If
@@ -419,8 +420,8 @@ Public Class CurrentResourcesReport
 
                     coTotalCost = Convert.ToDouble(szButget(0))
                     ' Planned value is the budget prorated by elapsed days. For example, a budget
-                    ' of 1000, 10 days elapsed and a 40-day plan give 250. A plan of zero days
-                    ' counts as one day.
+                    ' of 1000, 10 days elapsed and a 40-day plan give 250; after the planned
+                    ' finish it is 1000. A plan of zero days counts as one day.
                     coPlannedWorkAtDate = (nTimeGap * coTotalCost) / Math.Max(nDayDiff, 1)
                     ' This is the budget times the stripped percentage figure over 100. For
                     ' example, 1000 and "40" give 400, and an empty percentage gives 0.
