@@ -106,6 +106,27 @@ Public Class MainFormProjectTests
     End Sub
 
     <Fact>
+    Public Sub CreateProjectCancelKeepsTheProjectAsItWasAndCreateEnablesItsReports()
+        NewDataDir()
+        Dim f = NewMainForm()
+        CreateProject(f, "P1", #1/1/2024#, #3/1/2024#)
+        Dim cancel = Sub()
+                         WhenShown(Of jaltavan.frmCreateProject)(Sub(d) d.btCancel.PerformClick())
+                         ClickToolbar(f, f.tsCreate)
+                     End Sub
+        ' An unsaved charter title survives Cancel; a closed project stays closed.
+        f.Uctlprojectcharter2.txtProjectTitle.Text = "Bridge"
+        cancel()
+        Assert.Equal("Bridge", f.Uctlprojectcharter2.txtProjectTitle.Text)
+        ClickToolbar(f, f.tsClose)
+        cancel()
+        Assert.False(f.XpPanel1.Enabled)
+        ' Once a project is created, Report > Current Project is available, as after Open.
+        CreateProject(f, "P2", #1/1/2024#, #3/1/2024#)
+        Assert.True(f.CurrentProjectMenu.Enabled)
+    End Sub
+
+    <Fact>
     Public Sub OpenProjectListsTheProjectsAndOpensTheChosenOne()
         Dim dataDir As String = NewDataDir()
         Dim f = NewMainForm()

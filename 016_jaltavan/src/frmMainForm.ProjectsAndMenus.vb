@@ -445,15 +445,18 @@ Partial Public Class frmMainForm
 
     Private Sub CreateProject()
         Dim frmCreateProject As New frmCreateProject
+        Dim szProjectID As String = gtxt_ProjectID
 
         frmCreateProject.ShowDialog()
-        ' The dialog is expected to leave gtxt_ProjectID set when a project was created. An empty
-        ' ID means nothing is enabled or saved.
-        If gtxt_ProjectID <> "" Then
+        ' The dialog sets gtxt_ProjectID to the new project's ID only when it created one; Cancel
+        ' leaves the open (or closed) project's ID and a failure empties it, and then nothing is
+        ' enabled or saved.
+        If gtxt_ProjectID <> "" And gtxt_ProjectID <> szProjectID Then
             XpPanel1.Enabled = True
             tsKA.Enabled = True
             tsSaveAll.Enabled = True
             mnuSaveProject.Enabled = True
+            CurrentProjectMenu.Enabled = True
             Me.tvProject1.Nodes(0).Nodes(0).Text = gtxt_ProjectID.Trim
             tvProject1.ExpandAll()
             ' Marks refresh entries 0 through 10.
