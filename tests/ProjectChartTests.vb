@@ -109,18 +109,25 @@ Public Class ProjectChartTests
         Assert.Equal(2, c.Project1.Project.Resources.Count)
     End Sub
 
+    ''' <summary>
+    ''' Update Task records progress, a fixed cost and the actual dates, and keeps a Finish moved
+    ''' from 4 to 9 Jan, the duration following it; Milestone ticked and then Cancel changes nothing.
+    ''' </summary>
     <Fact>
-    Public Sub UpdateTaskRecordsProgressFixedCostAndActualDates()
+    Public Sub UpdateTaskRecordsProgressFixedCostActualDatesAndAMovedFinish()
         Dim c = GeneratedChart(NewMainForm())
         Dim sketch As Task = Tasks(c)(1)
+        Dim span = Function() String.Format("{0:MM-dd} {1}", sketch.Finish, sketch.DurationString)
         c.Project1.SelectedTask = sketch
         WhenShown(Of TaskView)(Sub(d)
                                    d.nuCompleted.Value = 40
                                    d.rbFixed.Checked = True
                                    d.txtCost.Text = "250"
+                                   d.dtFinish.Value = d.dtFinish.Value.AddDays(5)
                                    d.btOK.PerformClick()
                                End Sub)
         c.UpdateTaskToolStripMenuItem.PerformClick()
+        Assert.Equal("01-09 7d?", span())
         Assert.Equal(40.0, sketch.PercentCompleted)
         Assert.Equal("In Progress", sketch.StatusString)
         Assert.Equal("250", Field(sketch.Tag, "cost"))
@@ -138,6 +145,13 @@ Public Class ProjectChartTests
         Assert.Equal(40D, shown)
         Assert.Equal("Completed", sketch.StatusString)
         Assert.NotEqual("", Field(sketch.Tag, "actualfinish"))
+
+        WhenShown(Of TaskView)(Sub(d)
+                                   d.chkMilestone.Checked = True
+                                   d.btCancel.PerformClick()
+                               End Sub)
+        c.UpdateTaskToolStripMenuItem.PerformClick()
+        Assert.Equal("01-09 7d?", span())
     End Sub
 
     <Fact>

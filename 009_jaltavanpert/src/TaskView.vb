@@ -19,7 +19,6 @@ Public Class TaskView
         ' A milestone saves only start, name and the flag. Finish, assignments, work, notes,
         ' priority, constraints, status and Tag keep their old values.
         If chkMilestone.Checked = False Then
-            TmpTask.Finish = dtFinish.Value
             Dim bFound As Boolean = False
             ' Adds each selected name not yet assigned. Matching is by name only, and a new
             ' Resource is built from that name.
@@ -53,8 +52,11 @@ Public Class TaskView
 
             Next
 
-            If txtDuration.Text <> "" Then
+            ' A changed Duration sets the task's length; otherwise Finish does.
+            If txtDuration.Text <> "" And txtDuration.Text <> TmpTask.DurationString Then
                 TmpTask.DurationString = txtDuration.Text
+            Else
+                TmpTask.Finish = dtFinish.Value
             End If
             If txtCompletedWork.Text <> "" Then
                 TmpTask.CompletedWorkString = txtCompletedWork.Text
@@ -201,10 +203,11 @@ Public Class TaskView
     End Sub
 
     ''' <summary>
-    ''' Writes to the task at once rather than on OK, then reloads the fields from the values the
-    ''' task gives for the new state.
+    ''' Reloads the fields from the values the task gives for the new state, then puts the task's
+    ''' flag back: the task changes only on OK.
     ''' </summary>
     Private Sub chkMilestone_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkMilestone.CheckedChanged
+        Dim bMilestone As Boolean = TmpTask.Milestone
         TmpTask.Milestone = chkMilestone.Checked
         txtDuration.Text = TmpTask.DurationString
         txtCompletedWork.Text = TmpTask.CompletedWorkString
@@ -212,6 +215,7 @@ Public Class TaskView
         txtWork.Text = TmpTask.WorkString
         txtCost.Text = TmpTask.CostString
         dtFinish.Value = TmpTask.Finish
+        TmpTask.Milestone = bMilestone
     End Sub
 
     ''' <summary>
