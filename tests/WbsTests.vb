@@ -253,6 +253,35 @@ Public Class WbsTests
     End Sub
 
     ''' <summary>
+    ''' Twelve tasks on one level keep the order of their numbers, 2 before 10, in the PERT
+    ''' dialog's Gantt and in the chart generated from the WBS.
+    ''' </summary>
+    <Fact>
+    Public Sub TwelveTasksAreChartedInTheOrderOfTheirNumbers()
+        NewDataDir()
+        Dim f = NewMainForm()
+        CreateProject(f, "P1", #1/1/2024#, #6/30/2024#)
+        Dim w = Wbs(f)
+        For i = 1 To 12
+            AddChild(w, "Project - P1")
+        Next
+        Dim pertOrder As String = Nothing
+        Pert(w, Sub(d)
+                    WhenShown(Of frmPERTChart)(Sub(c)
+                                                   pertOrder = String.Join(",", c.pvWA.Project.Tasks.Select(Function(t) t.Name))
+                                                   c.Close()
+                                               End Sub)
+                    Tool(d.tsPERT, d.tsGanttChart)
+                End Sub)
+        Dim chart = f.UctlProjectChart1
+        CallPrivate(f, "SelectedKnowledgeArea", "Chart", 0)
+        Tool(chart.tsChart, chart.tsGenerate)
+        Dim order As String = String.Join(",", Enumerable.Range(1, 12).Select(Function(i) "Task " & i))
+        Assert.Equal(order, pertOrder)
+        Assert.Equal(order, String.Join(",", chart.Project1.Project.Tasks.Select(Function(t) t.Name)))
+    End Sub
+
+    ''' <summary>
     ''' The weighted duration is (P*wP + E*wE + O*wO) / (wP + wE + wO): first with the usual PERT
     ''' weights 1, 4, 1 (none saved yet), then with the weights saved through frmWeight. Save
     ''' writes the rows to the summary, and the next PERT dialog reads them back.

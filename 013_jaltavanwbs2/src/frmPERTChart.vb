@@ -155,8 +155,7 @@ Public Class frmPERTChart
                 tempStr1 = tempStr1.Substring(nPlace + 5)
                 nDot = tempStr1.IndexOf("</Data>")
                 garray2(i - 1) = kpmslib.RetrieveXMLString("TaskNo", tempStr1, "[", "]")
-                ' Each entry starts with its task number. The sort compares text, so "1.10"
-                ' comes before "1.2".
+                ' Each entry starts with its task number.
                 garray1(i - 1) = garray2(i - 1) + "                " + tempStr1.Substring(0, nDot)
 
                 nPlace = tempStr1.IndexOf("Expanded")
@@ -164,10 +163,12 @@ Public Class frmPERTChart
                 nDot = tempStr1.IndexOf("</Data>")
                 Str3(i - 1) = garray2(i - 1) + "-" + Str3(i - 1)
             Next
-            ' garray1 and Str3 are sorted by the task numbers, so all three stay aligned.
-            Array.Sort(CType(garray2.Clone(), String()), garray1)
-            Array.Sort(CType(garray2.Clone(), String()), Str3)
-            Array.Sort(garray2)
+            ' garray1 and Str3 are sorted by the task numbers, so all three stay aligned. Each part
+            ' of a task number is padded to nine digits, so "1.2" comes before "1.10".
+            Dim szSortKey() As String = Array.ConvertAll(garray2, Function(s) If(s Is Nothing, s, String.Join(".", s.Split("."c).Select(Function(p) p.PadLeft(9, "0"c)))))
+            Array.Sort(CType(szSortKey.Clone(), String()), garray1)
+            Array.Sort(CType(szSortKey.Clone(), String()), Str3)
+            Array.Sort(szSortKey, garray2)
 
             For i = 1 To nodeList1.Count - 1
                 Task1(i - 1) = New Task(RetrieveXMLString("TaskDescription", garray1(i), "[", "]"))

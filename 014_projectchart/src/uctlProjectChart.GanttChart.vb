@@ -202,10 +202,12 @@ Partial Public Class uctlProjectChart
             Next
             ' The three arrays are sorted by task number together, so each task stays at the same
             ' index in all three. The spare last slot is Nothing and sorts first, so sorted entry i
-            ' belongs to sTasks(i - 1). Task numbers sort as strings, so "1.10" comes before "1.2".
-            Array.Sort(CType(arrFromTaskNo.Clone(), String()), arrFrom)
-            Array.Sort(CType(arrFromTaskNo.Clone(), String()), arrTaskNo)
-            Array.Sort(arrFromTaskNo)
+            ' belongs to sTasks(i - 1). Each part of a task number is padded to nine digits, so
+            ' "1.2" comes before "1.10".
+            Dim arrSortKey() As String = Array.ConvertAll(arrFromTaskNo, Function(s) If(s Is Nothing, s, String.Join(".", s.Split("."c).Select(Function(p) p.PadLeft(9, "0"c)))))
+            Array.Sort(CType(arrSortKey.Clone(), String()), arrFrom)
+            Array.Sort(CType(arrSortKey.Clone(), String()), arrTaskNo)
+            Array.Sort(arrSortKey, arrFromTaskNo)
             i = 1
             haveTaskDue = False
             For i = 1 To nl.Count - 1
