@@ -1,4 +1,6 @@
 Imports System.Drawing.Printing
+Imports DlhSoft.ProjectManagement.Framework
+Imports jaltavan.pert
 Imports jaltavan.PrintControl
 Imports Xunit
 
@@ -103,6 +105,55 @@ Public Class PrintControlTests
     End Sub
 
     ''' <summary>
+    ''' A scrolled control prints whole, from its top: the PERT network (six rows of tasks),
+    ''' scrolled down, previews the page it previews unscrolled, top row included.
+    ''' </summary>
+    <Fact>
+    Public Sub AScrolledControlPrintsFromItsTop()
+        Dim pro As New Project With {.Start = #1/1/2024#}
+        For Each name In {"A", "B", "C", "D", "E", "F"}
+            pro.Tasks.Add(New Task(name))
+        Next
+        Dim host As New Form With {.Size = New Size(1000, 800)}
+        Dim pert As New PERT With {.Dock = DockStyle.Fill, .Project1 = pro}
+        host.Controls.Add(pert)
+        host.Show()
+        pert.GenPERT2()
+        ' The chart's Preview calls PrintPreviewPERT, which shows the print form without waiting.
+        Dim ink = Function()
+                      Dim printed As Object = Nothing
+                      Dim page = PrintFormPages(Sub()
+                                                    pert.PrintPreviewPERT()
+                                                    Pump(Function() Not Application.OpenForms.OfType(Of PrintDocumentForm)().Any())
+                                                End Sub, printed)(0)
+                      Return Pixels(page, Color.Black, Band, page.Height - Band, 0, page.Width)
+                  End Function
+        Dim unscrolled = ink()
+        ' Under Mono the scroll bar comes back with the message loop after the print form.
+        Pump(Function() pert.VerticalScroll.Visible)
+        pert.AutoScrollPosition = New Point(0, 600)
+        Assert.Equal(unscrolled, ink())
+        host.Dispose()
+    End Sub
+
+    ''' <summary>A tree prints only the rows it shows: none under a collapsed grandparent.</summary>
+    <Fact>
+    Public Sub ACollapsedTreePrintsOnlyItsShownRows()
+        Dim host As New Form
+        Dim tree As New TreeView With {.Dock = DockStyle.Fill}
+        host.Controls.Add(tree)
+        Dim lead = tree.Nodes.Add("Project Team").Nodes.Add("lead")
+        For i = 1 To 100
+            lead.Nodes.Add("member " & i)
+        Next
+        host.Show()
+        tree.ExpandAll()
+        tree.Nodes(0).Collapse()
+        Assert.Single(RenderPages(New PrintDocumentForm(tree).Controls.OfType(Of PrintPreviewControl)().Single().Document))
+        host.Dispose()
+    End Sub
+
+    ''' <summary>
     ''' Printed (tsbPrint, to the default printer), each page has its header and its page
     ''' number where the first page has them: each page is drawn at the first page's scale.
     ''' </summary>
@@ -126,6 +177,30 @@ Public Class PrintControlTests
                 Next
                 Assert.Equal(CStr(n), words(words.FindIndex(Function(w) w.Text = "Page") + 1).Text)
             Next
+        Finally
+            Close(p)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Printed, a range of pages 2 to 3 sends those two pages alone; the preview keeps every page
+    ''' and the page count.
+    ''' </summary>
+    <Fact>
+    Public Sub PrintSendsOnlyThePagesOfTheRange()
+        Dim p = OpenPreview()
+        Try
+            p.Form.Show()
+            Pump(Function() p.Settings.TotalPages = 4)
+            p.Settings.PrintRange = PrintRange.SomePages
+            p.Settings.FromPage = 2
+            p.Settings.ToPage = 3
+            Dim before() As String = PrintedFiles()
+            p.Form.Controls.OfType(Of ToolStrip)().Single().Items("tsbPrint").PerformClick()
+            Dim pages = PrintedPages(before)
+            Assert.Equal({"2", "3"}, pages.Select(Function(page) page.Words(page.Words.FindIndex(Function(w) w.Text = "Page") + 1).Text))
+            Assert.Equal(4, p.Settings.TotalPages)
+            Assert.Equal(4, RenderPages(p.Document).Length)
         Finally
             Close(p)
         End Try

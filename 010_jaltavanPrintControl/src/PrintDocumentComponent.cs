@@ -115,6 +115,16 @@ namespace jaltavan.PrintControl
 
         private void OnPrintPage(object sender, PrintPageEventArgs e)
         {
+            // Printed (not previewed), a page range sends only FromPage to ToPage: the pages
+            // before it are passed over here, and the print ends after ToPage.
+            bool range = !PrintController.IsPreview && _printDocumentSettings.PrintRange != PrintRange.AllPages;
+            while (range && _pageCounter < _printDocumentSettings.FromPage)
+            {
+                _printedheight += e.MarginBounds.Height - OverlapArea;
+                _pageCounter++;
+                _pageTotal++;
+            }
+
             // Each page enlarges the control, captures it and restores it, so the on-screen layout
             // is unchanged between pages; _printedheight carries the progress from one page to the
             // next.
@@ -152,6 +162,7 @@ namespace jaltavan.PrintControl
 
                 _controlToPrint.Size = saveSize;
             }
+            ScrollToTop();
 
             int originalWidth = _width;
             int originalHeight = _height;
@@ -166,8 +177,10 @@ namespace jaltavan.PrintControl
             }
 
             // A further page is needed only while the scaled height left after _printedheight
-            // exceeds one margin height; stretching always prints on a single page.
-            if (originalHeight - _printedheight > e.MarginBounds.Height && !StretchControl)
+            // exceeds one margin height; stretching always prints on a single page, and a printed
+            // range ends at ToPage.
+            if (originalHeight - _printedheight > e.MarginBounds.Height && !StretchControl
+                && !(range && _pageCounter >= _printDocumentSettings.ToPage))
             {
                 e.HasMorePages = true;
             }
@@ -384,6 +397,7 @@ namespace jaltavan.PrintControl
 
                 _controlToPrint.Size = saveSize;
             }
+            ScrollToTop();
 
             Bitmap bm = new Bitmap(_width, _height);
             DrawControl(_controlToPrint, bm);
@@ -422,8 +436,8 @@ namespace jaltavan.PrintControl
 
                     int maxRight = 0;
                     int totalHeight = 0;
-                    // Only nodes whose parent is expanded count, so the height reflects what is
-                    // currently shown; collapsed children are excluded.
+                    // Only nodes whose ancestors are all expanded count, so the height reflects
+                    // what is currently shown; nodes under a collapsed node are excluded.
                     _nodes = new List<TreeNode>();
                     foreach (TreeNode _treeNode in element.Nodes)
                     {
@@ -511,6 +525,7 @@ namespace jaltavan.PrintControl
                 // at least 1:1
                 int maxRight = 1;
                 int maxBottom = 1;
+                ScrollToTop();
 
                 foreach (Control control in _controlToPrint.Controls)
                 {
@@ -547,7 +562,8 @@ namespace jaltavan.PrintControl
             // Contains keeps a node from being added twice, at a linear cost per node.
             if (!_nodes.Contains(treeNode))
             {
-                if (treeNode.Parent == null || (treeNode.Parent != null && treeNode.Parent.IsExpanded))
+                // Parents come before their children, so a listed parent is a shown one.
+                if (treeNode.Parent == null || (_nodes.Contains(treeNode.Parent) && treeNode.Parent.IsExpanded))
                 {
                     _nodes.Add(treeNode);
                 }
@@ -558,6 +574,17 @@ namespace jaltavan.PrintControl
             foreach (TreeNode childTreeNode in treeNode.Nodes)
             {
                 EnumNodes(childTreeNode);
+            }
+        }
+
+        // An auto-scrolling control is measured and captured from scroll position 0, so it is
+        // printed whole whatever it is scrolled to.
+        private void ScrollToTop()
+        {
+            ScrollableControl scrollable = _controlToPrint as ScrollableControl;
+            if (scrollable != null && scrollable.AutoScroll)
+            {
+                scrollable.AutoScrollPosition = Point.Empty;
             }
         }
 

@@ -39,10 +39,13 @@ namespace jaltavan.PrintControl
         }
 
         // The component counts the pages while they are drawn; the settings need the total for
-        // their page range.
+        // their page range. A print may draw only a range: the total is the preview's.
         private void OnEndPrint(object sender, PrintEventArgs e)
         {
-            _printDocumentSettings.TotalPages = _printDocumentComponent.PageTotal;
+            if (_printDocumentComponent.PrintController.IsPreview)
+            {
+                _printDocumentSettings.TotalPages = _printDocumentComponent.PageTotal;
+            }
             propertyGrid.Refresh();
         }
 
