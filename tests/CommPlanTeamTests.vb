@@ -209,6 +209,9 @@ Public Class CommPlanTeamTests
         rc.tvProjectTeam.SelectedNode = rc.tvProjectTeam.Nodes(0).Nodes(0).Nodes(0)
         Assert.Equal({"carl", "ann"}, {rc.txtName.Text, rc.txtReport.Text})
         Assert.True(rc.rbFullTime.Checked)
+        ' The first Add after opening: the new member reports to carl.
+        rc.mnuAdd.PerformClick()
+        Assert.Contains("[Report]carl[/Report]", CStr(rc.tvProjectTeam.SelectedNode.Nodes(0).Tag))
     End Sub
 
     <Fact>

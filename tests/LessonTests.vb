@@ -75,6 +75,23 @@ Public Class LessonTests
     End Sub
 
     <Fact>
+    Public Sub EachProjectShowsOnlyItsOwnRatings()
+        NewDataDir()
+        Dim f = NewMainForm()
+        CreateProject(f, "PL8", #1/8/2024#, #6/28/2024#)
+        Dim c = f.Uctlprojectlesson2
+        Fill(c, "Bridge open")
+        ClickToolbar(f, f.tsSaveAll)
+        ' A new project has no closure file; it is saved at once, with no rating.
+        CreateProject(f, "PL9", #1/8/2024#, #6/28/2024#)
+        Assert.Equal({False, False, False, False, False}, Ratings(c))
+        OpenProject(f, "PL8")
+        Assert.Equal({True, True, True, True, True}, Ratings(c))
+        OpenProject(f, "PL9")
+        Assert.Equal({False, False, False, False, False}, Ratings(c))
+    End Sub
+
+    <Fact>
     Public Sub GridKeepsActivityNoAndDropsAColumnLeftWithoutAName()
         NewDataDir()
         Dim f = NewMainForm()

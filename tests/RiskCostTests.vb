@@ -197,6 +197,15 @@ Public Class RiskCostTests
         ' Project variance: 50000 - 8775, as a percentage of the budget 50000.
         Assert.Equal("41225", c.txtProjectVariance.Text)
         Assert.Equal("82.45%", c.txtProjectBudgetPercentage.Text)
+        ' A new budget, asset cost or risk total moves them too.
+        Dim variance = Function() {c.txtProjectVariance.Text, c.txtProjectBudgetPercentage.Text}
+        g.Cell(1, 5).Text = "70000"
+        Assert.Equal({"61225", "87.46%"}, variance())
+        c.gridAssetCost.Cell(1, 4).Text = "5000"
+        Assert.Equal({"60225", "86.04%"}, variance())
+        f.UCtlProjectRisk2.gridRisk.Cell(4, 9).Text = "300"
+        CallPrivate(f, "SelectedKnowledgeArea", "Cost", 0)
+        Assert.Equal({"60125", "85.89%"}, variance())
     End Sub
 
     <Fact>

@@ -891,7 +891,8 @@ Public Class uctlprojectcost
     ''' Only month cells below the header row feed the totals. Totals are produced in
     ''' GetCellText, so each dependent cell is refreshed here to have it recomputed: the
     ''' category subtotal, the matching accumulated row, Total Project Cost, and the gridCost
-    ''' row for this month.
+    ''' row for this month. The project variance follows a month cell, Budget At Completion
+    ''' (1, 5) and the asset and risk totals (4, 2) and (5, 2).
     ''' </summary>
     Private Sub gridRunningCost_CellChange(ByVal Sender As Object, ByVal e As FlexCell.Grid.CellChangeEventArgs) Handles gridRunningCost.CellChange
         Try
@@ -915,6 +916,8 @@ Public Class uctlprojectcost
                 ' Month column c is shown in gridCost row c - 1.
                 gridCost.Cell(e.Col - 1, 2).Refresh()
                 gridCost.Cell(e.Col - 1, 3).Refresh()
+            End If
+            If e.Row > nPointer And e.Col > 1 Or e.Row = 1 And e.Col = 5 Or (e.Row = 4 Or e.Row = 5) And e.Col = 2 Then
                 Dim dblVar, dblPercentage As Double
 
                 If gridRunningCost.Cell(1, 5).Text = "" Then gridRunningCost.Cell(1, 5).Text = "0"
@@ -1056,12 +1059,13 @@ Public Class uctlprojectcost
     End Sub
 
     ''' <summary>
-    ''' Only the Cost column affects Total Asset Cost and Total Project Cost.
+    ''' Only the Cost column affects Total Asset Cost, Total Project Cost and the project variance.
     ''' </summary>
     Private Sub gridAssetCost_CellChange(ByVal Sender As Object, ByVal e As FlexCell.Grid.CellChangeEventArgs) Handles gridAssetCost.CellChange
         If e.Col = 4 Then
             gridRunningCost.Cell(4, 2).Refresh()
             gridRunningCost.Cell(6, 2).Refresh()
+            gridRunningCost_CellChange(gridRunningCost, New FlexCell.Grid.CellChangeEventArgs(4, 2))
         End If
 
     End Sub

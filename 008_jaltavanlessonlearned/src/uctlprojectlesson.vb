@@ -119,7 +119,7 @@ Public Class uctlprojectlesson
 
     ''' <summary>
     ''' Reads only the first LessonTable element, index 0 of each attribute array. A rating group
-    ''' with no stored value keeps whatever button was checked before the load.
+    ''' with no stored value is left with no button checked.
     ''' </summary>
     Private Function LoadLesson(ByVal szFileName As String) As Boolean
         Dim doc As XmlDocument
@@ -224,9 +224,9 @@ Public Class uctlprojectlesson
     End Function
 
     ''' <summary>
-    ''' Checks the button whose position matches szChoice. Nothing or "" returns before any change.
-    ''' Text that is not a number is reported and returns False. A number outside 1 to 5 changes
-    ''' nothing but still returns True.
+    ''' Clears the five buttons, then checks the one whose position matches szChoice. Nothing or ""
+    ''' leaves them clear. Text that is not a number is reported and returns False. A number outside
+    ''' 1 to 5 checks none but still returns True.
     ''' </summary>
     Private Function SelectRadioButton(ByVal rbObj As jaltavan.SkinControls.SkinRadioButton, _
                                        ByVal rbObj2 As jaltavan.SkinControls.SkinRadioButton, _
@@ -235,6 +235,11 @@ Public Class uctlprojectlesson
                                        ByVal rbObj5 As jaltavan.SkinControls.SkinRadioButton, _
                                        ByVal szChoice As String _
                                                                 ) As Boolean
+        rbObj.Checked = False
+        rbObj2.Checked = False
+        rbObj3.Checked = False
+        rbObj4.Checked = False
+        rbObj5.Checked = False
         ' VB string comparison treats Nothing as equal to "", so the second test does not fail on
         ' Nothing.
         If szChoice Is Nothing Or szChoice = "" Then
@@ -308,11 +313,18 @@ Public Class uctlprojectlesson
     ''' <summary>
     ''' Does nothing unless blRefresh is True. Both modes load the same files; offline only disables
     ''' Download. Missing files reset the grid through initcontrol and blank the text fields. Rating
-    ''' buttons are not reset here.
+    ''' buttons are cleared first, so a project without a closure file shows none checked.
     ''' </summary>
     Public Sub init()
         Try
             tsDownload.Enabled = IIf(szCurrentMode = "Offline", False, True)
+            If blRefresh Then
+                SelectRadioButton(rbPoor_Obj, rbFair_Obj, rbGood_Obj, rbVGood_Obj, rbExcellence_Obj, "")
+                SelectRadioButton(rbPoor_OP, rbFair_OP, rbGood_OP, rbVGood_OP, rbExcellence_OP, "")
+                SelectRadioButton(rbPoor_OC, rbFair_OC, rbGood_OC, rbVGood_OC, rbExcellence_OC, "")
+                SelectRadioButton(rbPoor_Sch, rbFair_Sch, rbGood_Sch, rbVGood_Sch, rbExcellence_Sch, "")
+                SelectRadioButton(rbPoor_BD, rbFair_BD, rbGood_BD, rbVGood_BD, rbExcellence_BD, "")
+            End If
             If szCurrentMode = "Offline" Then
                 If (File.Exists(szDocPath.Trim & "\" & szProjectID & szExtension) And blRefresh) Then
                     gridLesson.LoadFromXML(szDocPath.Trim & "\" & szProjectID & szExtension)

@@ -6,7 +6,6 @@ Imports jaltavan.UploadFile
 Partial Public Class uctlprojectrc
     Inherits System.Windows.Forms.UserControl
     Dim ws As jaltavan.UploadFile.BufferedUpload
-    Dim blCreate As Boolean = False
     Public bConnected As Boolean = False
     Public szProjectID As String
     Public szProjectName As String
@@ -47,17 +46,12 @@ Partial Public Class uctlprojectrc
                     txtName.Text = tvProjectTeam.SelectedNode.Nodes(tvProjectTeam.SelectedNode.Nodes.Count - 1).Text
                     txtRole.Text = ""
 
-                    ' The first add after New leaves txtReport as it was and only sets the flag.
-                    ' Later adds fill it from the parent's text, unless the parent's text is
+                    ' txtReport is filled from the parent's text, unless the parent's text is
                     ' "Project Team", which is treated as the root.
-                    If blCreate Then
-                        If tvProjectTeam.SelectedNode.Text <> "Project Team" Then
-                            txtReport.Text = tvProjectTeam.SelectedNode.Text
-                        Else
-                            txtReport.Text = ""
-                        End If
+                    If tvProjectTeam.SelectedNode.Text <> "Project Team" Then
+                        txtReport.Text = tvProjectTeam.SelectedNode.Text
                     Else
-                        blCreate = True
+                        txtReport.Text = ""
                     End If
                     txtemail.Text = ""
                     txtTelephone.Text = ""
@@ -91,11 +85,9 @@ Partial Public Class uctlprojectrc
     End Sub
 
     Private Sub mnuNew_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuNew.Click
-        ' New adds a root only when the tree is empty. It resets blCreate so the next first add
-        ' skips filling the report line.
+        ' New adds a root only when the tree is empty.
         If tvProjectTeam.Nodes.Count = 0 Then
             tvProjectTeam.Nodes.Add("Project Team")
-            blCreate = False
         End If
 
     End Sub
@@ -429,7 +421,6 @@ Partial Public Class uctlprojectrc
     Private Sub NewToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NewToolStripMenuItem.Click
         If tvProjectTeam.Nodes.Count = 0 Then
             tvProjectTeam.Nodes.Add("Project Team")
-            blCreate = False
         End If
     End Sub
 
