@@ -112,13 +112,15 @@ Public Class ChangeControlSowTests
             r.MenuItem(1, 1, 1, 2, 1)
             Assert.Equal("B", g.Cell(1, 1).Text)
 
-            ' A named column goes in before the selected one; a cancelled one goes again.
+            ' A named column of the chosen type goes in before the selected one; a cancelled one goes again.
             WhenShown(Of jaltavan.control.frmAddColumnName)(Sub(d)
                                                                  d.txtColumnName.Text = "Cost"
+                                                                 d.rbDate.Checked = True
                                                                  d.btSave.PerformClick()
                                                              End Sub)
             r.MenuItem(2, 1, 3, 1, 3)
             Assert.Equal({"Cost", third}, {g.Cell(0, 3).Text, g.Cell(0, 4).Text})
+            Assert.Equal(FlexCell.CellTypeEnum.Date, g.Column(3).CellType)
             WhenShown(Of jaltavan.control.frmAddColumnName)(Sub(d) d.btCancel.PerformClick())
             r.MenuItem(2, 1, 3, 1, 3)
             Assert.Equal({"Cost", third}, {g.Cell(0, 3).Text, g.Cell(0, 4).Text})

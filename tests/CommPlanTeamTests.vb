@@ -228,7 +228,12 @@ Public Class CommPlanTeamTests
         Assert.Equal("ann", node.Text)
         Assert.Contains("[Stakeholder]ann[/Stakeholder]", CStr(node.Tag))
 
+        ' As in the plan, Add with no member selected (the empty tree) does nothing.
         Dim rc = Team(f)
+        rc.txtName.Text = "bob"
+        rc.txtemail.Text = "bob@example.com"
+        Assert.Empty(Messages(Sub() Click(rc.btAdd)))
+        Assert.Equal("", Outline(rc.tvProjectTeam.Nodes))
         rc.mnuNew.PerformClick()
         Dim member = AddMember(rc, rc.tvProjectTeam.Nodes(0), "ann")
         rc.txtName.Text = ""

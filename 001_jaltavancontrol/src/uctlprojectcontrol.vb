@@ -128,6 +128,16 @@ Public Class uctlprojectcontrol
         frm.ShowDialog()
         If frm.szColumnName <> "" Then
             gridControl.Cell(0, gridControl.Selection.LastCol).Text = frm.szColumnName
+            Select Case frm.szType
+                Case "t"
+                    gridControl.Selection.CellType = FlexCell.CellTypeEnum.Text
+                Case "d"
+                    gridControl.Selection.CellType = FlexCell.CellTypeEnum.Date
+                Case "n"
+                    gridControl.Selection.CellType = FlexCell.CellTypeEnum.Number
+                    gridControl.Column(gridControl.Selection.LastCol).Mask = FlexCell.MaskEnum.Numeric
+                    gridControl.Column(gridControl.Selection.LastCol).DecimalLength = frm.nDec
+            End Select
         Else
             gridControl.Selection.DeleteByCol()
         End If

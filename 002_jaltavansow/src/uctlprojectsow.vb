@@ -103,6 +103,16 @@ Public Class uctlprojectsow
         frm.ShowDialog()
         If frm.szColumnName <> "" Then
             gridSOW.Cell(0, gridSOW.Selection.LastCol).Text = frm.szColumnName
+            Select Case frm.szType
+                Case "t"
+                    gridSOW.Selection.CellType = FlexCell.CellTypeEnum.Text
+                Case "d"
+                    gridSOW.Selection.CellType = FlexCell.CellTypeEnum.Date
+                Case "n"
+                    gridSOW.Selection.CellType = FlexCell.CellTypeEnum.Number
+                    gridSOW.Column(gridSOW.Selection.LastCol).Mask = FlexCell.MaskEnum.Numeric
+                    gridSOW.Column(gridSOW.Selection.LastCol).DecimalLength = frm.nDec
+            End Select
         Else
             gridSOW.Selection.DeleteByCol()
         End If

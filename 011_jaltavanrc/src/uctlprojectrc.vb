@@ -624,7 +624,9 @@ Partial Public Class uctlprojectrc
             Exit Sub
         Else
             ' The node is renamed before the email is checked. An invalid email leaves the new
-            ' name on the node while its Tag keeps the old details.
+            ' name on the node while its Tag keeps the old details. With no node selected, Add
+            ' does nothing.
+            If tvProjectTeam.SelectedNode Is Nothing Then Exit Sub
             tvProjectTeam.SelectedNode.Text = txtName.Text
         End If
 
