@@ -16,10 +16,11 @@ Public Class ProjectChartTests
     ''' <summary>
     ''' Project P1 from 1 Jan 2024 (a Monday), created unless it is open already, with a WBS:
     ''' Design (1) holds Sketch (1.1, Ann) and Review (1.2 after 1.1, Ann and Bob); Build (2 after
-    ''' 1.2, Bob, fixed cost 500); Ship (3 after the summary task 1). The PERT table gives expected
-    ''' durations for 1.1, 1.2 and 2. The chart is generated with the expected durations.
+    ''' 1.2, Bob unless buildBy says, fixed cost 500); Ship (3 after the summary task 1, nobody, a
+    ''' fixed shipCost where given). The PERT table gives expected durations for 1.1, 1.2 and 2. The
+    ''' chart is generated with the expected durations.
     ''' </summary>
-    Private Shared Function GeneratedChart(f As jaltavan.frmMainForm, Optional create As Boolean = True) As uctlProjectChart
+    Private Shared Function GeneratedChart(f As jaltavan.frmMainForm, Optional create As Boolean = True, Optional buildBy As String = "Bob", Optional shipCost As String = "") As uctlProjectChart
         Const id As String = "P1"
         If create Then
             NewDataDir()
@@ -38,8 +39,8 @@ Public Class ProjectChartTests
         summary.Save(Path.Combine(dir, id & "_summary.xml"))
         File.WriteAllText(Path.Combine(dir, id & "_wbs.xml"), "<NetronLightGraph>" & WbsNode(True, -1, "Project - " & id) &
             WbsNode(True, 0, WbsNote("1", "Design", "2")) & WbsNode(False, 1, WbsNote("1.1", "Sketch", "3", "", "Ann")) &
-            WbsNode(False, 1, WbsNote("1.2", "Review", "2", "1.1", "Ann,Bob")) & WbsNode(False, 0, WbsNote("2", "Build", "4", "1.2", "Bob", "500")) &
-            WbsNode(False, 0, WbsNote("3", "Ship", "1", "1")) & "</NetronLightGraph>")
+            WbsNode(False, 1, WbsNote("1.2", "Review", "2", "1.1", "Ann,Bob")) & WbsNode(False, 0, WbsNote("2", "Build", "4", "1.2", buildBy, "500")) &
+            WbsNode(False, 0, WbsNote("3", "Ship", "1", "1", "", shipCost)) & "</NetronLightGraph>")
         CallPrivate(f, "SelectedKnowledgeArea", "Chart", 0)
         Dim c As uctlProjectChart = f.UctlProjectChart1
         WhenShown(Of frmGenerateChart)(Sub(d)
@@ -207,6 +208,32 @@ Public Class ProjectChartTests
     End Sub
 
     <Fact>
+    Public Sub BudgetReportCostsTheWorkOfAStartedTask()
+        Dim f = NewMainForm()
+        Dim c = GeneratedChart(f)
+        SetRates(c)
+        ' Sketch 40 % done: its Tag holds only the actual dates.
+        c.Project1.SelectedTask = Tasks(c)(1)
+        WhenShown(Of TaskView)(Sub(d)
+                                   d.nuCompleted.Value = 40
+                                   d.btOK.PerformClick()
+                               End Sub)
+        c.UpdateTaskToolStripMenuItem.PerformClick()
+        WhenShown(Of Baseline)(Sub(d)
+                                   d.rbEntire.Checked = True
+                                   d.btSave.PerformClick()
+                               End Sub)
+        c.SaveBaselineToolStripMenuItem.PerformClick()
+        Dim sketch As String = Nothing
+        WhenShown(Of CurrentReport)(Sub(d)
+                                        sketch = Rows(d.gdCurrentReport)(1)
+                                        d.Close()
+                                    End Sub)
+        f.BudgetToolStripMenuItem.PerformClick()
+        Assert.Equal("Sketch|01/01/2024|01/04/2024?|320|Ann", sketch)
+    End Sub
+
+    <Fact>
     Public Sub ResourceSheetCostsWorkFromRatesAndDailyHours()
         Dim c = GeneratedChart(NewMainForm())
         SetRates(c)
@@ -220,6 +247,30 @@ Public Class ProjectChartTests
         Assert.Equal({"Sketch|Normal hours - Morning|4|4|4|4", "|Normal hours - Afternoon|4|4|4|4", "|Overtime hours|2|0|0|0"}, Rows(c.gdTaskDetails))
         Assert.Equal("01-01-24", c.gdTaskDetails.Cell(0, 3).Text)
         Assert.Equal("350", c.gdResourceSheet.Cell(2, 5).Text)
+    End Sub
+
+    <Fact>
+    Public Sub ProjectTotalCountsEachFixedCostOnce()
+        Dim c = GeneratedChart(NewMainForm(), buildBy:="Ann,Bob", shipCost:="300")
+        SetRates(c)
+        ShowTab(c, 1)
+        ' Work 320 + 40 + 80; Build's 500 once though two people share it; Ship's 300 with nobody.
+        Assert.Equal("1240", CStr(c.Project1.Project.Tag))
+    End Sub
+
+    <Fact>
+    Public Sub TypedOvertimeOfASharedTaskIsSplitAndKeptAfterATabChange()
+        Dim f = NewMainForm()
+        Dim c = GeneratedChart(f)
+        SetRates(c)
+        Assert.Empty(Messages(Sub() ClickToolbar(f, f.tsSaveAll)))
+        ShowTab(c, 1)
+        ' Ann's Review: 8 hours at 10 and 1 overtime hour at 15, shared with Bob.
+        TypeHours(c, 3, "3,3,1")
+        Assert.Equal("47.5", c.gdResourceSheet.Cell(3, 5).Text)
+        ShowTab(c, 0)
+        ShowTab(c, 1)
+        Assert.Equal("47.5", c.gdResourceSheet.Cell(3, 5).Text)
     End Sub
 
     ''' <summary>
@@ -327,6 +378,7 @@ Public Class ProjectChartTests
         Dim outline = Tasks(c).Select(Function(t) String.Format("{0} {1} {2:MM-dd}..{3:MM-dd} {4}", t.WbsCode, t.Name, t.Start, t.Finish, t.AssignmentsString)).ToArray()
         Assert.Equal({"1 P1 01-01..01-12 ", "1.1 Design 01-01..01-05 ", "1.1.1 Sketch 01-01..01-04 Ann", "1.1.2 Review 01-05..01-05 Ann, Bob",
                       "1.2 Build 01-08..01-12 Bob", "1.3 Ship 01-01..01-01 "}, outline)
+        Assert.Equal("500", Field(Tasks(c)(4).Tag, "cost"))
 
         ' Closed again with P1 still chosen, the chart already holds it and it is not added twice.
         WhenShown(Of jaltavan.frmSubProject)(Sub(d) d.btClose.PerformClick())

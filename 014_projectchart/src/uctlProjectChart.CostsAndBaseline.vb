@@ -65,9 +65,6 @@ Partial Public Class uctlProjectChart
                         If strCost <> "" Then
                             gdResourceSheet.Cell(j, 5).Text = strCost
                             gdResourceSheet.Cell(j, 6).Text = "Fixed"
-                            ' A non-numeric cost throws here, ending the reload at this row
-                            ' through the outer handler.
-                            ofCost = ofCost + Convert.ToDouble(strCost)
                         Else
                             n = 1
                             LoadWorkTime(Project1.Project, tsk)
@@ -117,7 +114,12 @@ Partial Public Class uctlProjectChart
                 If (.Rows > 1) And (.Cols > 1) Then .Range(1, 1, .Rows - 1, .Cols - 1).Locked = True
             End With
 
-            ' Project.Tag receives the sum of all fixed and work costs as text.
+            ' Project.Tag receives the sum of all fixed and work costs as text. Each task's fixed
+            ' cost counts once, whoever is assigned; a non-numeric cost throws here.
+            For Each tsk In Project1.Project.Tasks
+                strCost = RetrieveXMLString("cost", tsk.Tag, "[", "]")
+                If strCost <> "" Then ofCost = ofCost + Convert.ToDouble(strCost)
+            Next
             Project1.Project.Tag = ofCost.ToString
         Catch ex As Exception
             SendPCInfo(bConnected, ex.ToString)
@@ -185,16 +187,20 @@ Partial Public Class uctlProjectChart
                 End If
 
         End Select
+        ' Notes take the typed hours at once, so the overtime that the next reload applies from
+        ' them is the one typed.
+        WriteFixedCost(Project1.Project)
         ' Rows 1 and 2 are priced at the selected resource row's standard rate and row 3 at its
-        ' overtime rate, summed over every day column. Example: 4, 4 and 2 hours at 10 and 15 give
-        ' 110 for that column. Every cell from column 3 on in rows 1 to 3 must be numeric, or
-        ' Convert throws here.
+        ' overtime rate, summed over every day column and split equally among the task's
+        ' assignments, as in the reload. Example: 4, 4 and 2 hours at 10 and 15 give 110 for that
+        ' column with one assignment. Every cell from column 3 on in rows 1 to 3 must be numeric,
+        ' or Convert throws here.
         For i = 3 To gdTaskDetails.Cols - 1
             RateTotal = RateTotal + Convert.ToDouble(gdTaskDetails.Cell(1, i).Text) * Convert.ToDouble(gdResourceSheet.Cell(gdResourceSheet.Selection.FirstRow, 3).Text) + _
                 Convert.ToDouble(gdTaskDetails.Cell(2, i).Text) * Convert.ToDouble(gdResourceSheet.Cell(gdResourceSheet.Selection.FirstRow, 3).Text) + _
                 Convert.ToDouble(gdTaskDetails.Cell(3, i).Text) * Convert.ToDouble(gdResourceSheet.Cell(gdResourceSheet.Selection.FirstRow, 4).Text)
         Next
-        gdResourceSheet.Cell(gdResourceSheet.Selection.FirstRow, 5).Text = RateTotal.ToString
+        gdResourceSheet.Cell(gdResourceSheet.Selection.FirstRow, 5).Text = (RateTotal / tmptask.Assignments.Count).ToString
         gdResourceSheet.Cell(gdResourceSheet.Selection.FirstRow, 5).Refresh()
 
     End Sub

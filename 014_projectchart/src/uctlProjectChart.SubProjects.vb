@@ -62,6 +62,7 @@ Partial Public Class uctlProjectChart
             tskAssignmentTask.Notes = pvTmp.Project.Tasks(i).Notes
             tskAssignmentTask.PercentCompleted = pvTmp.Project.Tasks(i).PercentCompleted
             tskAssignmentTask.Status = pvTmp.Project.Tasks(i).Status
+            tskAssignmentTask.Tag = pvTmp.Project.Tasks(i).Tag
             For j = 0 To pvTmp.Project.Tasks(i).Assignments.Count - 1
                 rsAssignment = tskAssignmentTask.Assignments.AddNew
                 rsAssignment.Resource = pvTmp.Project.Tasks(i).Assignments(j).Resource

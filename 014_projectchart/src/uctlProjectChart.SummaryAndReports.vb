@@ -168,7 +168,7 @@ Partial Public Class uctlProjectChart
                         XmlHelper.CreateAttribute(xmlMainNode, "Duration", Me.Project1.Project.Tasks.Item(nLastIndex).DurationString)
                         XmlHelper.CreateAttribute(xmlMainNode, "Milestone", Me.Project1.Project.Tasks.Item(nLastIndex).Milestone.ToString)
                         XmlHelper.CreateAttribute(xmlMainNode, "Percentage", Me.Project1.Project.Tasks.Item(nLastIndex).PercentCompletedString)
-                        If Me.Project1.Project.Tasks.Item(nLastIndex).Tag <> "" Then
+                        If kpmslib.RetrieveXMLString("cost", Me.Project1.Project.Tasks.Item(nLastIndex).Tag, "[", "]") <> "" Then
                             XmlHelper.CreateAttribute(xmlMainNode, "Cost", Me.Project1.Project.Tasks.Item(nLastIndex).Tag)
                         Else
                             'Loop through resources
