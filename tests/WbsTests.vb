@@ -118,6 +118,21 @@ Public Class WbsTests
                       w.NumDuration.Text, w.rbFixed.Checked.ToString(), w.numCost.Value.ToString("0"), w.txtAfterTask.Text})
     End Sub
 
+    ''' <summary>A task added after a sibling was deleted takes one more than the highest sibling number.</summary>
+    <Fact>
+    Public Sub AddChildAfterADeleteGivesAFreshNumber()
+        NewDataDir()
+        Dim f = NewMainForm()
+        Dim w = PlanProject(f)
+        AddChild(w, "Project - P1")
+        For Each t In {"Task - {2}", "Design{1.1}"}
+            Pick(w, Shape(w, t))
+            w.mnuDelete.PerformClick()
+        Next
+        Assert.Equal("Task - {4}", AddChild(w, "Project - P1").Text)
+        Assert.Equal("Task - {1.3}", AddChild(w, "Task - {1}").Text)
+    End Sub
+
     ''' <summary>Retrieve opens a saved WBS; Add Child of the root then numbers the next core task.</summary>
     <Fact>
     Public Sub AddChildAfterRetrieveNumbersTheRootsAndDeeperChildren()
@@ -223,8 +238,9 @@ Public Class WbsTests
     End Sub
 
     ''' <summary>
-    ''' Every Add and Delete writes the tree to szTmpFile, which the Chart panel builds its Gantt
-    ''' chart from; another project starts without it.
+    ''' Every Add and Delete writes the tree to szTmpFile; the Chart panel builds its Gantt chart
+    ''' from the tree as the WBS panel shows it, also after an Add Child; another project starts
+    ''' without it.
     ''' </summary>
     <Fact>
     Public Sub TheTempFileHoldsTheTreeForTheChartOfThisProjectOnly()
@@ -239,6 +255,7 @@ Public Class WbsTests
             Function(n) n.SelectSingleNode("Data[@key='Text']").InnerText & "=" & n.SelectSingleNode("Data[@key='Note']").InnerText)
         Assert.Equal(w.wbscontrol.Shapes.Select(Function(s) s.Text & "=" & s.Note), saved)
         Assert.Equal("Project - P1,Task - {1},Design{1.1},Build{1.2}", Texts(w))
+        AddChild(w, "Project - P1")
 
         Dim chart = f.UctlProjectChart1
         Dim generate = Sub()
@@ -246,7 +263,7 @@ Public Class WbsTests
                            Tool(chart.tsChart, chart.tsGenerate)
                        End Sub
         generate()
-        Assert.Equal({"Task 1", "Design", "Build"}, chart.Project1.Project.Tasks.Select(Function(t) t.Name))
+        Assert.Equal({"Task 1", "Design", "Build", "Task 2"}, chart.Project1.Project.Tasks.Select(Function(t) t.Name))
         CreateProject(f, "P2", #1/1/2024#, #6/30/2024#)
         generate()
         Assert.Empty(chart.Project1.Project.Tasks)
@@ -254,8 +271,9 @@ Public Class WbsTests
 
     ''' <summary>
     ''' The weighted duration is (P*wP + E*wE + O*wO) / (wP + wE + wO): first with the usual PERT
-    ''' weights 1, 4, 1 (none saved yet), then with the weights saved through frmWeight. Save
-    ''' writes the rows to the summary, and the next PERT dialog reads them back.
+    ''' weights 1, 4, 1 (none saved yet), then with the weights saved through frmWeight, which
+    ''' work out the existing rows again. Save writes the rows to the summary, and the next PERT
+    ''' dialog reads them back.
     ''' </summary>
     <Fact>
     Public Sub WeightedDurationsFollowTheEstimatesAndTheSavedWeights()
@@ -271,7 +289,8 @@ Public Class WbsTests
         Pert(w, Sub(d)
                     Dim g = d.gdPERT
                     Assert.Equal({"1.1", "1.2", "2.1"}, {g.Cell(1, 0).Text, g.Cell(2, 0).Text, g.Cell(3, 0).Text})
-                    setRow(g, 1, "10", "6", "2")
+                    setRow(g, 1, "12", "6", "3")
+                    Assert.Equal("6.5", g.Cell(1, 2).Text)
                     WhenShown(Of frmWeight)(Sub(x)
                                                 x.numOptimistic.Value = 1
                                                 x.numExpected.Value = 2
@@ -287,7 +306,7 @@ Public Class WbsTests
                     rows = String.Join(";", Enumerable.Range(1, 3).Select(
                         Function(r) String.Join(",", Enumerable.Range(0, 6).Select(Function(c) d.gdPERT.Cell(r, c).Text))))
                 End Sub)
-        Assert.Equal("1.1,Design,6,10,6,2;1.2,Build,5,9,5,1;2.1,Test,5,8,4,4", rows)
+        Assert.Equal("1.1,Design,6.75,12,6,3;1.2,Build,5,9,5,1;2.1,Test,5,8,4,4", rows)
 
         Dim summary As New XmlDocument
         summary.Load(Path.Combine(jaltavan.App.gtxt_ProjectPath, "P1_summary.xml"))
@@ -295,7 +314,7 @@ Public Class WbsTests
         Assert.Equal({1D, 2D, 1D}, {"Optimistic", "Expected", "Pessimistic"}.Select(Function(a) CDec(weights.Attributes(a).Value)))
         Dim saved = summary.SelectNodes("/ProjectRoot/PERTTable").Cast(Of XmlElement).Select(
             Function(x) String.Join(",", {"TaskNo", "Duration", "PDuration", "EDuration", "ODuration"}.Select(Function(a) x.GetAttribute(a))))
-        Assert.Equal({"1.1,6,10,6,2", "1.2,5,9,5,1", "2.1,4,4,4,4"}, saved)
+        Assert.Equal({"1.1,6.75,12,6,3", "1.2,5,9,5,1", "2.1,4,4,4,4"}, saved)
     End Sub
 
     ''' <summary>

@@ -226,12 +226,14 @@ Public Class frmPERTEntry
                 frmNew.culture1 = culture1
 
                 frmNew.ShowDialog()
-                ' New weights apply only to rows edited afterwards. Existing averages are not
-                ' recalculated.
+                ' New weights work out every row's average again.
                 If frmNew.blSave Then
                     szOptimistic = frmNew.numOptimistic.Text
                     szExpected = frmNew.numExpected.Text
                     szPessimistic = frmNew.numPessmistic.Text
+                    For nRow As Integer = 1 To gdPERT.Rows - 1
+                        gdPERT_CellChange(gdPERT, New FlexCell.Grid.CellChangeEventArgs(nRow, 2))
+                    Next
                 End If
             Case 2
                 Dim frmNew As New frmPERTChart

@@ -90,6 +90,7 @@ Public Class uctlprojectwbsm
         wbscontrol.NewDiagram()
         wbscontrol.Root.Text = "Project - " & szProjectID
         blUpdate = False
+        SaveTmpFile()
     End Sub
 
     Private Sub mnuCentre_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuCentre.Click
@@ -97,9 +98,8 @@ Public Class uctlprojectwbsm
     End Sub
     ''' <summary>
     ''' Numbers the new child from its parent's text. The part between "{" and "}" in the parent's
-    ''' text is the parent's number, and the parent's ChildNodes.Count is appended to it. That count
-    ''' already includes the new child. For example, adding a third child under "Task - {2}" gives
-    ''' "{2.3}".
+    ''' text is the parent's number, and NextChildNo is appended to it. For example, adding a child
+    ''' under "Task - {2}" whose children are "{2.1}" and "{2.3}" gives "{2.4}".
     ''' </summary>
     Private Sub mnuAddChild_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuAddChild.Click
         Dim nPos1, nPos2, i As Integer
@@ -127,7 +127,7 @@ Public Class uctlprojectwbsm
             Next
             ' A Level above 1 means the parent is itself a numbered task.
             If j > 0 Then   'this shape is a sub-level
-                nPos1 = wbscontrol.Shapes.Item(wbscontrol.Shapes.Count - 1).ParentNode.ChildNodes.Count
+                nPos1 = NextChildNo()
                 wbscontrol.Shapes.Item(wbscontrol.Shapes.Count - 1).Text = "Task - " & "{" & szparentno & nPos1.ToString & "}"
                 wbscontrol.Shapes.Item(wbscontrol.Shapes.Count - 1).Note = SaveTaskNo(szparentno & nPos1.ToString)
             Else            'this shape is a core task
@@ -148,15 +148,15 @@ Public Class uctlprojectwbsm
                             If szparentno.Substring(i).CompareTo(".") <> 0 Then j = j + 1
                         Next
                         If j >= 0 Then
-                            nPos1 = wbscontrol.Shapes.Item(wbscontrol.Shapes.Count - 1).ParentNode.ChildNodes.Count
+                            nPos1 = NextChildNo()
                             szparentno = szparentno & "." & nPos1.ToString
                             wbscontrol.Shapes.Item(wbscontrol.Shapes.Count - 1).Text = "Task - " & "{" & szparentno & "}"
                             wbscontrol.Shapes.Item(wbscontrol.Shapes.Count - 1).Note = SaveTaskNo(szparentno)
                         End If
                     Else    'this shape is the child of fist level shape
-                        ' A child of the root gets just the count, for example "{3}" for the third
-                        ' core task.
-                        nPos1 = wbscontrol.Shapes.Item(wbscontrol.Shapes.Count - 1).ParentNode.ChildNodes.Count
+                        ' A child of the root gets just NextChildNo, for example "{3}" after "{1}"
+                        ' and "{2}".
+                        nPos1 = NextChildNo()
 
                         wbscontrol.Shapes.Item(wbscontrol.Shapes.Count - 1).Text = "Task - " & "{" & nPos1.ToString & "}"
                         wbscontrol.Shapes.Item(wbscontrol.Shapes.Count - 1).Note = SaveTaskNo(nPos1.ToString)
@@ -179,14 +179,43 @@ Public Class uctlprojectwbsm
                     If szparentno.Substring(i).CompareTo(".") <> 0 Then j = j + 1
                 Next
                 If j >= 0 Then
-                    nPos1 = wbscontrol.Shapes.Item(wbscontrol.Shapes.Count - 1).ParentNode.ChildNodes.Count
+                    nPos1 = NextChildNo()
                     szparentno = szparentno & "." & nPos1.ToString
                     wbscontrol.Shapes.Item(wbscontrol.Shapes.Count - 1).Text = "Task - " & "{" & szparentno & "}"
                     wbscontrol.Shapes.Item(wbscontrol.Shapes.Count - 1).Note = SaveTaskNo(szparentno)
                 End If
             End If
         End If
+        SaveTmpFile()
 
+    End Sub
+
+    ''' <summary>
+    ''' One more than the highest last part of the braced numbers among the new shape's siblings,
+    ''' so a deleted sibling's number is not given again. The new shape has no braces yet.
+    ''' </summary>
+    Private Function NextChildNo() As Integer
+        Dim nPos1, nPos2 As Integer
+        Dim szno As String
+        NextChildNo = 1
+        For Each s As wbs.ShapeBase In wbscontrol.Shapes.Item(wbscontrol.Shapes.Count - 1).ParentNode.ChildNodes
+            nPos1 = s.Text.IndexOf("{")
+            nPos2 = s.Text.IndexOf("}")
+            If nPos1 <> -1 Then
+                szno = s.Text.Substring(nPos1 + 1, nPos2 - nPos1 - 1)
+                NextChildNo = Math.Max(NextChildNo, CInt(szno.Substring(szno.LastIndexOf(".") + 1)) + 1)
+            End If
+        Next
+    End Function
+
+    ''' <summary>
+    ''' Empty Notes are filled and the tree as it is shown is written to a new szTmpFile, which the
+    ''' Chart panel's Generate reads.
+    ''' </summary>
+    Private Sub SaveTmpFile()
+        CheckNode()
+        szTmpFile = System.IO.Path.GetTempFileName & szExtension
+        wbscontrol.SaveGraphAs(szTmpFile)
     End Sub
 
     ''' <summary>
@@ -735,6 +764,7 @@ Public Class uctlprojectwbsm
                     szFile = OpenFileDialog1.FileName
                     If System.IO.File.Exists(szFile) Then  'file exists
                         wbscontrol.OpenGraph(szFile)
+                        SaveTmpFile()
                     Else
                         MessageBox.Show(res.GetString("WBSFileNotExist", culture1))
                     End If
@@ -746,6 +776,7 @@ Public Class uctlprojectwbsm
                 DownloadFile(szFile, True)
                 If System.IO.File.Exists(szFile) Then  'file exists
                     wbscontrol.OpenGraph(szFile)
+                    SaveTmpFile()
                 Else
                     MessageBox.Show(res.GetString("WBSFileNotExist", culture1))
                 End If
