@@ -224,9 +224,7 @@ Public Class uctlprojectwbsm
     ''' </summary>
     Private Sub mnuDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuDelete.Click
         wbscontrol.Delete()
-        CheckNode()
-        szTmpFile = System.IO.Path.GetTempFileName & szExtension
-        wbscontrol.SaveGraphAs(szTmpFile)
+        SaveTmpFile()
     End Sub
 
     ''' <summary>
@@ -1072,9 +1070,7 @@ Public Class uctlprojectwbsm
             MessageBox.Show(res.GetString("DurationLimit", culture1))
         End If
         ' CheckNode and the temp snapshot run even when the dependency check rejected the edit.
-        CheckNode()
-        szTmpFile = System.IO.Path.GetTempFileName & szExtension
-        wbscontrol.SaveGraphAs(szTmpFile)
+        SaveTmpFile()
     End Sub
 
     Private Sub btReset_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btReset.Click
