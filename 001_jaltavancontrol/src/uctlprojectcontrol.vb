@@ -275,6 +275,7 @@ Public Class uctlprojectcontrol
                     ' passed to mode 5.
                     If CopyFileToFolder(szHttpPath, 4, szProjectID & szExtension, szFile) = False Then
                         MessageBox.Show(szFile)
+                        Exit Select
                     End If
                     szUrl = szHttpPath & "Uploads/" & szFile
                     ' Overwrites the local log. If the download throws, the error is logged and
@@ -302,6 +303,7 @@ Public Class uctlprojectcontrol
     ''' </summary>
     Public Function SaveData()
         Dim blStatus As Boolean
+        Dim blLocked As Boolean = False
         Dim szerrBuff As String
         Dim szAttachment As String = szDocPath.Trim & "\" & szProjectID & szExtension
         Try
@@ -313,6 +315,7 @@ Public Class uctlprojectcontrol
                     Try
                         'CHECK FOR LOCKING STATUS
                         blStatus = LockRecord("ctl", "1", szHttpPath, szProjectID, szerrBuff)
+                        blLocked = blStatus
                         ' Stops before any upload when another user holds the record, so the
                         ' server copy is not overwritten.
                         If Not blStatus And szerrBuff = "Lock" Then
@@ -334,6 +337,10 @@ Public Class uctlprojectcontrol
                         Timer1.Enabled = True
                     Catch ex As Exception
                         SendPCInfo(bConnected, ex.ToString)
+                        blStatus = False
+                        If blLocked And Not Timer1.Enabled Then
+                            LockRecord("ctl", "0", szHttpPath, szProjectID, szerrBuff)
+                        End If
                     End Try
                 Else
 
