@@ -252,12 +252,10 @@ Public Class ChangeControlSowTests
         Using server As New ServerStandIn()
             Dim dir = OnlineProject(f, server)
             For Each r In Registers(f)
-                ' With no copy on the server nor on disk:
+                ' With no copy on the server nor on disk: the server's refusal alone.
                 File.Delete(Path.Combine(server.DataDir, "projects", "P1", r.FileName("P1")))
                 File.Delete(Path.Combine(dir, r.FileName("P1")))
-                Dim shown = Messages(Sub() r.Click(2))
-                Assert.Equal(2, shown.Count)
-                Assert.Equal(Text(r.Msg & "FileNotExist"), shown(1))
+                Assert.Equal({r.FileName("P1") & " is not on the server"}, Messages(Sub() r.Click(2)))
 
                 r.Grid.Cell(1, 1).Text = "server copy"
                 SaveOnline(r)

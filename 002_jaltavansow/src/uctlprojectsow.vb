@@ -226,7 +226,7 @@ Public Class uctlprojectsow
                     Dim szSOWFileName As String
                     ' Mode 4 returns the remote file name through szSOWFileName. On failure, that
                     ' same variable carries the message that is shown.
-                    If Not kpmslib.CopyFileToFolder(szHttpPath, 4, szProjectID + szExtension, szSOWFileName) Then MessageBox.Show(szSOWFileName)
+                    If Not kpmslib.CopyFileToFolder(szHttpPath, 4, szProjectID + szExtension, szSOWFileName) Then MessageBox.Show(szSOWFileName) : Exit Select
                     szUrl = szHttpPath + "Uploads/" + szSOWFileName
                     ' The download overwrites the local project file in szDocPath.
                     client.DownloadFile(szUrl, szXMLSOWFileName)
@@ -273,6 +273,8 @@ Public Class uctlprojectsow
                         Timer1.Enabled = True
                     Catch ex As Exception
                         kpmslib.SendPCInfo(bConnected, ex.ToString)
+                        blFlag = False
+                        kpmslib.LockRecord("sow", "0", szHttpPath, szProjectID, szMessage)
                     End Try
                 Else
                     Try
