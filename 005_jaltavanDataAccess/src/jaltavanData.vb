@@ -152,7 +152,11 @@ Public Class jaltavanData
         '
         Me.SqlInsertCommand1.CommandText = "INSERT INTO budget(projectcode, budgetamount, approvedby, approveddate) VALUES (" & _
         "@projectcode, @budgetamount, @approvedby, @approveddate); SELECT projectcode, bu" & _
-        "dgetamount, approvedby, approveddate FROM budget"
+        "dgetamount, approvedby, approveddate FROM budget WHERE " & _
+        "(projectcode = @projectcode OR @projectcode IS NULL AND projectcode IS NULL) AND " & _
+        "(budgetamount = @budgetamount OR @budgetamount IS NULL AND budgetamount IS NULL) AND " & _
+        "(approvedby = @approvedby OR @approvedby IS NULL AND approvedby IS NULL) AND " & _
+        "(approveddate = @approveddate OR @approveddate IS NULL AND approveddate IS NULL)"
         Me.SqlInsertCommand1.Connection = Me.SqlConnection1
         Me.SqlInsertCommand1.Parameters.Add(New System.Data.SqlClient.SqlParameter("@projectcode", System.Data.SqlDbType.VarChar, 10, "projectcode"))
         Me.SqlInsertCommand1.Parameters.Add(New System.Data.SqlClient.SqlParameter("@budgetamount", System.Data.SqlDbType.[Decimal], 9, System.Data.ParameterDirection.Input, False, CType(18, Byte), CType(0, Byte), "budgetamount", System.Data.DataRowVersion.Current, Nothing))
@@ -178,7 +182,25 @@ Public Class jaltavanData
         "oved, @creationdate); SELECT projectcode, taskno, dateissued, personassigned, ta" & _
         "skdesc, quantifiedobjective, productdesc, acceptancecritera, deliverables, assum" & _
         "ptions, resourcesassigned, duration, cost, duedate, taskbefore, taskafter, approv" & _
-        "ed, creationdate FROM wbs"
+        "ed, creationdate FROM wbs WHERE " & _
+        "(projectcode = @projectcode OR @projectcode IS NULL AND projectcode IS NULL) AND " & _
+        "(taskno = @taskno OR @taskno IS NULL AND taskno IS NULL) AND " & _
+        "(dateissued = @dateissued OR @dateissued IS NULL AND dateissued IS NULL) AND " & _
+        "(personassigned = @personassigned OR @personassigned IS NULL AND personassigned IS NULL) AND " & _
+        "(taskdesc = @taskdesc OR @taskdesc IS NULL AND taskdesc IS NULL) AND " & _
+        "(quantifiedobjective = @quantifiedobjective OR @quantifiedobjective IS NULL AND quantifiedobjective IS NULL) AND " & _
+        "(productdesc = @productdesc OR @productdesc IS NULL AND productdesc IS NULL) AND " & _
+        "(acceptancecritera = @acceptancecritera OR @acceptancecritera IS NULL AND acceptancecritera IS NULL) AND " & _
+        "(deliverables = @deliverables OR @deliverables IS NULL AND deliverables IS NULL) AND " & _
+        "(assumptions = @assumptions OR @assumptions IS NULL AND assumptions IS NULL) AND " & _
+        "(resourcesassigned = @resourcesassigned OR @resourcesassigned IS NULL AND resourcesassigned IS NULL) AND " & _
+        "(duration = @duration OR @duration IS NULL AND duration IS NULL) AND " & _
+        "(cost = @cost OR @cost IS NULL AND cost IS NULL) AND " & _
+        "(duedate = @duedate OR @duedate IS NULL AND duedate IS NULL) AND " & _
+        "(taskbefore = @taskbefore OR @taskbefore IS NULL AND taskbefore IS NULL) AND " & _
+        "(taskafter = @taskafter OR @taskafter IS NULL AND taskafter IS NULL) AND " & _
+        "(approved = @approved OR @approved IS NULL AND approved IS NULL) AND " & _
+        "(creationdate = @creationdate OR @creationdate IS NULL AND creationdate IS NULL)"
         Me.SqlInsertCommand2.Connection = Me.SqlConnection1
         Me.SqlInsertCommand2.Parameters.Add(New System.Data.SqlClient.SqlParameter("@projectcode", System.Data.SqlDbType.VarChar, 10, "projectcode"))
         Me.SqlInsertCommand2.Parameters.Add(New System.Data.SqlClient.SqlParameter("@taskno", System.Data.SqlDbType.Int, 4, "taskno"))
@@ -212,7 +234,17 @@ Public Class jaltavanData
         "ectcode, @changerequest, @raisedby, @raiseddate, @approvedby, @rejectedby, @appr" & _
         "oveddate, @rejecteddate, @status, @resolution); SELECT projectcode, changerequest" & _
         ", raisedby, raiseddate, approvedby, rejectedby, approveddate, rejecteddate, statu" & _
-        "s, resolution FROM changerequest"
+        "s, resolution FROM changerequest WHERE " & _
+        "(projectcode = @projectcode OR @projectcode IS NULL AND projectcode IS NULL) AND " & _
+        "(changerequest = @changerequest OR @changerequest IS NULL AND changerequest IS NULL) AND " & _
+        "(raisedby = @raisedby OR @raisedby IS NULL AND raisedby IS NULL) AND " & _
+        "(raiseddate = @raiseddate OR @raiseddate IS NULL AND raiseddate IS NULL) AND " & _
+        "(approvedby = @approvedby OR @approvedby IS NULL AND approvedby IS NULL) AND " & _
+        "(rejectedby = @rejectedby OR @rejectedby IS NULL AND rejectedby IS NULL) AND " & _
+        "(approveddate = @approveddate OR @approveddate IS NULL AND approveddate IS NULL) AND " & _
+        "(rejecteddate = @rejecteddate OR @rejecteddate IS NULL AND rejecteddate IS NULL) AND " & _
+        "(status = @status OR @status IS NULL AND status IS NULL) AND " & _
+        "(resolution = @resolution OR @resolution IS NULL AND resolution IS NULL)"
         Me.SqlInsertCommand3.Connection = Me.SqlConnection1
         Me.SqlInsertCommand3.Parameters.Add(New System.Data.SqlClient.SqlParameter("@projectcode", System.Data.SqlDbType.VarChar, 10, "projectcode"))
         Me.SqlInsertCommand3.Parameters.Add(New System.Data.SqlClient.SqlParameter("@changerequest", System.Data.SqlDbType.VarChar, 50, "changerequest"))
@@ -236,7 +268,13 @@ Public Class jaltavanData
         Me.SqlInsertCommand4.CommandText = "INSERT INTO cost(projectcode, analogous, bottomup, parameteric, selected, estimat" & _
         "eddate) VALUES (@projectcode, @analogous, @bottomup, @parameteric, @selected, @e" & _
         "stimateddate); SELECT projectcode, analogous, bottomup, parameteric, selected, e" & _
-        "stimateddate FROM cost"
+        "stimateddate FROM cost WHERE " & _
+        "(projectcode = @projectcode OR @projectcode IS NULL AND projectcode IS NULL) AND " & _
+        "(analogous = @analogous OR @analogous IS NULL AND analogous IS NULL) AND " & _
+        "(bottomup = @bottomup OR @bottomup IS NULL AND bottomup IS NULL) AND " & _
+        "(parameteric = @parameteric OR @parameteric IS NULL AND parameteric IS NULL) AND " & _
+        "(selected = @selected OR @selected IS NULL AND selected IS NULL) AND " & _
+        "(estimateddate = @estimateddate OR @estimateddate IS NULL AND estimateddate IS NULL)"
         Me.SqlInsertCommand4.Connection = Me.SqlConnection1
         Me.SqlInsertCommand4.Parameters.Add(New System.Data.SqlClient.SqlParameter("@projectcode", System.Data.SqlDbType.VarChar, 10, "projectcode"))
         Me.SqlInsertCommand4.Parameters.Add(New System.Data.SqlClient.SqlParameter("@analogous", System.Data.SqlDbType.Float, 8, "analogous"))
@@ -260,7 +298,17 @@ Public Class jaltavanData
         "atcompletion, @estimatedatcompletion, @estimatedtocomplete, @varianceatcompletio" & _
         "n, @cpi, @spi); SELECT projectcode, plannedvalue, earnedvalue, actualcost, budget" & _
         "atcompletion, estimatedatcompletion, estimatedtocomplete, varianceatcompletion, " & _
-        "cpi, spi FROM evanalysis"
+        "cpi, spi FROM evanalysis WHERE " & _
+        "(projectcode = @projectcode OR @projectcode IS NULL AND projectcode IS NULL) AND " & _
+        "(plannedvalue = @plannedvalue OR @plannedvalue IS NULL AND plannedvalue IS NULL) AND " & _
+        "(earnedvalue = @earnedvalue OR @earnedvalue IS NULL AND earnedvalue IS NULL) AND " & _
+        "(actualcost = @actualcost OR @actualcost IS NULL AND actualcost IS NULL) AND " & _
+        "(budgetatcompletion = @budgetatcompletion OR @budgetatcompletion IS NULL AND budgetatcompletion IS NULL) AND " & _
+        "(estimatedatcompletion = @estimatedatcompletion OR @estimatedatcompletion IS NULL AND estimatedatcompletion IS NULL) AND " & _
+        "(estimatedtocomplete = @estimatedtocomplete OR @estimatedtocomplete IS NULL AND estimatedtocomplete IS NULL) AND " & _
+        "(varianceatcompletion = @varianceatcompletion OR @varianceatcompletion IS NULL AND varianceatcompletion IS NULL) AND " & _
+        "(cpi = @cpi OR @cpi IS NULL AND cpi IS NULL) AND " & _
+        "(spi = @spi OR @spi IS NULL AND spi IS NULL)"
         Me.SqlInsertCommand5.Connection = Me.SqlConnection1
         Me.SqlInsertCommand5.Parameters.Add(New System.Data.SqlClient.SqlParameter("@projectcode", System.Data.SqlDbType.VarChar, 10, "projectcode"))
         Me.SqlInsertCommand5.Parameters.Add(New System.Data.SqlClient.SqlParameter("@plannedvalue", System.Data.SqlDbType.Int, 4, "plannedvalue"))
@@ -285,7 +333,15 @@ Public Class jaltavanData
         "t, expectedend, actualstart, actualend, approvedby) VALUES (@projectcode, @delive" & _
         "rables, @preparedby, @expectedstart, @expectedend, @actualstart, @actualend, @app" & _
         "rovedby); SELECT projectcode, deliverables, preparedby, expectedstart, expectedend" & _
-        ", actualstart, actualend, approvedby FROM majordeliverables"
+        ", actualstart, actualend, approvedby FROM majordeliverables WHERE " & _
+        "(projectcode = @projectcode OR @projectcode IS NULL AND projectcode IS NULL) AND " & _
+        "(deliverables = @deliverables OR @deliverables IS NULL AND deliverables IS NULL) AND " & _
+        "(preparedby = @preparedby OR @preparedby IS NULL AND preparedby IS NULL) AND " & _
+        "(expectedstart = @expectedstart OR @expectedstart IS NULL AND expectedstart IS NULL) AND " & _
+        "(expectedend = @expectedend OR @expectedend IS NULL AND expectedend IS NULL) AND " & _
+        "(actualstart = @actualstart OR @actualstart IS NULL AND actualstart IS NULL) AND " & _
+        "(actualend = @actualend OR @actualend IS NULL AND actualend IS NULL) AND " & _
+        "(approvedby = @approvedby OR @approvedby IS NULL AND approvedby IS NULL)"
         Me.SqlInsertCommand6.Connection = Me.SqlConnection1
         Me.SqlInsertCommand6.Parameters.Add(New System.Data.SqlClient.SqlParameter("@projectcode", System.Data.SqlDbType.VarChar, 10, "projectcode"))
         Me.SqlInsertCommand6.Parameters.Add(New System.Data.SqlClient.SqlParameter("@deliverables", System.Data.SqlDbType.VarChar, 50, "deliverables"))
@@ -307,7 +363,13 @@ Public Class jaltavanData
         Me.SqlInsertCommand7.CommandText = "INSERT INTO minutes(projectcode, minutescontent, createdby, creationdate, modifie" & _
         "dby, modifieddate) VALUES (@projectcode, @minutescontent, @createdby, @creationda" & _
         "te, @modifiedby, @modifieddate); SELECT projectcode, minutescontent, createdby, c" & _
-        "reationdate, modifiedby, modifieddate FROM minutes"
+        "reationdate, modifiedby, modifieddate FROM minutes WHERE " & _
+        "(projectcode = @projectcode OR @projectcode IS NULL AND projectcode IS NULL) AND " & _
+        "(minutescontent = @minutescontent OR @minutescontent IS NULL AND minutescontent IS NULL) AND " & _
+        "(createdby = @createdby OR @createdby IS NULL AND createdby IS NULL) AND " & _
+        "(creationdate = @creationdate OR @creationdate IS NULL AND creationdate IS NULL) AND " & _
+        "(modifiedby = @modifiedby OR @modifiedby IS NULL AND modifiedby IS NULL) AND " & _
+        "(modifieddate = @modifieddate OR @modifieddate IS NULL AND modifieddate IS NULL)"
         Me.SqlInsertCommand7.Connection = Me.SqlConnection1
         Me.SqlInsertCommand7.Parameters.Add(New System.Data.SqlClient.SqlParameter("@projectcode", System.Data.SqlDbType.VarChar, 10, "projectcode"))
         Me.SqlInsertCommand7.Parameters.Add(New System.Data.SqlClient.SqlParameter("@minutescontent", System.Data.SqlDbType.VarBinary, 50, "minutescontent"))
@@ -444,7 +506,15 @@ Public Class jaltavanData
         "oposalmanager, creationdate, approvedby) VALUES (@projectcode, @projecttitle, @t" & _
         "ender, @issuedby, @closingdate, @proposalmanager, @creationdate, @approvedby); SE" & _
         "LECT projectcode, projecttitle, tender, issuedby, closingdate, proposalmanager, c" & _
-        "reationdate, approvedby FROM proposal"
+        "reationdate, approvedby FROM proposal WHERE " & _
+        "(projectcode = @projectcode OR @projectcode IS NULL AND projectcode IS NULL) AND " & _
+        "(projecttitle = @projecttitle OR @projecttitle IS NULL AND projecttitle IS NULL) AND " & _
+        "(tender = @tender OR @tender IS NULL AND tender IS NULL) AND " & _
+        "(issuedby = @issuedby OR @issuedby IS NULL AND issuedby IS NULL) AND " & _
+        "(closingdate = @closingdate OR @closingdate IS NULL AND closingdate IS NULL) AND " & _
+        "(proposalmanager = @proposalmanager OR @proposalmanager IS NULL AND proposalmanager IS NULL) AND " & _
+        "(creationdate = @creationdate OR @creationdate IS NULL AND creationdate IS NULL) AND " & _
+        "(approvedby = @approvedby OR @approvedby IS NULL AND approvedby IS NULL)"
         Me.SqlInsertCommand9.Connection = Me.SqlConnection1
         Me.SqlInsertCommand9.Parameters.Add(New System.Data.SqlClient.SqlParameter("@projectcode", System.Data.SqlDbType.VarChar, 10, "projectcode"))
         Me.SqlInsertCommand9.Parameters.Add(New System.Data.SqlClient.SqlParameter("@projecttitle", System.Data.SqlDbType.VarChar, 50, "projecttitle"))
@@ -466,7 +536,13 @@ Public Class jaltavanData
         Me.SqlInsertCommand10.CommandText = "INSERT INTO risk(projectcode, riskfactor, riskresponse, priority, owner, strategi" & _
         "es) VALUES (@projectcode, @riskfactor, @riskresponse, @priority, @owner, @strateg" & _
         "ies); SELECT projectcode, riskfactor, riskresponse, priority, owner, strategies F" & _
-        "ROM risk"
+        "ROM risk WHERE " & _
+        "(projectcode = @projectcode OR @projectcode IS NULL AND projectcode IS NULL) AND " & _
+        "(riskfactor = @riskfactor OR @riskfactor IS NULL AND riskfactor IS NULL) AND " & _
+        "(riskresponse = @riskresponse OR @riskresponse IS NULL AND riskresponse IS NULL) AND " & _
+        "(priority = @priority OR @priority IS NULL AND priority IS NULL) AND " & _
+        "(owner = @owner OR @owner IS NULL AND owner IS NULL) AND " & _
+        "(strategies = @strategies OR @strategies IS NULL AND strategies IS NULL)"
         Me.SqlInsertCommand10.Connection = Me.SqlConnection1
         Me.SqlInsertCommand10.Parameters.Add(New System.Data.SqlClient.SqlParameter("@projectcode", System.Data.SqlDbType.VarChar, 10, "projectcode"))
         Me.SqlInsertCommand10.Parameters.Add(New System.Data.SqlClient.SqlParameter("@riskfactor", System.Data.SqlDbType.VarChar, 50, "riskfactor"))
@@ -486,7 +562,13 @@ Public Class jaltavanData
         Me.SqlInsertCommand11.CommandText = "INSERT INTO sow(projectcode, projectscope, proposedby, proposeddate, approvedby, " & _
         "approveddate) VALUES (@projectcode, @projectscope, @proposedby, @proposeddate, @a" & _
         "pprovedby, @approveddate); SELECT projectcode, projectscope, proposedby, proposed" & _
-        "date, approvedby, approveddate FROM sow"
+        "date, approvedby, approveddate FROM sow WHERE " & _
+        "(projectcode = @projectcode OR @projectcode IS NULL AND projectcode IS NULL) AND " & _
+        "(projectscope = @projectscope OR @projectscope IS NULL AND projectscope IS NULL) AND " & _
+        "(proposedby = @proposedby OR @proposedby IS NULL AND proposedby IS NULL) AND " & _
+        "(proposeddate = @proposeddate OR @proposeddate IS NULL AND proposeddate IS NULL) AND " & _
+        "(approvedby = @approvedby OR @approvedby IS NULL AND approvedby IS NULL) AND " & _
+        "(approveddate = @approveddate OR @approveddate IS NULL AND approveddate IS NULL)"
         Me.SqlInsertCommand11.Connection = Me.SqlConnection1
         Me.SqlInsertCommand11.Parameters.Add(New System.Data.SqlClient.SqlParameter("@projectcode", System.Data.SqlDbType.VarChar, 10, "projectcode"))
         Me.SqlInsertCommand11.Parameters.Add(New System.Data.SqlClient.SqlParameter("@projectscope", System.Data.SqlDbType.VarChar, 200, "projectscope"))
@@ -507,7 +589,14 @@ Public Class jaltavanData
         "eholdertitle, expecteddesc, contactno, emailaddress) VALUES (@projectcode, @stake" & _
         "holderdepartment, @stakeholdername, @stakeholdertitle, @expecteddesc, @contactno" & _
         ", @emailaddress); SELECT projectcode, stakeholderdepartment, stakeholdername, sta" & _
-        "keholdertitle, expecteddesc, contactno, emailaddress FROM stakeholder"
+        "keholdertitle, expecteddesc, contactno, emailaddress FROM stakeholder WHERE " & _
+        "(projectcode = @projectcode OR @projectcode IS NULL AND projectcode IS NULL) AND " & _
+        "(stakeholderdepartment = @stakeholderdepartment OR @stakeholderdepartment IS NULL AND stakeholderdepartment IS NULL) AND " & _
+        "(stakeholdername = @stakeholdername OR @stakeholdername IS NULL AND stakeholdername IS NULL) AND " & _
+        "(stakeholdertitle = @stakeholdertitle OR @stakeholdertitle IS NULL AND stakeholdertitle IS NULL) AND " & _
+        "(expecteddesc = @expecteddesc OR @expecteddesc IS NULL AND expecteddesc IS NULL) AND " & _
+        "(contactno = @contactno OR @contactno IS NULL AND contactno IS NULL) AND " & _
+        "(emailaddress = @emailaddress OR @emailaddress IS NULL AND emailaddress IS NULL)"
         Me.SqlInsertCommand12.Connection = Me.SqlConnection1
         Me.SqlInsertCommand12.Parameters.Add(New System.Data.SqlClient.SqlParameter("@projectcode", System.Data.SqlDbType.VarChar, 10, "projectcode"))
         Me.SqlInsertCommand12.Parameters.Add(New System.Data.SqlClient.SqlParameter("@stakeholderdepartment", System.Data.SqlDbType.VarChar, 50, "stakeholderdepartment"))
@@ -529,7 +618,16 @@ Public Class jaltavanData
         ", officetel, mobileno, chargescheme) VALUES (@projectcode, @projectmember, @role," & _
         " @cost, @reportedto, @emailaddress, @officetel, @mobileno, @chargescheme); SELECT" & _
         " projectcode, projectmember, role, cost, reportedto, emailaddress, officetel, mob" & _
-        "ileno, chargescheme FROM team"
+        "ileno, chargescheme FROM team WHERE " & _
+        "(projectcode = @projectcode OR @projectcode IS NULL AND projectcode IS NULL) AND " & _
+        "(projectmember = @projectmember OR @projectmember IS NULL AND projectmember IS NULL) AND " & _
+        "(role = @role OR @role IS NULL AND role IS NULL) AND " & _
+        "(cost = @cost OR @cost IS NULL AND cost IS NULL) AND " & _
+        "(reportedto = @reportedto OR @reportedto IS NULL AND reportedto IS NULL) AND " & _
+        "(emailaddress = @emailaddress OR @emailaddress IS NULL AND emailaddress IS NULL) AND " & _
+        "(officetel = @officetel OR @officetel IS NULL AND officetel IS NULL) AND " & _
+        "(mobileno = @mobileno OR @mobileno IS NULL AND mobileno IS NULL) AND " & _
+        "(chargescheme = @chargescheme OR @chargescheme IS NULL AND chargescheme IS NULL)"
         Me.SqlInsertCommand13.Connection = Me.SqlConnection1
         Me.SqlInsertCommand13.Parameters.Add(New System.Data.SqlClient.SqlParameter("@projectcode", System.Data.SqlDbType.VarChar, 10, "projectcode"))
         Me.SqlInsertCommand13.Parameters.Add(New System.Data.SqlClient.SqlParameter("@projectmember", System.Data.SqlDbType.VarChar, 50, "projectmember"))
