@@ -49,8 +49,9 @@ Public Class Baseline
             ' When the data path ends in the project ID, trim it back to the parent folder so the
             ' ID isn't doubled below; "C:\Data\P1\" with ID "P1" becomes "C:\Data\" and then
             ' "C:\Data\P1\P1_summary.xml".
-            Dim nLastIndex As Integer = szDataPath.LastIndexOf(szProjectID)
-            If nLastIndex > 0 And szProjectID <> "" Then
+            Dim szTrimmedPath As String = szDataPath.TrimEnd("\"c)
+            Dim nLastIndex As Integer = szTrimmedPath.Length - szProjectID.Length
+            If nLastIndex > 0 And szProjectID <> "" AndAlso szTrimmedPath.EndsWith(szProjectID) AndAlso szTrimmedPath(nLastIndex - 1) = "\"c Then
                 szDataPath = szDataPath.Substring(0, nLastIndex)
             End If
 
