@@ -117,7 +117,7 @@ Public Class CurrentReport
                         .Cell(nStart + 1, ColStatus).Text = "Work Resources"
                         .Cell(nStart + 2, ColStatus).Text = "Overallocated Work Resources"
                         .Cell(nStart + 3, ColStatus).Text = "Percent Complete"
-                        .Cell(nStart + 3, ColStatus).Text = "Total Resources"
+                        .Cell(nStart + 4, ColStatus).Text = "Total Resources"
 
                         .Column(1).Width = 100
                         .Column(2).Width = 100
@@ -615,6 +615,8 @@ Public Class CurrentReport
                                     ' 4 / 16 × 100 = 25.
                                     If resTask.DurationString.Contains("d") Then
                                         dblPercentComplete = resTask.Duration * pjTmpProject.Schedule.WeekdaySchedules.DayDuration
+                                    Else
+                                        dblPercentComplete = resTask.Work
                                     End If
 
                                     dblPercentComplete = Math.Round((resTask.CompletedWork / dblPercentComplete) * 100, 2)

@@ -272,7 +272,7 @@ Namespace DlhSoft.ProjectManagement.Framework
             End Set
         End Property
 
-        Friend ReadOnly Property Work As Double
+        Public ReadOnly Property Work As Double
             Get
                 If _milestone Then Return 0
                 Sync()
