@@ -77,9 +77,11 @@ Public Class TaskView
             ElseIf TmpTask.PercentCompleted > 0 And TmpTask.PercentCompleted < 100 Then
                 cboStatus.Text = "In Progress"
                 If szActualStart = "" Then szActualStart = Now.ToString
+                szActualFinish = ""
             Else
+                cboStatus.Text = "Completed"
+                If szActualStart = "" Then szActualStart = Now.ToString
                 If szActualFinish = "" Then
-                    cboStatus.Text = "Completed"
                     szActualFinish = Now.ToString
                 End If
 
@@ -198,6 +200,7 @@ Public Class TaskView
             cboStatus.Items.Add("Not Started")
         Catch ex As Exception
             kpmslib.SendPCInfo(bConnected, ex.ToString)
+            btOK.Enabled = False
         End Try
 
     End Sub
