@@ -4,7 +4,7 @@ Public Class frmGenerateChart
     ''' pessimistic, 4 no PERT.
     ''' </summary>
     Public nValue As Integer = 4
-    Public bGenerate As Boolean = True
+    Public bGenerate As Boolean = False
     Private Sub btGenerate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btGenerate.Click
         If rbExpected.Checked Then
             nValue = 1
