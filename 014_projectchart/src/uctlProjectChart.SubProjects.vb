@@ -66,6 +66,12 @@ Partial Public Class uctlProjectChart
             For j = 0 To pvTmp.Project.Tasks(i).Assignments.Count - 1
                 rsAssignment = tskAssignmentTask.Assignments.AddNew
                 rsAssignment.Resource = pvTmp.Project.Tasks(i).Assignments(j).Resource
+                For k = 0 To ProjectView1.Project.Resources.Count - 1
+                    If ProjectView1.Project.Resources(k).Name = pvTmp.Project.Tasks(i).Assignments(j).Resource.Name Then
+                        rsAssignment.Resource = ProjectView1.Project.Resources(k)
+                        Exit For
+                    End If
+                Next
             Next
         Next
 
