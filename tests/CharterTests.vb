@@ -253,9 +253,9 @@ Public Class CharterTests
                              End Sub)
             Assert.Contains(Res("NoRightSaveCharter"), msgs)
             Assert.False(File.Exists(Path.Combine(server.DataDir, "projects", "PO3", "PO3_charter.xml")))
-            ' Nothing to download: the server's refusal, then the panel's own message.
+            ' Nothing to download: the server's refusal alone, and no local file is loaded.
             Dim c = f.Uctlprojectcharter2
-            Assert.Equal({"PO3_charter.xml is not on the server", Res("CharterFileNotExist")}, Messages(Sub() ClickCharter(c, c.tsDownload)))
+            Assert.Equal({"PO3_charter.xml is not on the server"}, Messages(Sub() ClickCharter(c, c.tsDownload)))
         End Using
     End Sub
 

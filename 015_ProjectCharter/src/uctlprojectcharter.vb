@@ -280,6 +280,8 @@ Public Class uctlprojectcharter
                         fs.Close()
                     Catch ex As Exception
                         kpmslib.SendPCInfo(bConnected, ex.ToString)
+                        MessageBox.Show(res.GetString("UnableSaveCharter", culture1))
+                        Exit Function
                     End Try
                     Try
                         blResult = kpmslib.LockRecord("charter", "1", szHttpPath, szProjectID, szOutput)
@@ -301,6 +303,8 @@ Public Class uctlprojectcharter
                         Timer1.Enabled = True
                     Catch ex As Exception
                         kpmslib.SendPCInfo(bConnected, ex.ToString)
+                        blResult = False
+                        kpmslib.LockRecord("charter", "0", szHttpPath, szProjectID, szOutput)
                     End Try
                 Else
                     Try
@@ -393,6 +397,7 @@ Public Class uctlprojectcharter
                     downFile = New Net.WebClient()
                     If Not kpmslib.CopyFileToFolder(szHttpPath, 4, szProjectID + szExtension, szOutput) Then
                         MessageBox.Show(szOutput)
+                        Exit Sub
                     End If
                     ' After mode 4, szOutput names the file under Uploads/. That same name is
                     ' passed to mode 5 once the download is done.
@@ -401,6 +406,7 @@ Public Class uctlprojectcharter
                     Call kpmslib.CopyFileToFolder(szHttpPath, 5, szOutput, szOutput)
                     If Not kpmslib.CopyFileToFolder(szHttpPath, 4, szProjectID + szExtension2, szOutput) Then
                         MessageBox.Show(szOutput)
+                        Exit Sub
                     End If
                     szFileURL2 = szHttpPath + "Uploads/" + szOutput
                     downFile.DownloadFile(szFileURL2, szFileName2)
