@@ -86,7 +86,12 @@ Public Class MergeCharts
             t.Status = pvTmp.Project.Tasks(i).Status
             For j = 0 To pvTmp.Project.Tasks(i).Assignments.Count - 1 Step 1
                 asgn = t.Assignments.AddNew
-                asgn.Resource = pvTmp.Project.Tasks(i).Assignments(j).Resource
+                For n = 0 To ProjectView1.Project.Resources.Count - 1 Step 1
+                    If ProjectView1.Project.Resources(n).Name = pvTmp.Project.Tasks(i).Assignments(j).Resource.Name Then
+                        asgn.Resource = ProjectView1.Project.Resources(n)
+                        Exit For
+                    End If
+                Next n
             Next j
         Next i
         ' New tasks were appended at the end, so this is the count before this merge. With 5 tasks
@@ -179,6 +184,8 @@ Public Class MergeCharts
     ''' </summary>
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
         If bDone = False Then
+            bDone = True
+            Timer1.Stop()
             Dim i As Integer
             For i = 0 To nProject - 1 Step 1
                 ' For a project "A" this reads <DataPath>\local\A\A_chart.xml (\remote\ online), the
