@@ -67,6 +67,33 @@ Public Class OnlineTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub ProjectRefusedByTheServerLeavesNoFolder()
+        Dim dataDir As String = NewDataDir()
+        Using server As New ServerStandIn()
+            ' Another machine has already created P7 on the server.
+            Using w As New System.Net.WebClient
+                w.DownloadString(server.Url & "Project?Action=7&pid=P7")
+            End Using
+            Dim f = NewMainForm()
+            Logon(f, server)
+            Dim folderLeft As Boolean = True
+            Dim msgs = Messages(Sub()
+                                    WhenShown(Of jaltavan.frmCreateProject)(Sub(d)
+                                                                                d.txtProjectID.Text = "P7"
+                                                                                d.btConfirm.PerformClick()
+                                                                                folderLeft = Directory.Exists(Path.Combine(dataDir, "remote", "P7"))
+                                                                                ' A retry reaches the server again.
+                                                                                d.btConfirm.PerformClick()
+                                                                                d.btCancel.PerformClick()
+                                                                            End Sub)
+                                    f.mnuCreateProject.PerformClick()
+                                End Sub)
+            Assert.False(folderLeft)
+            Assert.Equal({"Project P7 already exists", "Project P7 already exists"}, msgs)
+        End Using
+    End Sub
+
     Private Shared Function Res(key As String) As String
         Return kpmslib.g_res.GetString(key, kpmslib.g_culture1)
     End Function

@@ -64,8 +64,8 @@ Public Class frmCreateProject
             End If
             App.gtxt_ProjectPath = szProjectBasePath & "\" & txtProjectID.Text
 
-            ' Later failure paths clear only gtxt_ProjectID; the folder and the tree node text set
-            ' here stay.
+            ' Later failure paths clear gtxt_ProjectID, and save or server failures also remove the
+            ' folder; the tree node text set here stays.
             bResult = CreateDirectory(App.gtxt_ProjectPath)
             gtxt_ProjectID = txtProjectID.Text
             App.frmMain.XpPanel1.Enabled = True
@@ -73,7 +73,7 @@ Public Class frmCreateProject
 
             ' Both modes keep the summary in the project folder; online the server also records
             ' the project.
-                Dim szXMLFileName As String = szProjectBasePath & "\" & txtProjectID.Text.Trim & "\" & _
+                Dim szXMLFileName As String = szProjectBasePath & "\" & txtProjectID.Text & "\" & _
                                                 txtProjectID.Text & szExtension
 
                 Try
@@ -103,6 +103,8 @@ Public Class frmCreateProject
                 Catch ex As Exception
                     gtxt_ProjectID = ""
                     SendPCInfo(App.bConnected, ex.ToString)
+                    If Directory.Exists(App.gtxt_ProjectPath) Then Directory.Delete(App.gtxt_ProjectPath)
+                    Exit Sub
                 End Try
             If App.gtxt_CurrentMode <> "Offline" Then
                 Dim Form_data As New System.Net.WebClient
@@ -135,6 +137,8 @@ Public Class frmCreateProject
                 If FireHTTP(Form_data, gtxt_httpsite, "Project", szSuccessMsg) = False Then
                     MessageBox.Show(szSuccessMsg)
                     gtxt_ProjectID = ""
+                    If Directory.Exists(App.gtxt_ProjectPath) Then Directory.Delete(App.gtxt_ProjectPath, True)
+                    Exit Sub
                 Else
                     Me.Close()
                     Exit Sub
