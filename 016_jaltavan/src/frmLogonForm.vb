@@ -236,7 +236,7 @@ Public Class frmLogonForm
         displayHelp(txtPassword, g_res.GetString("Password", g_culture1), g_res.GetString("PasswordDesc", g_culture1))
     End Sub
 
-    Private Sub txtPassword_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtPassword.TextChanged
+    Private Sub txtPassword_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtPassword.TextChanged, txtUserID.TextChanged
         If txtUserID.Text.Length <> 0 And txtPassword.Text.Length <> 0 And blRemote.Enabled = False Then
             blRemote.Enabled = True
         Else
@@ -253,6 +253,10 @@ Public Class frmLogonForm
     End Sub
 
     Private Sub displayHelp(ByVal ctl As System.Windows.Forms.Control, ByVal szCaption As String, ByVal szContent As String)
+        If Not balloonHelp Is Nothing Then
+            RemoveHandler balloonHelp.Disposed, AddressOf RecreateBalloon
+            balloonHelp.Dispose()
+        End If
         RecreateBalloon(Me, EventArgs.Empty)
         balloonHelp.ShowCloseButton = True
         balloonHelp.EnableTimeout = True
