@@ -464,7 +464,7 @@ Partial Class frmMainForm
         Me.XpPanel1.Controls.Add(Me.tvProject1)
         Me.XpPanel1.ExpandedGlyphs.Highlight = 3
         Me.XpPanel1.ExpandedGlyphs.ImageSet = Me.purpleGlyphsImageSet
-        Me.XpPanel1.ExpandedGlyphs.Normal = 4
+        Me.XpPanel1.ExpandedGlyphs.Normal = 2
         Me.XpPanel1.ExpandedGlyphs.Pressed = 3
         Me.XpPanel1.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.0!, System.Drawing.FontStyle.Bold)
         Me.XpPanel1.ForeColor = System.Drawing.SystemColors.WindowText
@@ -561,7 +561,7 @@ Partial Class frmMainForm
         TreeNode16.Text = "Scope of Work"
         TreeNode17.ImageIndex = 5
         TreeNode17.Name = ""
-        TreeNode17.SelectedImageIndex = 12
+        TreeNode17.SelectedImageIndex = 5
         TreeNode17.Text = "Cost"
         TreeNode18.ImageIndex = 7
         TreeNode18.Name = ""
@@ -1036,7 +1036,7 @@ Partial Class frmMainForm
         '
         'HelpProvider1
         '
-        Me.HelpProvider1.HelpNamespace = "F:\jaltavan\dev\jaltavan\Backup\bin\Help\RealProject.chm"
+        Me.HelpProvider1.HelpNamespace = System.IO.Path.Combine(System.Windows.Forms.Application.StartupPath, "Help\RealProject.chm")
         '
         'SkinEngine1
         '
