@@ -396,8 +396,7 @@ Partial Public Class frmMainForm
                     SetKnowledgeArea(UctlProjectChart1)
 
                     blRefresh(4) = False
-                Case "Budget"
-                Case "Cost"
+                Case "Budget", "Cost"
 
                     Uctlprojectcost2.szAccessRights(0) = szAccessRights(6, 1)
                     Uctlprojectcost2.szAccessRights(1) = szAccessRights(6, 2)
