@@ -26,7 +26,7 @@ Public Class frmRole
                 ' Update, Create and Delete checkboxes.
                 .Cols = 6
                 .DisplayFocusRect = False
-                .AllowUserSort = True
+                .AllowUserSort = False
                 .ExtendLastCol = True
                 .FixedRowColStyle = CType(0, FlexCell.FixedRowColStyleEnum)
                 .DefaultFont = New System.Drawing.Font("Tahoma", 8)
@@ -100,6 +100,7 @@ Public Class frmRole
             myForm.szProjectID = kpmslib.gtxt_ProjectID
             myForm.ShowDialog()
             szTemp = myForm.szSelected
+            myForm.Dispose()
             ' An empty selection leaves the name and grid as they are.
             If (szTemp.Length > 0) Then
                 txtRole.Text = kpmslib.RetrieveValueFromString("role", szTemp, """", """")
