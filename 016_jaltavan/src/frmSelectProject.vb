@@ -78,14 +78,15 @@ Public Class frmSelectProject
                 CheckRemoteData()
             End If
 
-            ' This is set only after the list is filled, so closing the window any other way
-            ' counts as cancelled. Only SelectProject clears it.
+            ' This is set after the list is filled, and also when loading fails, so closing the
+            ' window any other way counts as cancelled. Only SelectProject clears it.
             blCancel = True
             ' This overrides the designer's CheckBoxes setting, so the caller must set blReport
             ' before the form loads.
             lvProject.CheckBoxes = blReport
         Catch ex As Exception
 
+            blCancel = True
             SendPCInfo(bConnected, ex.ToString)
 
         End Try
@@ -229,6 +230,7 @@ Public Class frmSelectProject
                     nPos = nPos + 1
                 Next
             Next
+            GetAccessRight = True
         Catch ex As Exception
             SendPCInfo(bConnected, ex.ToString)
         End Try
@@ -269,6 +271,7 @@ Public Class frmSelectProject
         Dim szTemp As String
         Dim nIndex As Integer
         Dim i As Integer
+        Dim szBasePath As String = gtxt_ProjectPath
 
         If blReport = False Then
             Try
@@ -288,7 +291,7 @@ Public Class frmSelectProject
                     ' set before GetAccessRight, which sends it along with gtxt_ProjectID.
                     gtxt_ProjectRole = lvProject.SelectedItems(0).SubItems(6).Text
 
-                    GetAccessRight()
+                    If GetAccessRight() = False Then Exit Sub
 
                     ' gtxt_ProjectPath holds the base data path until here. The mode folder and
                     ' project name are appended once, after the access rights are fetched.
@@ -317,7 +320,9 @@ Public Class frmSelectProject
 
                 szDataDirectory = gtxt_ProjectPath
             Catch ex As Exception
+                gtxt_ProjectPath = szBasePath
                 SendPCInfo(bConnected, ex.ToString)
+                Exit Sub
             End Try
 
         Else ' selection of report
