@@ -6,6 +6,7 @@ Public Class frmSubProject
 
     Dim szProjectIDV As String
     Dim szDataPathV As String
+    Dim bWriteFailed As Boolean = False
     Public bDetails As Boolean = False
     Public bLink As Boolean = False
     Public szProjects() As String
@@ -86,6 +87,7 @@ Public Class frmSubProject
     End Sub
 
     Public Sub WriteSubProject(ByVal szProjectID As String, ByVal szDataPath As String)
+        bWriteFailed = False
         Try
 
             Dim XmlData1 As XmlDocument
@@ -125,6 +127,7 @@ Public Class frmSubProject
 
         Catch ex As Exception
 
+            bWriteFailed = True
             SendPCInfo(App.bConnected, ex.ToString)
 
 
@@ -177,6 +180,7 @@ Public Class frmSubProject
 
 
             WriteSubProject(szProjectIDV, szDataPathV)
+            If bWriteFailed Then Exit Sub
             ' This gives Count + 1 slots with the last one left Nothing; callers should use
             ' nProjectSize, not the array length.
             ReDim szProjects(ListSelected.Items.Count)
@@ -228,6 +232,7 @@ Public Class frmSubProject
 
             End If
 
+            If XmlNodeList Is Nothing Then Return 0
             Return XmlNodeList.Count()
 
         Catch ex As Exception
