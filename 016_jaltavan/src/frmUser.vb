@@ -109,6 +109,7 @@ Public Class frmUser
                     SendPCInfo(bConnected, ex.ToString)
                 End Try
             End If
+            osearch.Dispose()
         Catch ex As Exception
             SendPCInfo(bConnected, ex.ToString)
         End Try
@@ -116,7 +117,7 @@ Public Class frmUser
     End Sub
     Private Sub displayHelp(ByVal ctl As System.Windows.Forms.Control, ByVal szCaption As String, ByVal szContent As String)
 
-        RecreateBalloon(Me, EventArgs.Empty)
+        If balloonHelp Is Nothing Then RecreateBalloon(Me, EventArgs.Empty)
         balloonHelp.ShowCloseButton = True
         balloonHelp.EnableTimeout = True
         balloonHelp.CloseOnDeactivate = True
