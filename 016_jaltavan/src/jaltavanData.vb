@@ -146,6 +146,7 @@ Public Class jaltavanData
         "projectcode, @budgetamount, @approvedby, @approveddate); SELECT projectcode, bud" & _
         "getamount, approvedby, approveddate FROM budget"
         Me.SqlInsertCommand1.Connection = Me.SqlConnection1
+        Me.SqlInsertCommand1.UpdatedRowSource = System.Data.UpdateRowSource.None
         Me.SqlInsertCommand1.Parameters.Add(New System.Data.SqlClient.SqlParameter("@projectcode", System.Data.SqlDbType.VarChar, 10, "projectcode"))
         Me.SqlInsertCommand1.Parameters.Add(New System.Data.SqlClient.SqlParameter("@budgetamount", System.Data.SqlDbType.Decimal, 9, System.Data.ParameterDirection.Input, False, CType(18, Byte), CType(0, Byte), "budgetamount", System.Data.DataRowVersion.Current, Nothing))
         Me.SqlInsertCommand1.Parameters.Add(New System.Data.SqlClient.SqlParameter("@approvedby", System.Data.SqlDbType.VarChar, 50, "approvedby"))
