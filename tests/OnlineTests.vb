@@ -138,11 +138,14 @@ Public Class OnlineTests
         NewDataDir()
         Using server As New ServerStandIn()
             Dim f = NewMainForm()
+            Dim enabled As Boolean
             Dim msgs = Messages(Sub()
                                     WhenShown(Of jaltavan.frmLogonForm)(
                                         Sub(d)
-                                            d.txtUserID.Text = "admin"
+                                            ' Password first, then the user ID, enables the logon button.
                                             d.txtPassword.Text = "wrong"
+                                            d.txtUserID.Text = "admin"
+                                            enabled = d.blRemote.Enabled
                                             d.txtServer.Text = ""
                                             d.blRemote.PerformClick()
                                             d.txtServer.Text = server.Url
@@ -158,6 +161,7 @@ Public Class OnlineTests
                                         End Sub)
                                     ClickToolbar(f, f.tsOnline)
                                 End Sub)
+            Assert.True(enabled)
             Assert.Equal({Res("MissingRemoteHost"), Res("MissingUserID"), Res("MissingPassword"), Res("UserIDPasswordNotMatch"),
                           Res("UserIDPasswordNotMatch"), Res("UserIDPasswordNotMatch"), Res("LockUser")}, msgs)
             Assert.Equal("1", Row(server, "user", "userid", "admin").GetAttribute("disable"))
