@@ -162,6 +162,10 @@ Public Class frmCreateProject
 
     Private Sub displayHelp(ByVal ctl As System.Windows.Forms.Control, ByVal szCaption As String, ByVal szContent As String)
         ' Each call starts from a fresh balloon.
+        If Not balloonHelp Is Nothing Then
+            RemoveHandler balloonHelp.Disposed, AddressOf RecreateBalloon
+            balloonHelp.Dispose()
+        End If
         RecreateBalloon(Me, EventArgs.Empty)
         balloonHelp.ShowCloseButton = True
         balloonHelp.EnableTimeout = True

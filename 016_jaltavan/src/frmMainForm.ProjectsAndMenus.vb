@@ -405,6 +405,10 @@ Partial Public Class frmMainForm
     Private Sub displayHelp(ByVal ctl As System.Windows.Forms.Control, ByVal szCaption As String, ByVal szContent As String)
         ' The balloon is rebuilt on every call, so the settings below have to be applied each
         ' time.
+        If Not Me.balloonHelp Is Nothing Then
+            RemoveHandler Me.balloonHelp.Disposed, AddressOf Me.RecreateBalloon
+            Me.balloonHelp.Dispose()
+        End If
         Me.RecreateBalloon(Me, EventArgs.Empty)
 
         Me.balloonHelp.ShowCloseButton = True

@@ -168,6 +168,10 @@ Public Class frmRole
     End Sub
     Private Sub displayHelp(ByVal ctl As System.Windows.Forms.Control, ByVal szCaption As String, ByVal szContent As String)
         ' A new balloon on every call keeps old settings from carrying over.
+        If Not balloonHelp Is Nothing Then
+            RemoveHandler balloonHelp.Disposed, AddressOf RecreateBalloon
+            balloonHelp.Dispose()
+        End If
         RecreateBalloon(Me, EventArgs.Empty)
 
         balloonHelp.ShowCloseButton = True
