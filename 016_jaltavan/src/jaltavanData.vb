@@ -173,6 +173,7 @@ Public Class jaltavanData
         "umptions, resourcesassigned, duration, cost, duedate, taskbefore, taskafter, app" & _
         "roved, creationdate FROM wbs"
         Me.SqlInsertCommand2.Connection = Me.SqlConnection1
+        Me.SqlInsertCommand2.UpdatedRowSource = System.Data.UpdateRowSource.None
         Me.SqlInsertCommand2.Parameters.Add(New System.Data.SqlClient.SqlParameter("@projectcode", System.Data.SqlDbType.VarChar, 10, "projectcode"))
         Me.SqlInsertCommand2.Parameters.Add(New System.Data.SqlClient.SqlParameter("@taskno", System.Data.SqlDbType.Int, 4, "taskno"))
         Me.SqlInsertCommand2.Parameters.Add(New System.Data.SqlClient.SqlParameter("@dateissued", System.Data.SqlDbType.DateTime, 8, "dateissued"))
@@ -207,6 +208,7 @@ Public Class jaltavanData
         ", raisedby, raiseddate, approvedby, rejectedby, approveddate, rejecteddate, stat" & _
         "us, resolution FROM changerequest"
         Me.SqlInsertCommand3.Connection = Me.SqlConnection1
+        Me.SqlInsertCommand3.UpdatedRowSource = System.Data.UpdateRowSource.None
         Me.SqlInsertCommand3.Parameters.Add(New System.Data.SqlClient.SqlParameter("@projectcode", System.Data.SqlDbType.VarChar, 10, "projectcode"))
         Me.SqlInsertCommand3.Parameters.Add(New System.Data.SqlClient.SqlParameter("@changerequest", System.Data.SqlDbType.VarChar, 50, "changerequest"))
         Me.SqlInsertCommand3.Parameters.Add(New System.Data.SqlClient.SqlParameter("@raisedby", System.Data.SqlDbType.VarChar, 50, "raisedby"))
@@ -231,6 +233,7 @@ Public Class jaltavanData
         "stimateddate); SELECT projectcode, analogous, bottomup, parameteric, selected, e" & _
         "stimateddate FROM cost"
         Me.SqlInsertCommand4.Connection = Me.SqlConnection1
+        Me.SqlInsertCommand4.UpdatedRowSource = System.Data.UpdateRowSource.None
         Me.SqlInsertCommand4.Parameters.Add(New System.Data.SqlClient.SqlParameter("@projectcode", System.Data.SqlDbType.VarChar, 10, "projectcode"))
         Me.SqlInsertCommand4.Parameters.Add(New System.Data.SqlClient.SqlParameter("@analogous", System.Data.SqlDbType.Float, 8, "analogous"))
         Me.SqlInsertCommand4.Parameters.Add(New System.Data.SqlClient.SqlParameter("@bottomup", System.Data.SqlDbType.Float, 8, "bottomup"))
@@ -255,6 +258,7 @@ Public Class jaltavanData
         "atcompletion, estimatedatcompletion, estimatedtocomplete, varianceatcompletion, " & _
         "cpi, spi FROM evanalysis"
         Me.SqlInsertCommand5.Connection = Me.SqlConnection1
+        Me.SqlInsertCommand5.UpdatedRowSource = System.Data.UpdateRowSource.None
         Me.SqlInsertCommand5.Parameters.Add(New System.Data.SqlClient.SqlParameter("@projectcode", System.Data.SqlDbType.VarChar, 10, "projectcode"))
         Me.SqlInsertCommand5.Parameters.Add(New System.Data.SqlClient.SqlParameter("@plannedvalue", System.Data.SqlDbType.Int, 4, "plannedvalue"))
         Me.SqlInsertCommand5.Parameters.Add(New System.Data.SqlClient.SqlParameter("@earnedvalue", System.Data.SqlDbType.Int, 4, "earnedvalue"))
@@ -280,6 +284,7 @@ Public Class jaltavanData
         "pprovedby); SELECT projectcode, deliverables, preparedby, expectedstart, expecte" & _
         "dend, actualstart, actualend, approvedby FROM majordeliverables"
         Me.SqlInsertCommand6.Connection = Me.SqlConnection1
+        Me.SqlInsertCommand6.UpdatedRowSource = System.Data.UpdateRowSource.None
         Me.SqlInsertCommand6.Parameters.Add(New System.Data.SqlClient.SqlParameter("@projectcode", System.Data.SqlDbType.VarChar, 10, "projectcode"))
         Me.SqlInsertCommand6.Parameters.Add(New System.Data.SqlClient.SqlParameter("@deliverables", System.Data.SqlDbType.VarChar, 50, "deliverables"))
         Me.SqlInsertCommand6.Parameters.Add(New System.Data.SqlClient.SqlParameter("@preparedby", System.Data.SqlDbType.VarChar, 50, "preparedby"))
@@ -302,6 +307,7 @@ Public Class jaltavanData
         "date, @modifiedby, @modifieddate); SELECT projectcode, minutescontent, createdby" & _
         ", creationdate, modifiedby, modifieddate FROM minutes"
         Me.SqlInsertCommand7.Connection = Me.SqlConnection1
+        Me.SqlInsertCommand7.UpdatedRowSource = System.Data.UpdateRowSource.None
         Me.SqlInsertCommand7.Parameters.Add(New System.Data.SqlClient.SqlParameter("@projectcode", System.Data.SqlDbType.VarChar, 10, "projectcode"))
         Me.SqlInsertCommand7.Parameters.Add(New System.Data.SqlClient.SqlParameter("@minutescontent", System.Data.SqlDbType.VarBinary, 50, "minutescontent"))
         Me.SqlInsertCommand7.Parameters.Add(New System.Data.SqlClient.SqlParameter("@createdby", System.Data.SqlDbType.VarChar, 50, "createdby"))
@@ -439,6 +445,7 @@ Public Class jaltavanData
         "ELECT projectcode, projecttitle, tender, issuedby, closingdate, proposalmanager," & _
         " creationdate, approvedby FROM proposal"
         Me.SqlInsertCommand9.Connection = Me.SqlConnection1
+        Me.SqlInsertCommand9.UpdatedRowSource = System.Data.UpdateRowSource.None
         Me.SqlInsertCommand9.Parameters.Add(New System.Data.SqlClient.SqlParameter("@projectcode", System.Data.SqlDbType.VarChar, 10, "projectcode"))
         Me.SqlInsertCommand9.Parameters.Add(New System.Data.SqlClient.SqlParameter("@projecttitle", System.Data.SqlDbType.VarChar, 50, "projecttitle"))
         Me.SqlInsertCommand9.Parameters.Add(New System.Data.SqlClient.SqlParameter("@tender", System.Data.SqlDbType.VarChar, 50, "tender"))
@@ -461,6 +468,7 @@ Public Class jaltavanData
         "gies); SELECT projectcode, riskfactor, riskresponse, priority, owner, strategies" & _
         " FROM risk"
         Me.SqlInsertCommand10.Connection = Me.SqlConnection1
+        Me.SqlInsertCommand10.UpdatedRowSource = System.Data.UpdateRowSource.None
         Me.SqlInsertCommand10.Parameters.Add(New System.Data.SqlClient.SqlParameter("@projectcode", System.Data.SqlDbType.VarChar, 10, "projectcode"))
         Me.SqlInsertCommand10.Parameters.Add(New System.Data.SqlClient.SqlParameter("@riskfactor", System.Data.SqlDbType.VarChar, 50, "riskfactor"))
         Me.SqlInsertCommand10.Parameters.Add(New System.Data.SqlClient.SqlParameter("@riskresponse", System.Data.SqlDbType.VarChar, 50, "riskresponse"))
@@ -481,6 +489,7 @@ Public Class jaltavanData
         "@approvedby, @approveddate); SELECT projectcode, projectscope, proposedby, propos" & _
         "eddate, approvedby, approveddate FROM sow"
         Me.SqlInsertCommand11.Connection = Me.SqlConnection1
+        Me.SqlInsertCommand11.UpdatedRowSource = System.Data.UpdateRowSource.None
         Me.SqlInsertCommand11.Parameters.Add(New System.Data.SqlClient.SqlParameter("@projectcode", System.Data.SqlDbType.VarChar, 10, "projectcode"))
         Me.SqlInsertCommand11.Parameters.Add(New System.Data.SqlClient.SqlParameter("@projectscope", System.Data.SqlDbType.VarChar, 200, "projectscope"))
         Me.SqlInsertCommand11.Parameters.Add(New System.Data.SqlClient.SqlParameter("@proposedby", System.Data.SqlDbType.VarChar, 50, "proposedby"))
@@ -502,6 +511,7 @@ Public Class jaltavanData
         "o, @emailaddress); SELECT projectcode, stakeholderdepartment, stakeholdername, s" & _
         "takeholdertitle, expecteddesc, contactno, emailaddress FROM stakeholder"
         Me.SqlInsertCommand12.Connection = Me.SqlConnection1
+        Me.SqlInsertCommand12.UpdatedRowSource = System.Data.UpdateRowSource.None
         Me.SqlInsertCommand12.Parameters.Add(New System.Data.SqlClient.SqlParameter("@projectcode", System.Data.SqlDbType.VarChar, 10, "projectcode"))
         Me.SqlInsertCommand12.Parameters.Add(New System.Data.SqlClient.SqlParameter("@stakeholderdepartment", System.Data.SqlDbType.VarChar, 50, "stakeholderdepartment"))
         Me.SqlInsertCommand12.Parameters.Add(New System.Data.SqlClient.SqlParameter("@stakeholdername", System.Data.SqlDbType.VarChar, 50, "stakeholdername"))
@@ -524,6 +534,7 @@ Public Class jaltavanData
         "T projectcode, projectmember, role, cost, reportedto, emailaddress, officetel, mo" & _
         "bileno, chargescheme FROM team"
         Me.SqlInsertCommand13.Connection = Me.SqlConnection1
+        Me.SqlInsertCommand13.UpdatedRowSource = System.Data.UpdateRowSource.None
         Me.SqlInsertCommand13.Parameters.Add(New System.Data.SqlClient.SqlParameter("@projectcode", System.Data.SqlDbType.VarChar, 10, "projectcode"))
         Me.SqlInsertCommand13.Parameters.Add(New System.Data.SqlClient.SqlParameter("@projectmember", System.Data.SqlDbType.VarChar, 50, "projectmember"))
         Me.SqlInsertCommand13.Parameters.Add(New System.Data.SqlClient.SqlParameter("@role", System.Data.SqlDbType.VarChar, 30, "role"))
