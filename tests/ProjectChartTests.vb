@@ -113,6 +113,7 @@ Public Class ProjectChartTests
     ''' <summary>
     ''' Update Task records progress, a fixed cost and the actual dates, and keeps a Finish moved
     ''' from 4 to 9 Jan, the duration following it; Milestone ticked and then Cancel changes nothing.
+    ''' Progress set back below 100 % clears the actual finish, and 0 to 100 % stamps the actual start.
     ''' </summary>
     <Fact>
     Public Sub UpdateTaskRecordsProgressFixedCostActualDatesAndAMovedFinish()
@@ -153,6 +154,24 @@ Public Class ProjectChartTests
                                End Sub)
         c.UpdateTaskToolStripMenuItem.PerformClick()
         Assert.Equal("01-09 7d?", span())
+
+        ' Set back to 50 % it is in progress again: the actual finish goes, the actual start stays.
+        Dim started As String = Field(sketch.Tag, "actualstart")
+        WhenShown(Of TaskView)(Sub(d)
+                                   d.nuCompleted.Value = 50
+                                   d.btOK.PerformClick()
+                               End Sub)
+        c.UpdateTaskToolStripMenuItem.PerformClick()
+        Assert.Equal({started, ""}, {Field(sketch.Tag, "actualstart"), Field(sketch.Tag, "actualfinish")})
+
+        ' Review from 0 straight to 100 % is stamped with an actual start too.
+        c.Project1.SelectedTask = Tasks(c)(2)
+        WhenShown(Of TaskView)(Sub(d)
+                                   d.nuCompleted.Value = 100
+                                   d.btOK.PerformClick()
+                               End Sub)
+        c.UpdateTaskToolStripMenuItem.PerformClick()
+        Assert.NotEqual("", Field(Tasks(c)(2).Tag, "actualstart"))
     End Sub
 
     <Fact>
