@@ -108,6 +108,11 @@ Public Class ProjectChartTests
                       "2 Build 5d? 01-08..01-12 <Review> Bob", "3 Ship 1d? 01-01..01-01 <> "}, shown)
         Assert.Equal("500", Field(Tasks(c)(3).Tag, "cost"))
         Assert.Equal(2, c.Project1.Project.Resources.Count)
+
+        ' The dialog closed with its close box generates nothing: Sketch keeps its PERT 4 days.
+        WhenShown(Of frmGenerateChart)(Sub(d) d.Close())
+        Click(c, c.tsGenerate)
+        Assert.Equal("4d?", Tasks(c)(1).DurationString)
     End Sub
 
     ''' <summary>
