@@ -422,6 +422,15 @@ Public Class ProjectChartTests
         WhenShown(Of jaltavan.frmSubProject)(Sub(d) d.btClose.PerformClick())
         f.CreateToolStripMenuItem.PerformClick()
         Assert.Equal(6, Tasks(c).Length)
+
+        ' Ann renamed in this chart's resources: the added tasks are hers and show the new name.
+        WhenShown(Function(frm) frm.Text = "Resources",
+                  Sub(frm)
+                      CType(frm.Controls.Find("gridResources", True)(0), DataGridView).Rows(0).Cells(0).Value = "Anne"
+                      CType(frm.Controls.Find("btnOK", True)(0), Button).PerformClick()
+                  End Sub)
+        Click(c, c.tsResource)
+        Assert.Equal({"Anne", "Anne, Bob"}, {Tasks(c)(2).AssignmentsString, Tasks(c)(3).AssignmentsString})
     End Sub
 
     <Fact>
