@@ -386,6 +386,7 @@ Public Class uCtlProjectRisk
                     ' finishes.
                     If kpmslib.CopyFileToFolder(szHttpPath, 4, szProjectID & szExtension, szOutput) = False Then
                         MessageBox.Show(szOutput)
+                        Exit Select
                     End If
                     szUrl = szHttpPath & "Uploads/" & szOutput
                     ' The download overwrites the project's local risk file at szFile.
@@ -442,6 +443,8 @@ Public Class uCtlProjectRisk
                         Timer1.Enabled = True
                     Catch ex As Exception
                         kpmslib.SendPCInfo(bConnected, ex.ToString)
+                        blret = False
+                        kpmslib.LockRecord("risk", "0", szHttpPath, szProjectID, szOutput)
                     End Try
                 Else
 
