@@ -463,6 +463,7 @@ Public Class ctlprojectcp
 
                     If Not CopyFileToFolder(szHttpPath, 4, szProjectID & szExtension, szStagedName) Then
                         MessageBox.Show(szStagedName)
+                        Exit Select
                     End If
                     ' The name returned by CopyFileToFolder is looked up under the "Uploads/"
                     ' folder of the web path, and the download overwrites the local project file.
@@ -516,6 +517,8 @@ Public Class ctlprojectcp
                         Timer1.Enabled = True
                     Catch ex As Exception
                         SendPCInfo(bConnected, ex.ToString)
+                        blRes = False
+                        LockRecord("cp", "0", szHttpPath, szProjectID, szMsg)
                     End Try
                 Else 'create a new file
                     Try
