@@ -96,6 +96,7 @@ Partial Public Class uctlDocumentIndex
     End Sub
     Private Sub tbDocumentIndex_ButtonClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs) Handles tbDocumentIndex.ButtonClick
         Dim fname As String
+        Dim szLockMsg As String
         fname = Me.txtFileName.Text
         ' Keeps only the text after the last directory separator. With "C:\docs\plan.doc" this gives
         ' "plan.doc". With no separator, LastIndexOf gives -1, so the whole text is kept.
@@ -171,6 +172,7 @@ Partial Public Class uctlDocumentIndex
                     Timer1.Enabled = True
                 Catch ex As Exception
                     kpmslib.SendPCInfo(bConnected, ex.ToString)
+                    kpmslib.LockRecord("document", "0", szHttpPath, szProjectID, szLockMsg)
                 End Try
             Case 1
                 txtDocumentName.Enabled = True
