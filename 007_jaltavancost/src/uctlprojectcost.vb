@@ -1198,6 +1198,7 @@ Public Class uctlprojectcost
                     ' variable is reused for each of the three files.
                     If CopyFileToFolder(szHttpPath, 4, szProjectID & szExtension, szStagedName) = False Then
                         MessageBox.Show(szStagedName)
+                        Exit Select
                     End If
                     sFiles = szHttpPath & "Uploads/" & szStagedName
                     wcDownFile.DownloadFile(sFiles, szFileName)
@@ -1205,6 +1206,7 @@ Public Class uctlprojectcost
 
                     If CopyFileToFolder(szHttpPath, 4, szProjectID & szExtension2, szStagedName) = False Then
                         MessageBox.Show(szStagedName)
+                        Exit Select
                     End If
                     szHttpPath2 = szHttpPath & "Uploads/" & szStagedName
                     wcDownFile.DownloadFile(szHttpPath2, szFileName2)
@@ -1212,6 +1214,7 @@ Public Class uctlprojectcost
 
                     If CopyFileToFolder(szHttpPath, 4, szProjectID & szExtension3, szStagedName) = False Then
                         MessageBox.Show(szStagedName)
+                        Exit Select
                     End If
                     szHttpPath3 = szHttpPath & "Uploads/" & szStagedName
                     wcDownFile.DownloadFile(szHttpPath3, szFileName3)
@@ -1329,6 +1332,8 @@ Public Class uctlprojectcost
                         End If
                     Catch ex As Exception
                         SendPCInfo(bConnected, ex.ToString)
+                        bResult = False
+                        LockRecord("cost", "0", szHttpPath, szProjectID, szErrMsg)
                     End Try
 
                 Else
