@@ -497,6 +497,7 @@ Public Class uctlprojectlesson
                     ' it receives the message shown.
                     If Not kpmslib.CopyFileToFolder(szHttpPath, 4, szProjectID & szExtension, szNewFilePath) Then
                         MessageBox.Show(szNewFilePath)
+                        Exit Select
                     End If
                     szUrl = szHttpPath & "Uploads/" & szNewFilePath
                     myWebClient.DownloadFile(szUrl, szLessonFile)
@@ -504,6 +505,7 @@ Public Class uctlprojectlesson
 
                     If Not kpmslib.CopyFileToFolder(szHttpPath, 4, szProjectID & szExtension2, szNewFilePath) Then
                         MessageBox.Show(szNewFilePath)
+                        Exit Select
                     End If
                     szUrl = szHttpPath & "Uploads/" & szNewFilePath
                     myWebClient.DownloadFile(szUrl, szFilename)
@@ -590,6 +592,8 @@ Public Class uctlprojectlesson
                         Timer1.Enabled = True
                     Catch ex As Exception
                         kpmslib.SendPCInfo(bConnected, ex.ToString)
+                        bRet = False
+                        kpmslib.LockRecord("lesson", "0", szHttpPath, szProjectID, szErrMsg)
                     End Try
                 Else
                     Try
