@@ -513,6 +513,7 @@ Partial Public Class uctlprojectrc
                     If kpmslib.CopyFileToFolder(szHttpPath, 4, szProjectID + szExtension, szName) Then
                     Else
                         MessageBox.Show(szName)
+                        Exit Select
                     End If
 
                     ' szHttpPath is joined with no separator, here and for "UploadFile.asmx", so
@@ -577,6 +578,8 @@ Partial Public Class uctlprojectrc
 
                     Catch exp As Exception
                         kpmslib.SendPCInfo(bConnected, exp.ToString)
+                        bRet = False
+                        kpmslib.LockRecord("rc", "0", szHttpPath, szProjectID, szOutFile)
                     End Try
                 Else
                     Try
