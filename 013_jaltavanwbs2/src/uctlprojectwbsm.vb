@@ -769,9 +769,9 @@ Public Class uctlprojectwbsm
                 End If
                 blUpdate = True
             Case 2      'download
-                ' If the download fails, File.Exists can still find an earlier local copy, and
+                ' If the download throws, File.Exists can still find an earlier local copy, and
                 ' that copy is opened.
-                DownloadFile(szFile, True)
+                If Not DownloadFile(szFile, True) Then Exit Select
                 If System.IO.File.Exists(szFile) Then  'file exists
                     wbscontrol.OpenGraph(szFile)
                     SaveTmpFile()
@@ -860,6 +860,8 @@ Public Class uctlprojectwbsm
                         Timer1.Enabled = True
                     Catch ex As Exception
                         kpmslib.SendPCInfo(bConnected, ex.ToString)
+                        blRetValue = False
+                        kpmslib.LockRecord("wbs", "0", szHttpPath, szProjectID, szMsg)
                     End Try
                 Else
                     Try
@@ -902,14 +904,16 @@ Public Class uctlprojectwbsm
     ''' Asks the server to stage the project's WBS file (mode 4), which returns the staged name in
     ''' szRet. The file is then fetched from "Uploads/" and the staged copy is deleted (mode 5).
     ''' With blDisplay False, as init uses it, no message is shown and no error is reported.
+    ''' Returns False, with nothing downloaded, when the server cannot stage the file.
     ''' </summary>
-    Public Sub DownloadFile(ByVal szFile As String, Optional ByVal blDisplay As Boolean = True)
+    Public Function DownloadFile(ByVal szFile As String, Optional ByVal blDisplay As Boolean = True) As Boolean
         Dim szUrl, szRet As String
 
         Try
             Dim client As System.Net.WebClient = New System.Net.WebClient()
             If kpmslib.CopyFileToFolder(szHttpPath, 4, szProjectID & szExtension, szRet) = False Then
                 If blDisplay Then MessageBox.Show(szRet)
+                Return False
             End If
 
             szUrl = szHttpPath & "Uploads/" & szRet    'the path  where the uploaded files will be stored
@@ -922,8 +926,8 @@ Public Class uctlprojectwbsm
                 kpmslib.SendPCInfo(bConnected, ex.ToString)
             End If
         End Try
-
-    End Sub
+        Return True
+    End Function
     ''' <summary>
     ''' Copies the tasks of second level and deeper into the arrays, starting at index 1, and
     ''' returns how many were copied. The arrays must already be sized, as the PERT branch does with
