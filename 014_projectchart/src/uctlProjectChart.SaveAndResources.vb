@@ -162,13 +162,15 @@ Partial Public Class uctlProjectChart
                         ws.ServiceURL = szHttpPath + "UploadFile.asmx"
                         ws.ChunkSize = 64000
                         ' The cursor and Timer1 are set after the chunked upload has begun. When
-                        ' the start call throws, neither is changed and the exception is only
-                        ' logged.
+                        ' the start call throws, neither is changed; the lock is released and the
+                        ' save is reported as failed.
                         ws.BeginUploadChunks(szZipFile)
                         Cursor.Current = Cursors.WaitCursor
                         Timer1.Enabled = True
                     Catch ex As Exception
                         SendPCInfo(bConnected, ex.ToString)
+                        bIssue = False
+                        LockRecord("issue", "0", szHttpPath, szProjectID, szError)
                     End Try
                 Else
                     Try
@@ -212,18 +214,20 @@ Partial Public Class uctlProjectChart
 
     ''' <summary>
     ''' Errors are reported only when blDisplay is True. A silent call swallows every failure.
+    ''' Returns False, with nothing downloaded, when the server cannot stage the file.
     ''' </summary>
-    Public Sub DownloadFile(ByVal szFile As String, Optional ByVal blDisplay As Boolean = True)
+    Public Function DownloadFile(ByVal szFile As String, Optional ByVal blDisplay As Boolean = True) As Boolean
         Dim webClient As New WebClient()
         Dim szSourceFile As String
         Dim szStagedName As String
         Try
-            ' When the call returns False, szStagedName holds the text to show. The download below is
-            ' still attempted with that value.
+            ' When the call returns False, szStagedName holds the text to show, and nothing is
+            ' downloaded.
             If CopyFileToFolder(szHttpPath, 4, szProjectID + szExtension, szStagedName) = False Then
                 If blDisplay = True Then
                     MessageBox.Show(szStagedName)
                 End If
+                Return False
             End If
             szSourceFile = szHttpPath + "Uploads/" + szStagedName
             ' WebClient.DownloadFile overwrites szFile if it already exists.
@@ -234,7 +238,8 @@ Partial Public Class uctlProjectChart
                 SendPCInfo(bConnected, ex.ToString)
             End If
         End Try
-    End Sub
+        Return True
+    End Function
 
     Private Sub UpdateTaskToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles UpdateTaskToolStripMenuItem.Click
         Try
