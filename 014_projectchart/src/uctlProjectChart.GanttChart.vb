@@ -604,7 +604,7 @@ Partial Public Class uctlProjectChart
                         End If
                     End If
                 Case 2
-                    DownloadFile(szIssueFile, True)
+                    If Not DownloadFile(szIssueFile, True) Then Exit Select
                     If File.Exists(szIssueFile) Then
                         gridIssue.LoadFromXML(szIssueFile)
                     Else
