@@ -236,7 +236,7 @@ Public Class frmLogonForm
         displayHelp(txtPassword, g_res.GetString("Password", g_culture1), g_res.GetString("PasswordDesc", g_culture1))
     End Sub
 
-    Private Sub txtPassword_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtPassword.TextChanged, txtUserID.TextChanged
+    Private Sub txtUserIDOrPassword_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtPassword.TextChanged, txtUserID.TextChanged
         If txtUserID.Text.Length <> 0 And txtPassword.Text.Length <> 0 And blRemote.Enabled = False Then
             blRemote.Enabled = True
         Else
