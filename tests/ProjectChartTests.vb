@@ -76,6 +76,15 @@ Public Class ProjectChartTests
     End Function
 
     ''' <summary>The resources panel (toolbar Resources): Ann 10 and 15 an hour, Bob 20 and 30.</summary>
+    ' Update Task on the selected task: the percent complete, then OK.
+    Private Shared Sub SetProgress(c As uctlProjectChart, percent As Decimal)
+        WhenShown(Of TaskView)(Sub(d)
+                                   d.nuCompleted.Value = percent
+                                   d.btOK.PerformClick()
+                               End Sub)
+        c.UpdateTaskToolStripMenuItem.PerformClick()
+    End Sub
+
     Private Shared Sub SetRates(c As uctlProjectChart)
         WhenShown(Function(frm) frm.Text = "Resources",
                   Sub(frm)
@@ -162,20 +171,12 @@ Public Class ProjectChartTests
 
         ' Set back to 50 % it is in progress again: the actual finish goes, the actual start stays.
         Dim started As String = Field(sketch.Tag, "actualstart")
-        WhenShown(Of TaskView)(Sub(d)
-                                   d.nuCompleted.Value = 50
-                                   d.btOK.PerformClick()
-                               End Sub)
-        c.UpdateTaskToolStripMenuItem.PerformClick()
+        SetProgress(c, 50)
         Assert.Equal({started, ""}, {Field(sketch.Tag, "actualstart"), Field(sketch.Tag, "actualfinish")})
 
         ' Review from 0 straight to 100 % is stamped with an actual start too.
         c.Project1.SelectedTask = Tasks(c)(2)
-        WhenShown(Of TaskView)(Sub(d)
-                                   d.nuCompleted.Value = 100
-                                   d.btOK.PerformClick()
-                               End Sub)
-        c.UpdateTaskToolStripMenuItem.PerformClick()
+        SetProgress(c, 100)
         Assert.NotEqual("", Field(Tasks(c)(2).Tag, "actualstart"))
     End Sub
 
@@ -252,11 +253,7 @@ Public Class ProjectChartTests
         SetRates(c)
         ' Sketch 40 % done: its Tag holds only the actual dates.
         c.Project1.SelectedTask = Tasks(c)(1)
-        WhenShown(Of TaskView)(Sub(d)
-                                   d.nuCompleted.Value = 40
-                                   d.btOK.PerformClick()
-                               End Sub)
-        c.UpdateTaskToolStripMenuItem.PerformClick()
+        SetProgress(c, 40)
         WhenShown(Of Baseline)(Sub(d)
                                    d.rbEntire.Checked = True
                                    d.btSave.PerformClick()
