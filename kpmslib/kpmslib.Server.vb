@@ -12,16 +12,16 @@ Imports System.Xml
 Partial Module kpmslib
 
     ''' <summary>
-    ''' Fetches szURL. True: szReply is the body. False: szReply is the server's refusal or the
-    ''' error that stopped the call.
+    ''' Fetches szURL, or with bPost sends the keys to it as a form in the request body. True:
+    ''' szReply is the body. False: szReply is the server's refusal or the error that stopped the call.
     ''' </summary>
-    Public Function CallPHPURL(ByVal w As WebClient, ByVal szURL As String, ByRef szReply As String) As Boolean
+    Public Function CallPHPURL(ByVal w As WebClient, ByVal szURL As String, ByRef szReply As String, Optional ByVal bPost As Boolean = False) As Boolean
         ' The keys are escaped here (WebClient may add them as they are) and put back afterwards.
         Dim q As New NameValueCollection(w.QueryString)
         w.QueryString.Clear()
         Try
             w.Encoding = Encoding.UTF8
-            szReply = w.DownloadString(WithQuery(szURL, q))
+            szReply = If(bPost, Encoding.UTF8.GetString(w.UploadValues(szURL, q)), w.DownloadString(WithQuery(szURL, q)))
             Return True
         Catch ex As Exception
             szReply = ErrorText(ex)
@@ -36,10 +36,11 @@ Partial Module kpmslib
     End Function
 
     ''' <summary>
-    ''' Calls a script of the project's server with the keys in w.QueryString.
+    ''' Calls a script of the project's server with the keys in w.QueryString, posted in the
+    ''' request body so that no password or key stands in the URL.
     ''' </summary>
     Public Function FireHTTP(ByVal w As WebClient, ByVal szSite As String, ByVal szScript As String, ByRef szReply As String) As Boolean
-        Return CallPHP(w, szSite, szScript, szReply)
+        Return CallPHPURL(w, szSite & szScript, szReply, True)
     End Function
 
     ''' <summary>

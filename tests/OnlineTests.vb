@@ -15,6 +15,35 @@ Public Class OnlineTests
                 f.Uctlprojectlesson2, f.Uctlprojectrc2, f.UCtlProjectRisk2, f.Uctlprojectsow2, f.Uctlprojectwbsm1}
     End Function
 
+    ''' <summary>
+    ''' Each call (its URL, then its body) that act makes to the site URL it is handed, a site that
+    ''' refuses every call.
+    ''' </summary>
+    Private Shared Function CallsMade(act As Action(Of String)) As List(Of String)
+        Dim calls As New List(Of String)
+        Dim l As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        l.Start()
+        Dim url As String = String.Format("http://127.0.0.1:{0}/", CType(l.LocalEndpoint, Net.IPEndPoint).Port)
+        l.Stop()
+        Using site As New Net.HttpListener
+            site.Prefixes.Add(url)
+            site.Start()
+            Threading.Tasks.Task.Run(Sub()
+                                         Try
+                                             Do
+                                                 Dim c = site.GetContext()
+                                                 calls.Add(c.Request.RawUrl & " " & New StreamReader(c.Request.InputStream).ReadToEnd())
+                                                 c.Response.StatusCode = 400
+                                                 c.Response.Close()
+                                             Loop
+                                         Catch ex As Exception
+                                         End Try
+                                     End Sub)
+            act(url)
+        End Using
+        Return calls
+    End Function
+
     ''' <summary>Runs body, then the message loop until every panel's upload has ended.</summary>
     Private Shared Function Saving(f As jaltavan.frmMainForm, body As Action) As List(Of String)
         Return Messages(Sub()
@@ -170,6 +199,20 @@ Public Class OnlineTests
             msgs = Messages(Sub() Logon(f, server))
             Assert.Equal({Res("UserDisabled")}, msgs)
             Assert.Equal("Offline", jaltavan.App.gtxt_CurrentMode)
+
+            ' The password goes in the request body, not in the URL.
+            Dim calls = CallsMade(Sub(url) Messages(Sub()
+                                                        WhenShown(Of jaltavan.frmLogonForm)(Sub(d)
+                                                                                                d.txtServer.Text = url
+                                                                                                d.txtUserID.Text = "admin"
+                                                                                                d.txtPassword.Text = "s3cret"
+                                                                                                d.blRemote.PerformClick()
+                                                                                                d.Close()
+                                                                                            End Sub)
+                                                        ClickToolbar(f, f.tsOnline)
+                                                    End Sub))
+            Assert.Contains("&password=s3cret", Assert.Single(calls))
+            Assert.DoesNotContain("s3cret", calls(0).Split(" "c)(0))
         End Using
     End Sub
 
@@ -188,6 +231,26 @@ Public Class OnlineTests
                                            End Sub)
             f.AddUserToolStripMenuItem.PerformClick()
             Assert.Equal("Lee", Row(server, "user", "userid", "ann").GetAttribute("surname"))
+
+            ' The password and private key go in the request body, not in the URL.
+            Dim calls = CallsMade(Sub(url)
+                                      kpmslib.gtxt_httpsite = url
+                                      Messages(Sub()
+                                                   WhenShown(Of jaltavan.frmUser)(Sub(d)
+                                                                                      d.txtUserID.Text = "bob"
+                                                                                      d.txtPassword.Text = "s3cret"
+                                                                                      d.txtPrivatekey.Text = "k3y"
+                                                                                      d.btSave.PerformClick()
+                                                                                      d.Close()
+                                                                                  End Sub)
+                                                   f.AddUserToolStripMenuItem.PerformClick()
+                                               End Sub)
+                                      kpmslib.gtxt_httpsite = server.Url
+                                  End Sub)
+            Assert.Contains("&password=s3cret&", Assert.Single(calls))
+            Assert.Contains("&privatekey=k3y&", calls(0))
+            Assert.DoesNotContain("s3cret", calls(0).Split(" "c)(0))
+            Assert.DoesNotContain("k3y", calls(0).Split(" "c)(0))
 
             ' Update and delete pick the user from the server's list.
             WhenShown(Of jaltavan.frmUser)(Sub(d)

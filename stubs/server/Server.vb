@@ -86,12 +86,14 @@ Module Server
 
     ''' <summary>
     ''' The first path segment names the script (case does not matter: CreateUser and CreateUSer
-    ''' are one script); the query holds the keys. Changes are written to data.xml at once.
+    ''' are one script); the query, and a posted form, hold the keys. Changes are written to
+    ''' data.xml at once.
     ''' </summary>
     Private Function Answer(ByVal req As HttpListenerRequest) As Byte()
         Dim szPath As String = Uri.UnescapeDataString(req.Url.AbsolutePath).TrimStart("/"c)
         Dim szScript As String = szPath.Split("/"c)(0).ToLower
-        Dim q As Specialized.NameValueCollection = req.QueryString
+        Dim q As New Specialized.NameValueCollection(req.QueryString)
+        If If(req.ContentType, "").StartsWith("application/x-www-form-urlencoded") Then q.Add(Web.HttpUtility.ParseQueryString(Encoding.UTF8.GetString(ReadBody(req))))
         Dim szReply As String
 
         Select Case szScript
