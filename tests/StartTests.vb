@@ -114,4 +114,16 @@ Public Class StartTests
         reg.Close()
     End Sub
 
+    <Fact>
+    Public Sub ErrorDialogSendsTheReportOnSendAlone()
+        Dim log As String = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData), "jaltavan", "PCInfo.log")
+        Dim send = Function(cancel As Boolean)
+                       Dim d As New jaltavan.frmErrorMsg With {.szMessage = Guid.NewGuid().ToString()}
+                       CallPrivate(d, If(cancel, "btCancel_Click", "btSend_Click"), d, EventArgs.Empty)
+                       Return IO.File.Exists(log) AndAlso IO.File.ReadAllText(log).Contains(d.szMessage)
+                   End Function
+        Assert.True(send(False))
+        Assert.False(send(True))
+    End Sub
+
 End Class

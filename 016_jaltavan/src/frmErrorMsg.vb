@@ -18,8 +18,6 @@ Public Class frmErrorMsg
     End Sub
 
     Private Sub btCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btCancel.Click
-        ' Cancel sends the report too, just like Send.
-        SendPCInfo(App.bConnected, szMessage)
         Me.Close()
     End Sub
 End Class
