@@ -105,11 +105,12 @@ Public Class CharterTests
     End Sub
 
     <Fact>
-    Public Sub RetrieveTakesTheGridFromTheChosenFileAndTheFieldsFromThisProject()
+    Public Sub RetrieveTakesTheGridAndTheFieldsFromTheChosenFile()
         Dim data = NewDataDir()
         Dim f = NewMainForm()
         CreateProject(f, "PC3", #1/8/2024#, #6/28/2024#)
         f.Uctlprojectcharter2.gridCharter.Cell(1, 2).Text = "Tunnel"
+        Fill(f.Uctlprojectcharter2, "Bore", "")
         ClickToolbar(f, f.tsSaveAll)
         CreateProject(f, "PC4", #1/8/2024#, #6/28/2024#)
         Dim c = f.Uctlprojectcharter2
@@ -119,7 +120,7 @@ Public Class CharterTests
         AnswerFileDialog(Path.Combine(data, "local", "PC3", "PC3_charter.xml"))
         ClickCharter(c, c.tsRetrieve)
         Assert.Equal("Tunnel", c.gridCharter.Cell(1, 2).Text)
-        Assert.Equal("Ferry", c.txtProjectTitle.Text)
+        Assert.Equal("Bore", c.txtProjectTitle.Text)
     End Sub
 
     <Fact>

@@ -381,9 +381,8 @@ Public Class uctlprojectcharter
                     szFileName1 = OpenFileDialog1.FileName
                     If File.Exists(szFileName1) Then
                         gridCharter.LoadFromXML(szFileName1)
-                        ' The text fields always come from this project's _charter2.xml in
-                        ' szDocPath, not from a file beside the one the user picked.
-                        LoadCharter(szFileName2)
+                        ' The text fields come from the _charter2.xml saved beside the picked file.
+                        LoadCharter(szFileName1.Substring(0, szFileName1.Length - szExtension.Length) & szExtension2)
                     Else
                         MessageBox.Show(res.GetString("CharterFileNotExist", culture1))
                     End If
