@@ -225,6 +225,10 @@ Public Class RiskCostTests
         Assert.Equal({"Bonus", "Benefits"}, Texts(g, 10, 1, 11, 1))
         c.DeleteRowToolStripMenuItem.PerformClick()
         Assert.Equal({"Benefits", "3000"}, Texts(g, 10, 1, 10, 1).Concat(Texts(g, 1, 2, 1, 2)))
+        ' A selection from an item row across the Subtotal row deletes nothing.
+        g.SelectBlock(13, 2, 16, 2)
+        c.DeleteRowToolStripMenuItem.PerformClick()
+        Assert.Equal({"Outsoucing Contract", "Subtotal", "Overhead Costs"}, Texts(g, 13, 1, 14, 1).Concat(Texts(g, 16, 0, 16, 0)))
         ' A month is added only on the spare last column.
         Assert.Equal({"Please select the last column before adding a month."}, Messages(Sub() c.AddColumnToolStripMenuItem.PerformClick()))
         g.SelectBlock(9, g.Cols - 1, 9, g.Cols - 1)

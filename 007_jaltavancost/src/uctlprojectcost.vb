@@ -853,13 +853,15 @@ Public Class uctlprojectcost
 
     Private Sub DeleteRowToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DeleteRowToolStripMenuItem.Click
 
-        ' The same guards as Add Row apply, and row 8 is also excluded by number.
+        ' The same guards as Add Row apply, and row 8 is also excluded by number. No selected
+        ' row may be locked, so a selection cannot reach past its category's Subtotal row.
         If Not gridRunningCost.Row(gridRunningCost.Selection.FirstRow).Locked _
             And gridRunningCost.Selection.FirstRow > 7 _
             And gridRunningCost.Cell(gridRunningCost.Selection.FirstRow, 0).Text <> "Resources Costs" _
             And gridRunningCost.Cell(gridRunningCost.Selection.FirstRow, 0).Text <> "Overhead Costs" _
             And gridRunningCost.Cell(gridRunningCost.Selection.FirstRow, 0).Text <> "Project Specific Costs" _
-            AndAlso gridRunningCost.Selection.FirstRow <> 8 Then
+            AndAlso gridRunningCost.Selection.FirstRow <> 8 _
+            AndAlso Enumerable.Range(gridRunningCost.Selection.FirstRow, gridRunningCost.Selection.LastRow - gridRunningCost.Selection.FirstRow + 1).All(Function(r) Not gridRunningCost.Row(r).Locked) Then
             gridRunningCost.Selection.DeleteByRow()
             ' Subtotal rows move up after a delete, so they are found again.
             GetSubTotalRow(nTop1, nIndex1, nTop2, nIndex2, nTop3, nIndex3)
