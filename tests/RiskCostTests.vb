@@ -248,12 +248,22 @@ Public Class RiskCostTests
         summary.Load(Path.Combine(dir, "P1_summary.xml"))
         Dim costTable As XmlElement = summary.SelectSingleNode("/ProjectRoot/CostTable")
         Assert.Equal({"7800", "3800", "10000", "50000"}, {"TotalProjectCost", "ActualCost", "MonthlyBudget", "BudgetAtCompletion"}.Select(Function(a) costTable.GetAttribute(a)))
+        Dim copy As String = Directory.CreateDirectory(Path.Combine(dir, "copy")).FullName
+        For Each ext As String In {"_cost.xml", "_cost2.xml", "_cost3.xml"}
+            File.Copy(Path.Combine(dir, "P1" & ext), Path.Combine(copy, "P1" & ext))
+        Next
         ' Opened again, the grids come from the files and the risk contingency from P1_risk.xml.
         Dim f2 As jaltavan.frmMainForm = NewMainForm()
         OpenProject(f2, "P1")
         Dim c As uctlprojectcost = f2.Uctlprojectcost2
         Assert.Equal({"3500", "200", "100", "4000", "975", "8775"}, Texts(c.gridRunningCost, 1, 2, 6, 2))
         Assert.Equal({"6400", "64"}, Texts(c.gridCost, 1, 2, 1, 3))
+        ' Retrieve of the copy saved in another folder loads all three grids from beside it.
+        c.gridRunningCost.Cell(9, 2).Text = "1"
+        c.SaveData()
+        AnswerFileDialog(Path.Combine(copy, "P1_cost.xml"))
+        Toolbar(c, c.tsCost, c.tsRetrieve)
+        Assert.Equal({"3000", "3500"}, Texts(c.gridRunningCost, 9, 2, 9, 2).Concat(Texts(c.gridRunningCost, 1, 2, 1, 2)))
     End Sub
 
     <Fact>

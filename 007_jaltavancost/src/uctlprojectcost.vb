@@ -1176,12 +1176,11 @@ Public Class uctlprojectcost
                 If OpenFileDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
                     szFileName = OpenFileDialog1.FileName
                     If System.IO.File.Exists(szFileName) = True Then
-                        ' Only the monthly grid comes from the chosen file. The other two are
-                        ' always read from this project's _cost2.xml and _cost3.xml in
-                        ' szDocPath.
+                        ' The monthly grid comes from the chosen file, and the other two from
+                        ' the _cost2.xml and _cost3.xml saved beside it.
                         gridCost.LoadFromXML(szFileName)
-                        gridRunningCost.LoadFromXML(szFileName2)
-                        gridAssetCost.LoadFromXML(szFileName3)
+                        gridRunningCost.LoadFromXML(szFileName.Substring(0, szFileName.Length - szExtension.Length) & szExtension2)
+                        gridAssetCost.LoadFromXML(szFileName.Substring(0, szFileName.Length - szExtension.Length) & szExtension3)
                         GetSubTotalRow(nTop1, nIndex1, nTop2, nIndex2, nTop3, nIndex3)
                     Else
                         System.Windows.Forms.MessageBox.Show(res.GetString("CostFileNotExist", culture1))
