@@ -111,7 +111,7 @@ Partial Public Class uctlDocumentIndex
                     Dim SharedAccess As String
                     Dim i As Integer
                     'get accessright of sharedby
-                    For i = 1 To gridSharedBy.Rows
+                    For i = 1 To gridSharedBy.Rows - 1
                         ' The scan stops at the first row with an empty user name, so any rows
                         ' filled in after a gap are not sent.
                         If gridSharedBy.Cell(i, 1).Text = "" Then
@@ -278,7 +278,7 @@ Partial Public Class uctlDocumentIndex
                 Try
                     i = 0
                     ' Finds the first empty user row, where the picked user is written.
-                    For i = 1 To gridSharedBy.Rows
+                    For i = 1 To gridSharedBy.Rows - 1
                         If gridSharedBy.Cell(i, 1).Text = "" Then
                             Exit For
                         End If
