@@ -242,6 +242,7 @@ Public Class CommPlanTeamTests
         rc.txtName.Text = "bob"
         rc.txtemail.Text = "bob@"
         Assert.Equal({Res("InvalidEmailAddress")}, Messages(Sub() Click(rc.btAdd)))
+        Assert.Equal("ann", member.Text)
         Assert.Contains("[email]ann@example.com[/email]", CStr(member.Tag))
     End Sub
 

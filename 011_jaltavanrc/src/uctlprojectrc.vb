@@ -626,17 +626,16 @@ Partial Public Class uctlprojectrc
             txtName.Focus()
             Exit Sub
         Else
-            ' The node is renamed before the email is checked. An invalid email leaves the new
-            ' name on the node while its Tag keeps the old details. With no node selected, Add
-            ' does nothing.
+            ' The node is renamed only with its Tag, once the email is valid, so a refused Add
+            ' leaves both as they were. With no node selected, Add does nothing.
             If tvProjectTeam.SelectedNode Is Nothing Then Exit Sub
-            tvProjectTeam.SelectedNode.Text = txtName.Text
         End If
 
         If Not kpmslib.IsValidEmailAddress(txtemail.Text) Then
             MessageBox.Show(res.GetString("InvalidEmailAddress", culture1))
             txtemail.Focus()
         Else
+            tvProjectTeam.SelectedNode.Text = txtName.Text
             tvProjectTeam.SelectedNode.Tag = GetTeamInfo()
         End If
 
