@@ -344,6 +344,14 @@ Public Class WbsTests
         Dim saved = summary.SelectNodes("/ProjectRoot/PERTTable").Cast(Of XmlElement).Select(
             Function(x) String.Join(",", {"TaskNo", "Duration", "PDuration", "EDuration", "ODuration"}.Select(Function(a) x.GetAttribute(a))))
         Assert.Equal({"1.1,6.75,12,6,3", "1.2,5,9,5,1", "2.1,4,4,4,4"}, saved)
+
+        ' After a task is deleted and one added in the WBS, each task keeps its own saved row.
+        Pick(w, Shape(w, "Design{1.1}"))
+        w.mnuDelete.PerformClick()
+        AddChild(w, "Task - {2}")
+        Pert(w, Sub(d) rows = String.Join(";", Enumerable.Range(1, d.gdPERT.Rows - 1).Select(
+                    Function(r) String.Join(",", Enumerable.Range(0, 6).Select(Function(c) d.gdPERT.Cell(r, c).Text)))))
+        Assert.Equal("1.2,Build,5,9,5,1;2.1,Test,4,4,4,4;2.2,Task 2.2,1,1,1,1", rows)
     End Sub
 
     ''' <summary>

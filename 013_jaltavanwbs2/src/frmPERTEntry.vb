@@ -41,7 +41,7 @@ Public Class frmPERTEntry
             Dim szFilePath As String
             Dim xmlDoc As XmlDocument
             Dim xmlNL As XmlNodeList
-            Dim nRow As Integer
+            Dim nRow, nIdx As Integer
             szFilePath = szDocPath.Trim + "\" + szProjectID + "_summary.xml"
             If IO.File.Exists(szFilePath) Then
                 xmlDoc = XmlHelper.CreateXmlDocument()
@@ -55,29 +55,32 @@ Public Class frmPERTEntry
                     szPDuration2 = XmlHelper.GetAttributeArray(xmlNL, "PDuration")
                     szEDuration2 = XmlHelper.GetAttributeArray(xmlNL, "EDuration")
 
-                    ' Arrays read from the file start at index 0, so row n takes element n - 1.
-                    ' Grid rows were sized from nCount in init, so the file must not hold more
-                    ' PERTTable rows than nCount.
-                    For nRow = 1 To xmlNL.Count
-                        gdPERT.Cell(nRow, 0).Text = szTaskNo2(nRow - 1)
-                        gdPERT.Cell(nRow, 1).Text = szTaskDesc2(nRow - 1)
-                        gdPERT.Cell(nRow, 2).Text = szDuration2(nRow - 1)
+                    ' Every task first takes the WBS values, as Rework gives them, and then its own
+                    ' saved row, found by its task number, so the rows stay with their tasks when
+                    ' tasks are added or deleted in the WBS. Arrays read from the file start at 0.
+                    tsRefresh_Click(Nothing, Nothing)
+                    For nRow = 1 To nCount
+                        nIdx = Array.IndexOf(szTaskNo2, szTaskNo(nRow))
+                        If nIdx < 0 Then Continue For
+                        gdPERT.Cell(nRow, 0).Text = szTaskNo2(nIdx)
+                        gdPERT.Cell(nRow, 1).Text = szTaskDesc2(nIdx)
+                        gdPERT.Cell(nRow, 2).Text = szDuration2(nIdx)
                         ' An empty estimate falls back to the weighted duration, so every estimate
                         ' cell starts with a value.
-                        If szPDuration2(nRow - 1) <> "" Then
-                            gdPERT.Cell(nRow, 3).Text = szPDuration2(nRow - 1)
+                        If szPDuration2(nIdx) <> "" Then
+                            gdPERT.Cell(nRow, 3).Text = szPDuration2(nIdx)
                         Else
-                            gdPERT.Cell(nRow, 3).Text = szDuration2(nRow - 1)
+                            gdPERT.Cell(nRow, 3).Text = szDuration2(nIdx)
                         End If
-                        If szEDuration2(nRow - 1) <> "" Then
-                            gdPERT.Cell(nRow, 4).Text = szEDuration2(nRow - 1)
+                        If szEDuration2(nIdx) <> "" Then
+                            gdPERT.Cell(nRow, 4).Text = szEDuration2(nIdx)
                         Else
-                            gdPERT.Cell(nRow, 4).Text = szDuration2(nRow - 1)
+                            gdPERT.Cell(nRow, 4).Text = szDuration2(nIdx)
                         End If
-                        If szODuration2(nRow - 1) <> "" Then
-                            gdPERT.Cell(nRow, 5).Text = szODuration2(nRow - 1)
+                        If szODuration2(nIdx) <> "" Then
+                            gdPERT.Cell(nRow, 5).Text = szODuration2(nIdx)
                         Else
-                            gdPERT.Cell(nRow, 5).Text = szDuration2(nRow - 1)
+                            gdPERT.Cell(nRow, 5).Text = szDuration2(nIdx)
                         End If
                     Next
                 Else
