@@ -371,6 +371,10 @@ Public Class ProjectChartTests
             g.Cell(2 + i, 1).Text = (i + 1).ToString()
             g.Cell(2 + i, 14).Text = actions(i)
         Next
+        ' A dotted issue number leaves the Issue Type picked from its list as it is.
+        g.Cell(2, 2).Text = "Technical"
+        g.Cell(2, 1).Text = "1.2"
+        Assert.Equal("Technical", g.Cell(2, 2).Text)
         ' Rows: one more before issue 2, then issue 7 deleted. Columns: "Owner" before column 5;
         ' "Issue No." can't be deleted.
         g.SelectBlock(3, 1, 3, 1)

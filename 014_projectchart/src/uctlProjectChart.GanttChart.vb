@@ -69,7 +69,8 @@ Partial Public Class uctlProjectChart
     End Sub
 
     ''' <summary>
-    ''' Handles gridIssue.CellChange: column 1 holds the level and column 2 the description.
+    ''' Handles gridIssue.CellChange: column 1 holds the level, and column 2 is indented by it only
+    ''' when it is a text column (the Issue Type list keeps its items' values).
     ''' </summary>
     Private Sub gridIssue_CellChange(ByVal Sender As Object, ByVal e As FlexCell.Grid.CellChangeEventArgs) Handles gridIssue.CellChange
 
@@ -92,8 +93,9 @@ Partial Public Class uctlProjectChart
             Next
             sTaskDesc = gridIssue.Cell(e.Row, 2).Text
             ' The description is trimmed before the prefix goes on, so each change recomputes the
-            ' indent instead of stacking spaces. Blank descriptions are left as they are.
-            If sTaskDesc.Trim <> "" Then
+            ' indent instead of stacking spaces. Blank descriptions and non-text columns are left
+            ' as they are.
+            If sTaskDesc.Trim <> "" And gridIssue.Column(2).CellType = CellTypeEnum.TextBox Then
                 gridIssue.Cell(e.Row, 2).Text = Space + sTaskDesc.Trim
             End If
             gridIssue.Cell(e.Row, 2).Refresh()
