@@ -432,6 +432,8 @@ Public Class ProjectChartTests
                   End Sub)
         Click(c, c.tsResource)
         Assert.Equal({"Anne", "Anne, Bob"}, {Tasks(c)(2).AssignmentsString, Tasks(c)(3).AssignmentsString})
+        ' Added once more directly, the sub-project reports its success.
+        Assert.True(c.AddSubProject("P1", False))
     End Sub
 
     <Fact>

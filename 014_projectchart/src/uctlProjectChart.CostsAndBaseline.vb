@@ -429,7 +429,8 @@ ByVal e As System.EventArgs) Handles ClearBaselineToolStripMenuItem.Click
             ' ProjectTmp is emptied so the next sub-project opens into an empty view.
             ProjectTmp.Project.Tasks.Clear()
             ProjectTmp.Project.ClearCache()
-            ' bResult is never set True, so the result is False on success and on error alike.
+            ' True once the sub-project is in; an error leaves False.
+            bResult = True
             AddSubProject = bResult
         Catch ex As Exception
             SendPCInfo(bConnected, ex.ToString)
