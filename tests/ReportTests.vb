@@ -168,7 +168,7 @@ Public Class ReportTests
         Dim f = NewMainForm()
         CreateProject(f, "P1", #1/1/2024#, #6/30/2024#)
         CreateProject(f, "P2", #1/1/2024#, #6/30/2024#)
-        ' A zero-day milestone, reported as NaN% complete.
+        ' A zero-day milestone, whose percentage is NIL.
         TwoPlans(data, more:="Handover|1|m|0|Ann|Review|")
         Dim order = PickProjects(f.ResourcesManagementReportsToolStripMenuItem, "P1", "P2")
         Dim rpt = Application.OpenForms.OfType(Of jaltavan.CurrentResourcesReport)().Single()
@@ -182,10 +182,10 @@ Public Class ReportTests
             rpt.tsGenerate.PerformClick()
             Dim g = rpt.gdCurrentReport
             Dim rows As New Dictionary(Of String, String()) From {
-                {"P1", {"Ann|P1|Review|50%|In Progress", "||Handover|NaN%|Not Started", "Bob|P1|Review|50%|In Progress"}},
+                {"P1", {"Ann|P1|Review|50%|In Progress", "||Handover|NIL|Not Started", "Bob|P1|Review|50%|In Progress"}},
                 {"P2", {"Ann|P2|NIL||", "Cy|P2|NIL||"}}}
             Assert.Equal(order.SelectMany(Function(id) rows(id)), Enumerable.Range(1, 5).Select(Function(r) Texts(g, r, 1, 5)))
-            ' The grid paints every row, the milestone's NaN% too.
+            ' The grid paints every row, the milestone's NIL too.
             g.DrawToBitmap(New Bitmap(g.Width, g.Height), g.ClientRectangle)
             Dim review As Integer = Array.IndexOf(order.SelectMany(Function(id) rows(id)).ToArray(), "Bob|P1|Review|50%|In Progress") + 1
             Assert.Equal("2d|8h|240.00|8h|16h", Texts(g, review, 10, 14))

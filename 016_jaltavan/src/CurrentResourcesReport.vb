@@ -521,17 +521,25 @@ Public Class CurrentResourcesReport
                             If (oTask.Start >= dtStartDate.Value And oTask.Start <= dtEndDate.Value) Or (oTask.Finish >= dtStartDate.Value And oTask.Finish <= dtEndDate.Value) Or (oTask.Start <= dtStartDate.Value And oTask.Finish >= dtEndDate.Value) Then
                                 Dim Duration As Double
                                 gdCurrentReport.Cell(ridx1, 3).Text = oTask.Name
-                                ' The denominator is recomputed only when the duration text
-                                ' contains "d". Otherwise the variable's previous value is used.
+                                ' The denominator is the task's own length in hours: its days
+                                ' times the day's hours when the duration text is in days, else
+                                ' its work.
                                 If oTask.DurationString.Contains("d") Then
 
                                     Duration = oTask.Duration * oProject.Schedule.WeekdaySchedules.DayDuration
+                                Else
+                                    Duration = oTask.Work
                                 End If
                                 ' Completion percent is completed work over that denominator,
-                                ' rounded to 2 places. For example, 8 over 16 gives 50.
-                                Duration = Math.Round((oTask.CompletedWork / Duration) * 100, 2)
-
-                                gdCurrentReport.Cell(ridx1, 4).Text = Duration.ToString + "%"
+                                ' rounded to 2 places. For example, 8 over 16 gives 50. A task of
+                                ' no duration, such as a milestone, shows NIL rather than dividing
+                                ' by it.
+                                If Duration = 0 Then
+                                    gdCurrentReport.Cell(ridx1, 4).Text = "NIL"
+                                Else
+                                    Duration = Math.Round((oTask.CompletedWork / Duration) * 100, 2)
+                                    gdCurrentReport.Cell(ridx1, 4).Text = Duration.ToString + "%"
+                                End If
                                 gdCurrentReport.Cell(ridx1, 5).Text = oTask.StatusString
                                 gdCurrentReport.Cell(ridx1, 6).Text = oTask.PriorityString
                                 gdCurrentReport.Cell(ridx1, 7).Text = oTask.Start
