@@ -612,17 +612,20 @@ Public Class CurrentReport
                                     ' dblPercentComplete first holds the task length, Duration
                                     ' times DayDuration, and then becomes the percent. For
                                     ' example, 2 days × 8 = 16, and 4 units of CompletedWork give
-                                    ' 4 / 16 × 100 = 25.
+                                    ' 4 / 16 × 100 = 25. A task of no length, such as a milestone,
+                                    ' shows NIL rather than dividing by it.
                                     If resTask.DurationString.Contains("d") Then
                                         dblPercentComplete = resTask.Duration * pjTmpProject.Schedule.WeekdaySchedules.DayDuration
                                     Else
                                         dblPercentComplete = resTask.Work
                                     End If
 
-                                    dblPercentComplete = Math.Round((resTask.CompletedWork / dblPercentComplete) * 100, 2)
-
-
-                                    .Cell(nDateRow, 4).Text = dblPercentComplete.ToString & "%"
+                                    If dblPercentComplete = 0 Then
+                                        .Cell(nDateRow, 4).Text = "NIL"
+                                    Else
+                                        dblPercentComplete = Math.Round((resTask.CompletedWork / dblPercentComplete) * 100, 2)
+                                        .Cell(nDateRow, 4).Text = dblPercentComplete.ToString & "%"
+                                    End If
                                     .Cell(nDateRow, 5).Text = resTask.StatusString
                                     .Cell(nDateRow, 6).Text = resTask.PriorityString
                                     .Cell(nDateRow, 7).Text = resTask.Start
