@@ -21,10 +21,7 @@ Public Class OnlineTests
     ''' </summary>
     Private Shared Function CallsMade(act As Action(Of String)) As List(Of String)
         Dim calls As New List(Of String)
-        Dim l As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
-        l.Start()
-        Dim url As String = String.Format("http://127.0.0.1:{0}/", CType(l.LocalEndpoint, Net.IPEndPoint).Port)
-        l.Stop()
+        Dim url As String = String.Format("http://127.0.0.1:{0}/", ServerStandIn.FreePort())
         Using site As New Net.HttpListener
             site.Prefixes.Add(url)
             site.Start()

@@ -238,11 +238,16 @@ Public Class ServerStandIn
     Public ReadOnly DataDir As String
     Private ReadOnly proc As Process
 
-    Public Sub New(Optional firstUser As String = "--user admin --password pw --role Admin")
+    ''' <summary>A port of 127.0.0.1 that no one listens on.</summary>
+    Public Shared Function FreePort() As Integer
         Dim l As New TcpListener(IPAddress.Loopback, 0)
         l.Start()
-        Dim port As Integer = CType(l.LocalEndpoint, IPEndPoint).Port
+        FreePort = CType(l.LocalEndpoint, IPEndPoint).Port
         l.Stop()
+    End Function
+
+    Public Sub New(Optional firstUser As String = "--user admin --password pw --role Admin")
+        Dim port As Integer = FreePort()
         DataDir = Path.Combine(Path.GetTempPath(), "js" & Guid.NewGuid().ToString("N").Substring(0, 10))
         Directory.CreateDirectory(DataDir)
         Dim exe As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "server.exe")

@@ -314,6 +314,9 @@ Public Class WbsTests
                          g.Cell(r, 4).Text = e
                          g.Cell(r, 5).Text = o
                      End Sub
+        ' The PERT grid's task rows, their cells joined.
+        Dim gridRows = Function(g As FlexCell.Grid) String.Join(";", Enumerable.Range(1, g.Rows - 1).Select(
+                           Function(r) String.Join(",", Enumerable.Range(0, 6).Select(Function(c) g.Cell(r, c).Text))))
         Dim rows As String = Nothing
         Pert(w, Sub(d)
                     Dim g = d.gdPERT
@@ -332,8 +335,7 @@ Public Class WbsTests
                 End Sub)
         Pert(w, Sub(d)
                     setRow(d.gdPERT, 3, "8", "4", "4")
-                    rows = String.Join(";", Enumerable.Range(1, 3).Select(
-                        Function(r) String.Join(",", Enumerable.Range(0, 6).Select(Function(c) d.gdPERT.Cell(r, c).Text))))
+                    rows = gridRows(d.gdPERT)
                 End Sub)
         Assert.Equal("1.1,Design,6.75,12,6,3;1.2,Build,5,9,5,1;2.1,Test,5,8,4,4", rows)
 
@@ -349,8 +351,7 @@ Public Class WbsTests
         Pick(w, Shape(w, "Design{1.1}"))
         w.mnuDelete.PerformClick()
         AddChild(w, "Task - {2}")
-        Pert(w, Sub(d) rows = String.Join(";", Enumerable.Range(1, d.gdPERT.Rows - 1).Select(
-                    Function(r) String.Join(",", Enumerable.Range(0, 6).Select(Function(c) d.gdPERT.Cell(r, c).Text)))))
+        Pert(w, Sub(d) rows = gridRows(d.gdPERT))
         Assert.Equal("1.2,Build,5,9,5,1;2.1,Test,4,4,4,4;2.2,Task 2.2,1,1,1,1", rows)
     End Sub
 
